@@ -1,0 +1,52 @@
+Partial Class SAFETaskPane
+    Inherits AddinExpress.XL.ADXExcelTaskPane
+
+    Friend WithEvents ToolStripEconometricsBoxPlotpo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsBoxPloteo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Column1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Column5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents ContextMenuStripEconometricsHistogram As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsHistogramyi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsHistogrampi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsHistogramei As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsHistogramyo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsHistogrampo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsHistogrameo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStripEconometricsCorrelogram As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsCorrelogramyi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsCorrelogrampi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsCorrelogramei As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsCorrelogramyo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsCorrelogrampo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsCorrelogrameo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ContextMenuStripEconometricsLine As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsLineYP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsLineyi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsLinepi As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricslineei As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricslineyo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsLinepo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricslineeo As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ComboBoxEconometricsItems As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBoxEconometricsCategory As System.Windows.Forms.ComboBox
+    Friend WithEvents DistributionToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripEconometricsDistributionsComboBox As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents btnFinanceAmortizationSchedule As System.Windows.Forms.Button
+    Friend WithEvents ChartGeneralSensitivityAnalisys As System.Windows.Forms.DataVisualization.Charting.Chart
+    Friend WithEvents ButtonGeneralRunSensitivityAnalisys As System.Windows.Forms.Button
+    Friend WithEvents GroupBoxMatrix As System.Windows.Forms.GroupBox
+    Friend WithEvents ComboBoxGeneralSelect As System.Windows.Forms.ComboBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label8 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents ComboBoxGeneralCommonOperations As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBoxGeneralGenerate As System.Windows.Forms.ComboBox
+    Friend WithEvents ComboBoxGeneralCopyAndPaste As System.Windows.Forms.ComboBox
+End Class

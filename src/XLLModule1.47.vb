@@ -1,0 +1,87 @@
+Option Strict Off
+Option Explicit On
+
+Imports AddinExpress.MSO
+
+Partial Public Class XLLModule1
+	Inherits AddinExpress.MSO.ADXXLLModule
+	#Region "Component Designer Defined Functions and Parameters"
+	''' <summary>
+	''' Friend WithEvents lets any method with a Handles clause on one of these fields attach to it.
+	''' Assigning a new descriptor to the field moves those handlers to the new object. Renaming a
+	''' field breaks every Handles clause that names it.
+	''' </summary>
+	Friend WithEvents PramDesc_sOptions_StandardBarrierAssetPrice As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_StandardBarrierStrikePrice As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_StandardBarrierBarrier As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_StandardBarrierCashRebate As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_StandardBarrierTimeToMaturity As ADXExcelParameterDescriptor
+	''' <summary>
+	''' The underscore before RiskFreeRate is part of the identifier, as in the other underscored
+	''' names here. Visual Basic binds by name, so references must spell it exactly.
+	''' </summary>
+	Friend WithEvents PramDesc_sOptions_StandardBarrier_RiskFreeRate As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_StandardBarrierCostOfCarry As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_StandardBarrierVolatility As ADXExcelParameterDescriptor
+	Friend WithEvents FunDesc_sOptions_DoubleBarrier As ADXExcelFunctionDescriptor
+	Friend WithEvents PramDesc_sOptions_DoubleBarrierTypeFlag As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_DoubleBarrierAssetPrice As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_DoubleBarrierStrikePrice As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_DoubleBarrierDiscreteAdjustedLowerBarrier As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_DoubleBarrierDiscreteAdjustedUpperBarrier As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_DoubleBarrierTimeToMaturity As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_DoubleBarrier_RiskFreeRate As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_DoubleBarrierCostOfCarry As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_DoubleBarrierVolatility As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_DoubleBarrierUpperCurvature As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_DoubleBarrierLowerCurvature As ADXExcelParameterDescriptor
+	Friend WithEvents FunDesc_sOptions_PartialTimeBarrier As ADXExcelFunctionDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeBarrierTypeFlag As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeBarrierAssetPrice As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeBarrierStrikePrice As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeBarrierBarrier As ADXExcelParameterDescriptor
+	''' <summary>
+	''' TimeToMaturity1 and TimeToMaturity2 share one type, so the compiler will not catch code that
+	''' swaps them.
+	''' </summary>
+	Friend WithEvents PramDesc_sOptions_PartialTimeBarrier_TimeToMaturity1 As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeBarrierTimeToMaturity2 As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeBarrierRiskFreeRate As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeBarrierCostOfCarry As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeBarrierVolatility As ADXExcelParameterDescriptor
+	Friend WithEvents FunDesc_sOptions_TwoAssetBarrier As ADXExcelFunctionDescriptor
+	Friend WithEvents PramDesc_sOptions_TwoAssetBarrierTypeFlag As ADXExcelParameterDescriptor
+	''' <summary>
+	''' The 1 and 2 suffixes keep the inputs of the two assets apart. Every per-asset descriptor has
+	''' a twin of the same type, so a swap between them compiles silently.
+	''' </summary>
+	Friend WithEvents PramDesc_sOptions_TwoAssetBarrierAssetPrice1 As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_TwoAssetBarrierAssetPrice2 As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_TwoAssetBarrierStrikePrice As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_TwoAssetBarrierBarrier As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_TwoAssetBarrier_TimeToMaturity As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_TwoAssetBarrierRiskFreeRate As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_TwoAssetBarrierCostOfCarry1 As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_TwoAssetBarrierCostOfCarry2 As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_TwoAssetBarrierVolatility1 As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_TwoAssetBarrierVolatility2 As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_TwoAssetBarrierCorrelation As ADXExcelParameterDescriptor
+	Friend WithEvents FunDesc_sOptions_PartialTimeTwoAssetBarrier As ADXExcelFunctionDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeTwoAssetBarrierTypeFlag As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeTwoAssetBarrierAssetPrice1 As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeTwoAssetBarrierAssetPrice2 As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeTwoAssetBarrierStrikePrice As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeTwoAssetBarrierBarrier As ADXExcelParameterDescriptor
+	''' <summary>
+	''' BarrierLifeTime and TimeToMaturity are separate descriptors of the same type. Keep them
+	''' distinct wherever both are wired up.
+	''' </summary>
+	Friend WithEvents PramDesc_sOptions_PartialTimeTwoAssetBarrierBarrierLifeTime As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeTwoAssetBarrierTimeToMaturity As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeTwoAssetBarrier_RiskFreeRate As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeTwoAssetBarrierCostOfCarry1 As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeTwoAssetBarrierCostOfCarry2 As ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_PartialTimeTwoAssetBarrierVolatility1 As ADXExcelParameterDescriptor
+	#End Region
+	
+End Class

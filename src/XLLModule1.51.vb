@@ -1,0 +1,77 @@
+Imports System.Runtime.InteropServices
+Imports AddinExpress.XL
+Partial Public Class XLLModule1
+	Inherits AddinExpress.MSO.ADXXLLModule
+#Region " Add-in Express automatic code "
+	''' <summary>
+	''' Friend WithEvents lets any method in this assembly use a Handles clause on these
+	''' descriptors. Assigning a new object to one of these fields unhooks those handlers from the
+	''' old object and hooks them to the new one.
+	''' </summary>
+	Friend WithEvents PramDesc_sOptions_SwaptionSwapRateVolatility As AddinExpress.MSO.ADXExcelParameterDescriptor
+	''' <summary>
+	''' From here on, each function descriptor is followed by the parameter descriptors that carry
+	''' its name as prefix. Keep that grouping when adding a function or parameter so each parameter
+	''' stays next to its function.
+	''' </summary>
+	Friend WithEvents FunDesc_sOptions_VasicekBondOption As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents PramDesc_sOptions_VasicekBondOptionCallOrPut As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_VasicekBondOptionFaceValue As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_VasicekBondOptionStrikePrice As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_VasicekBondOptionTimeToBondMaturity As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_VasicekBondOptionTimeToOptionExpiration As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_VasicekBondOption_InterestRate As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_VasicekBondOptionMeanReversionLevel As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_VasicekBondOptionSpeedOfMeanReversion As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sOptions_VasicekBondOptionVolatility As AddinExpress.MSO.ADXExcelParameterDescriptor
+	''' <summary>
+	''' Handles clauses bind to these fields by name at compile time. Renaming a field breaks every
+	''' handler that names it.
+	''' </summary>
+	Friend WithEvents FunDesc_sGetYahooCurrentQuote As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents PramDesc_sGetYahooCurrentQuotesymbols As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sGetYahooCurrentQuotefield As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents FunDesc_sGetYahooHistoricalQuotes As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents PramDesc_sGetYahooHistoricalQuotessymbols As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sGetYahooHistoricalQuotesStartDate As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sGetYahooHistoricalQuotesEndDate As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sGetYahooHistoricalQuotesDayOrWeekOrMonth As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sGetYahooHistoricalQuotesFields As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents FunDesc_sCalendarNames As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents FunDesc_sCalendarWeekdayHolidays As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents PramDesc_sCalendarWeekdayHolidaysCalendarName As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sCalendarWeekdayHolidaysFromDate As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sCalendarWeekdayHolidaysToDate As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents FunDesc_sExcelOptions_IsDate1904 As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents FunDesc_sExcelOptions_FormulaSeparator As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents FunDesc_sExcelOptions_RowArraySeparator As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents FunDesc_sExcelOptions_ColumnArraySeparator As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents FunDesc_sBusinessDaysBetween As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents PramDesc_sBusinessDaysBetweenStartDate As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sBusinessDaysBetweenEndDate As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents FunDesc_sIsBusinessDay As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents PramDesc_sIsBusinessDayDayAsInteger As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents FunDesc_sSequenceOfBusinessDaysSince As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents PramDesc_sSequenceOfBusinessDaysSinceStartDate As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sSequenceOfBusinessDaysSinceNumberOfWorkDays As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sSequenceOfBusinessDaysSinceByCol As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents FunDesc_sSequenceOfBusinessDaysBetween As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents PramDesc_sSequenceOfBusinessDaysBetweenStartDate As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sSequenceOfBusinessDaysBetweenEndDate As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sSequenceOfBusinessDaysBetweenByCol As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents FunDesc_sSequenceOfFirstBusinessDayInMonth As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents PramDesc_sSequenceOfFirstBusinessDayInMonthReferenceDate As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sSequenceOfFirstBusinessDayInMonthNumberOfMonths As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sSequenceOfFirstBusinessDayInMonthByCol As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents FunDesc_sSequenceOfFirstBusinessDayOnOrAfterDayN As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents PramDesc_sSequenceOfFirstBusinessDayOnOrAfterDayNReferenceDate As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sSequenceOfFirstBusinessDayOnOrAfterDayNNumberOfMonths As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sSequenceOfFirstBusinessDayOnOrAfterDayNDayNOfTheMonth As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sSequenceOfFirstBusinessDayOnOrAfterDayNByCol As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents FunDesc_sSequenceOfFirstBusinessDayOnOrBeforeDayN As AddinExpress.MSO.ADXExcelFunctionDescriptor
+	Friend WithEvents PramDesc_sSequenceOfFirstBusinessDayOnOrBeforeDayNReferenceDate As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sSequenceOfFirstBusinessDayOnOrBeforeDayNNumberOfMonths As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sSequenceOfFirstBusinessDayOnOrBeforeDayNDayNOfTheMonth As AddinExpress.MSO.ADXExcelParameterDescriptor
+	Friend WithEvents PramDesc_sSequenceOfFirstBusinessDayOnOrBeforeDayNByCol As AddinExpress.MSO.ADXExcelParameterDescriptor
+#End Region
+End Class

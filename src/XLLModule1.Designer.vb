@@ -1,0 +1,68 @@
+Partial Public Class XLLModule1
+  Inherits AddinExpress.MSO.ADXXLLModule
+
+    Friend WithEvents PramDesc_sInterestRatesNelsonSiegel_PRICEStau As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents FunDesc_sInterestRatesNelsonSiegel_FIT As AddinExpress.MSO.ADXExcelFunctionDescriptor
+    Friend WithEvents PramDesc_sInterestRatesNelsonSiegel_FITInstrumentPrices As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesNelsonSiegel_FITInstrumentCashFlows As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesNelsonSiegel_FITTimeCashFlows As AddinExpress.MSO.ADXExcelParameterDescriptor
+
+    Friend WithEvents FunDesc_sInterestRatesHJM_PriceZeroCouponBond As AddinExpress.MSO.ADXExcelFunctionDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_PriceZeroCouponBondTimeToMaturity As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_PriceZeroCouponBondDriftAndVolatilitiesMatrix As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_PriceZeroCouponBondTenorVector As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_PriceZeroCouponBondCurrentForwardYieldCurve As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_PriceZeroCouponBondTimeInterval As AddinExpress.MSO.ADXExcelParameterDescriptor
+
+    Friend WithEvents FunDesc_sInterestRatesHJM_PRICES As AddinExpress.MSO.ADXExcelFunctionDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_PRICESsInterestRatesHJM_PRICESInstrumentCashFlows As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_PRICESTimeCashFlows As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_PRICESDriftAndVolatilitiesMatrix As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_PRICESTenorVector As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_PRICESCurrentForwardYieldCurve As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_PRICESTimeInterval As AddinExpress.MSO.ADXExcelParameterDescriptor
+
+    Friend WithEvents FunDesc_sInterestRatesHJM_SpotYield As AddinExpress.MSO.ADXExcelFunctionDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_SpotYieldTimeToMaturity As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_SpotYieldDriftAndVolatilitiesMatrix As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_SpotYieldTenorVector As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_SpotYieldCurrentForwardYieldCurve As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_SpotYieldTimeInterval As AddinExpress.MSO.ADXExcelParameterDescriptor
+
+    Friend WithEvents FunDesc_sInterestRatesHJM_RAND As AddinExpress.MSO.ADXExcelFunctionDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_RANDDriftAndVolatilitiesMatrix As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_RANDTenorVector As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_RANDLastForwardYieldCurve As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_RANDTimeInterval As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_RANDUniformRandom1 As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_RANDUniformRandom2 As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_RANDUniformRandom3 As AddinExpress.MSO.ADXExcelParameterDescriptor
+
+    Friend WithEvents FunDesc_sInterestRatesHJM_FIT As AddinExpress.MSO.ADXExcelFunctionDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_FITHistoricalForwardYieldCurves As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_FITTenorVector As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesHJM_FITTimeInterval As AddinExpress.MSO.ADXExcelParameterDescriptor
+
+    Friend WithEvents FunDesc_sInterestRatesCubicSpline_FIT As AddinExpress.MSO.ADXExcelFunctionDescriptor
+    Friend WithEvents PramDesc_sInterestRatesCubicSpline_FITBootstrappedSpotYieldVector As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesCubicSpline_FITTenorVector As AddinExpress.MSO.ADXExcelParameterDescriptor
+
+    Friend WithEvents FunDesc_sInterestRatesCubicSpline_SpotYield As AddinExpress.MSO.ADXExcelFunctionDescriptor
+    Friend WithEvents PramDesc_sInterestRatesCubicSpline_SpotYieldTimeToMaturity As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesCubicSpline_SpotYieldCubicSplineFittedParameters As AddinExpress.MSO.ADXExcelParameterDescriptor
+
+    Friend WithEvents FunDesc_sInterestRatesCubicSpline_PriceZeroCouponBond As AddinExpress.MSO.ADXExcelFunctionDescriptor
+    Friend WithEvents PramDesc_sInterestRatesCubicSpline_PriceZeroCouponBondTimeToMaturity As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesCubicSpline_PriceZeroCouponBondCubicSplineFittedParameters As AddinExpress.MSO.ADXExcelParameterDescriptor
+
+    Friend WithEvents FunDesc_sInterestRatesCubicSpline_PRICES As AddinExpress.MSO.ADXExcelFunctionDescriptor
+    Friend WithEvents PramDesc_sInterestRatesCubicSpline_PRICESInstrumentCashFlows As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesCubicSpline_PRICESTimeCashFlows As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesCubicSpline_PRICESCubicSplineFittedParameters As AddinExpress.MSO.ADXExcelParameterDescriptor
+
+    Friend WithEvents FunDesc_sInterestRatesFlatForward_SpotYield As AddinExpress.MSO.ADXExcelFunctionDescriptor
+    Friend WithEvents PramDesc_sInterestRatesFlatForward_SpotYieldTimeToMaturity As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesFlatForward_SpotYieldBootstrappedForwardYieldVector As AddinExpress.MSO.ADXExcelParameterDescriptor
+    Friend WithEvents PramDesc_sInterestRatesFlatForward_SpotYieldTenorVector As AddinExpress.MSO.ADXExcelParameterDescriptor
+
+End Class
