@@ -1,0 +1,1 @@
+' Stand-in for AddinExpress (placeholder; filled by its issue).

@@ -1,0 +1,1 @@
+' Stand-in for Controls (placeholder; filled by its issue).

@@ -1,0 +1,1 @@
+' Stand-in for Excel (placeholder; filled by its issue).

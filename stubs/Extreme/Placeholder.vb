@@ -1,0 +1,1 @@
+' Stand-in for Extreme (placeholder; filled by its issue).

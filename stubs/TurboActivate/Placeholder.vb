@@ -1,0 +1,1 @@
+' Stand-in for TurboActivate (placeholder; filled by its issue).
