@@ -1,0 +1,1 @@
+' Stand-in for the Extreme numerics library (placeholder).

@@ -1,1 +1,0 @@
-' Stand-in for Extreme (placeholder; filled by its issue).
