@@ -923,13 +923,13 @@ Partial Public Class AddinModule
             ' This releases the COM wrapper each variable holds when the method ends, so the
             ' add-in does not keep those Excel objects referenced. Only the object held last by
             ' each variable is released here.
-            If Not IsNothing(rangeCell) Then Runtime.InteropServices.Marshal.ReleaseComObject(rangeCell)
-            If Not IsNothing(rangeData) Then Runtime.InteropServices.Marshal.ReleaseComObject(rangeData)
+            If Not IsNothing(rangeCell) Then Marshal.ReleaseComObject(rangeCell)
+            If Not IsNothing(rangeData) Then Marshal.ReleaseComObject(rangeData)
 
-            If Not IsNothing(AcumulatedRangeDB) Then Runtime.InteropServices.Marshal.ReleaseComObject(AcumulatedRangeDB)
+            If Not IsNothing(AcumulatedRangeDB) Then Marshal.ReleaseComObject(AcumulatedRangeDB)
 
-            If Not IsNothing(beginCell) Then Runtime.InteropServices.Marshal.ReleaseComObject(beginCell)
-            If Not IsNothing(endingCell) Then Runtime.InteropServices.Marshal.ReleaseComObject(endingCell)
+            If Not IsNothing(beginCell) Then Marshal.ReleaseComObject(beginCell)
+            If Not IsNothing(endingCell) Then Marshal.ReleaseComObject(endingCell)
         End Try
     End Sub
 

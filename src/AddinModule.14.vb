@@ -171,9 +171,9 @@ Partial Public Class AddinModule
             ' Any error ends the command silently, and cells already written stay written.
             Exit Sub
         Finally
-            If Not IsNothing(rSelection) Then Runtime.InteropServices.Marshal.ReleaseComObject(rSelection)
-            If Not IsNothing(rTemp) Then Runtime.InteropServices.Marshal.ReleaseComObject(rTemp)
-            If Not IsNothing(rOutput) Then Runtime.InteropServices.Marshal.ReleaseComObject(rOutput)
+            If Not IsNothing(rSelection) Then Marshal.ReleaseComObject(rSelection)
+            If Not IsNothing(rTemp) Then Marshal.ReleaseComObject(rTemp)
+            If Not IsNothing(rOutput) Then Marshal.ReleaseComObject(rOutput)
         End Try
     End Sub
 

@@ -302,9 +302,9 @@ Partial Public Class AddinModule
         Catch
         Finally
             If Not IsNothing(XlRg) Then _
-                Runtime.InteropServices.Marshal.ReleaseComObject(XlRg)
+                Marshal.ReleaseComObject(XlRg)
             If Not IsNothing(XlRg_tmp) Then _
-                Runtime.InteropServices.Marshal.ReleaseComObject(XlRg_tmp)
+                Marshal.ReleaseComObject(XlRg_tmp)
         End Try
     End Sub
 End Class

@@ -141,10 +141,10 @@ Partial Public Class AddinModule
         Catch ex As Exception
             Return
         Finally
-            If Not IsNothing(range_temp) Then Runtime.InteropServices.Marshal.ReleaseComObject(range_temp)
-            If Not IsNothing(multiplearea) Then Runtime.InteropServices.Marshal.ReleaseComObject(multiplearea)
-            If Not IsNothing(xrange) Then Runtime.InteropServices.Marshal.ReleaseComObject(xrange)
-            If Not IsNothing(fx) Then Runtime.InteropServices.Marshal.ReleaseComObject(fx)
+            If Not IsNothing(range_temp) Then Marshal.ReleaseComObject(range_temp)
+            If Not IsNothing(multiplearea) Then Marshal.ReleaseComObject(multiplearea)
+            If Not IsNothing(xrange) Then Marshal.ReleaseComObject(xrange)
+            If Not IsNothing(fx) Then Marshal.ReleaseComObject(fx)
         End Try
 
     End Sub
@@ -380,9 +380,9 @@ Partial Public Class AddinModule
             ' in the sheet.
             If Not IsNothing(xcellrange) Then xcellrange.Formula = formula_address_temp
             If n >= 3 Then ycellrange.Formula = formula_address
-            If Not IsNothing(fx) Then Runtime.InteropServices.Marshal.ReleaseComObject(fx)
-            If Not IsNothing(xcellrange) Then Runtime.InteropServices.Marshal.ReleaseComObject(xcellrange)
-            If Not IsNothing(ycellrange) Then Runtime.InteropServices.Marshal.ReleaseComObject(ycellrange)
+            If Not IsNothing(fx) Then Marshal.ReleaseComObject(fx)
+            If Not IsNothing(xcellrange) Then Marshal.ReleaseComObject(xcellrange)
+            If Not IsNothing(ycellrange) Then Marshal.ReleaseComObject(ycellrange)
         End Try
     End Sub
 
@@ -524,9 +524,9 @@ Partial Public Class AddinModule
         Finally
             If Not IsNothing(xcellrange) Then xcellrange.Formula = formula_address_temp
             If n >= 3 Then ycellrange.Formula = formula_address
-            If Not IsNothing(fx) Then Runtime.InteropServices.Marshal.ReleaseComObject(fx)
-            If Not IsNothing(xcellrange) Then Runtime.InteropServices.Marshal.ReleaseComObject(xcellrange)
-            If Not IsNothing(ycellrange) Then Runtime.InteropServices.Marshal.ReleaseComObject(ycellrange)
+            If Not IsNothing(fx) Then Marshal.ReleaseComObject(fx)
+            If Not IsNothing(xcellrange) Then Marshal.ReleaseComObject(xcellrange)
+            If Not IsNothing(ycellrange) Then Marshal.ReleaseComObject(ycellrange)
         End Try
     End Sub
 

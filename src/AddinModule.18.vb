@@ -54,7 +54,7 @@ Partial Public Class AddinModule
             charseriescollection.NewSeries()
 
         Finally
-            If Not IsNothing(chart) Then Runtime.InteropServices.Marshal.ReleaseComObject(chart)
+            If Not IsNothing(chart) Then Marshal.ReleaseComObject(chart)
         End Try
 
     End Sub
@@ -248,10 +248,10 @@ Partial Public Class AddinModule
 
         Catch
         Finally
-            If Not IsNothing(cSingleCellRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(cSingleCellRange)
-            If Not IsNothing(cSelectionFirstColumnRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(cSelectionFirstColumnRange)
-            If Not IsNothing(cSeriesFirstDateRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(cSeriesFirstDateRange)
-            If Not IsNothing(cEndRange) Then Runtime.InteropServices.Marshal.ReleaseComObject(cEndRange)
+            If Not IsNothing(cSingleCellRange) Then Marshal.ReleaseComObject(cSingleCellRange)
+            If Not IsNothing(cSelectionFirstColumnRange) Then Marshal.ReleaseComObject(cSelectionFirstColumnRange)
+            If Not IsNothing(cSeriesFirstDateRange) Then Marshal.ReleaseComObject(cSeriesFirstDateRange)
+            If Not IsNothing(cEndRange) Then Marshal.ReleaseComObject(cEndRange)
         End Try
 
     End Sub

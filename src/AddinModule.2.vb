@@ -272,7 +272,7 @@ Partial Public Class AddinModule
         Catch ex As Exception
         Finally
             If Not IsNothing(WorkingSheet1) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingSheet1)
+                Marshal.ReleaseComObject(WorkingSheet1)
             End If
         End Try
 
@@ -295,7 +295,7 @@ Partial Public Class AddinModule
             End Try
         Finally
             If Not IsNothing(WorkingSheet2) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingSheet2)
+                Marshal.ReleaseComObject(WorkingSheet2)
             End If
         End Try
 
@@ -343,11 +343,11 @@ Partial Public Class AddinModule
         Catch
         Finally
             If Not IsNothing(WorkingRange) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingRange)
+                Marshal.ReleaseComObject(WorkingRange)
             End If
 
             If Not IsNothing(WorkingRangeTopLeft) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingRangeTopLeft)
+                Marshal.ReleaseComObject(WorkingRangeTopLeft)
             End If
 
         End Try
@@ -363,7 +363,7 @@ Partial Public Class AddinModule
         Catch
         Finally
             If Not IsNothing(WorkingRange) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingRange)
+                Marshal.ReleaseComObject(WorkingRange)
             End If
         End Try
         Return ReturnString
@@ -381,7 +381,7 @@ Partial Public Class AddinModule
         Catch
         Finally
             If Not IsNothing(WorkingRange) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingRange)
+                Marshal.ReleaseComObject(WorkingRange)
             End If
         End Try
         Return ReturnString
@@ -397,7 +397,7 @@ Partial Public Class AddinModule
         Catch
         Finally
             If Not IsNothing(WorkingWorkbook) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingWorkbook)
+                Marshal.ReleaseComObject(WorkingWorkbook)
             End If
         End Try
         Return ReturnString
@@ -413,7 +413,7 @@ Partial Public Class AddinModule
         Catch
         Finally
             If Not IsNothing(WorkingWorksheet) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingWorksheet)
+                Marshal.ReleaseComObject(WorkingWorksheet)
             End If
         End Try
         Return ReturnString
@@ -467,8 +467,8 @@ Partial Public Class AddinModule
         Finally
             ' Only the workbook and sheet are released. The returned range belongs to the caller,
             ' and it is Nothing when any part of the address fails to resolve.
-            If Not IsNothing(WorkingWorkbook) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingWorkbook)
-            If Not IsNothing(WorkingWorksheet) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingWorksheet)
+            If Not IsNothing(WorkingWorkbook) Then Marshal.ReleaseComObject(WorkingWorkbook)
+            If Not IsNothing(WorkingWorksheet) Then Marshal.ReleaseComObject(WorkingWorksheet)
         End Try
 
         Return WorkingRangeFullAddress
@@ -485,7 +485,7 @@ Partial Public Class AddinModule
             ReturnObject = WorkingRangeFullAddress.Value
         Catch
         Finally
-            If Not IsNothing(WorkingRangeFullAddress) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingRangeFullAddress)
+            If Not IsNothing(WorkingRangeFullAddress) Then Marshal.ReleaseComObject(WorkingRangeFullAddress)
         End Try
         Return ReturnObject
     End Function
@@ -499,7 +499,7 @@ Partial Public Class AddinModule
         Catch
         Finally
             If Not IsNothing(WorkingWorkbook) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingWorkbook)
+                Marshal.ReleaseComObject(WorkingWorkbook)
             End If
         End Try
     End Sub
@@ -516,7 +516,7 @@ Partial Public Class AddinModule
         Catch
         Finally
             If Not IsNothing(WorkingWorksheet) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingWorksheet)
+                Marshal.ReleaseComObject(WorkingWorksheet)
             End If
         End Try
     End Sub
@@ -548,24 +548,24 @@ Partial Public Class AddinModule
         Catch
         Finally
             If Not IsNothing(WorkingRange) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingRange)
+                Marshal.ReleaseComObject(WorkingRange)
             End If
 
             If Not IsNothing(WorkingRangeToFormat) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingRangeToFormat)
+                Marshal.ReleaseComObject(WorkingRangeToFormat)
             End If
 
             If Not IsNothing(WorkingRangeInterior) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingRangeInterior)
+                Marshal.ReleaseComObject(WorkingRangeInterior)
                 If Not IsNothing(WorkingRangeBorders) Then
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingRangeBorders)
+                    Marshal.ReleaseComObject(WorkingRangeBorders)
                 End If
             End If
 
             If Not IsNothing(WorkingBorder) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingBorder)
+                Marshal.ReleaseComObject(WorkingBorder)
                 If Not IsNothing(WorkingRangeFont) Then
-                    System.Runtime.InteropServices.Marshal.ReleaseComObject(WorkingRangeFont)
+                    Marshal.ReleaseComObject(WorkingRangeFont)
                 End If
             End If
         End Try

@@ -362,12 +362,12 @@ Partial Public Class AddinModule
             ' An unexpected error occurred.
         Finally
             'Release the COM references created and acquired by the code.
-            If (Not IsNothing(LocalRange)) Then Runtime.InteropServices.Marshal.ReleaseComObject(LocalRange)
-            If (Not IsNothing(LocalFullAddressRange)) Then Runtime.InteropServices.Marshal.ReleaseComObject(LocalFullAddressRange)
-            If (Not IsNothing(FromCellRange)) Then Runtime.InteropServices.Marshal.ReleaseComObject(FromCellRange)
-            If (Not IsNothing(ToCellRange)) Then Runtime.InteropServices.Marshal.ReleaseComObject(ToCellRange)
-            If (Not IsNothing(ActiveWs)) Then Runtime.InteropServices.Marshal.ReleaseComObject(ActiveWs)
-            If (Not IsNothing(ReportWindow)) Then Runtime.InteropServices.Marshal.ReleaseComObject(ReportWindow)
+            If (Not IsNothing(LocalRange)) Then Marshal.ReleaseComObject(LocalRange)
+            If (Not IsNothing(LocalFullAddressRange)) Then Marshal.ReleaseComObject(LocalFullAddressRange)
+            If (Not IsNothing(FromCellRange)) Then Marshal.ReleaseComObject(FromCellRange)
+            If (Not IsNothing(ToCellRange)) Then Marshal.ReleaseComObject(ToCellRange)
+            If (Not IsNothing(ActiveWs)) Then Marshal.ReleaseComObject(ActiveWs)
+            If (Not IsNothing(ReportWindow)) Then Marshal.ReleaseComObject(ReportWindow)
         End Try
     End Sub
     Public Sub cReportCAPM(ByVal AssetNamesAddress As String, ByVal AssetReturnsAddress As String, ByVal MarketReturnsAddress As String, ByVal RiskFreeRate As Double)
@@ -644,12 +644,12 @@ Partial Public Class AddinModule
             ' An unexpected error occurred.
         Finally
             'Release the COM references created and acquired by the code.
-            If (Not IsNothing(LocalRange)) Then Runtime.InteropServices.Marshal.ReleaseComObject(LocalRange)
-            If (Not IsNothing(LocalFullAddressRange)) Then Runtime.InteropServices.Marshal.ReleaseComObject(LocalFullAddressRange)
-            If (Not IsNothing(FromCellRange)) Then Runtime.InteropServices.Marshal.ReleaseComObject(FromCellRange)
-            If (Not IsNothing(ToCellRange)) Then Runtime.InteropServices.Marshal.ReleaseComObject(ToCellRange)
-            If (Not IsNothing(ActiveWs)) Then Runtime.InteropServices.Marshal.ReleaseComObject(ActiveWs)
-            If (Not IsNothing(ReportWindow)) Then Runtime.InteropServices.Marshal.ReleaseComObject(ReportWindow)
+            If (Not IsNothing(LocalRange)) Then Marshal.ReleaseComObject(LocalRange)
+            If (Not IsNothing(LocalFullAddressRange)) Then Marshal.ReleaseComObject(LocalFullAddressRange)
+            If (Not IsNothing(FromCellRange)) Then Marshal.ReleaseComObject(FromCellRange)
+            If (Not IsNothing(ToCellRange)) Then Marshal.ReleaseComObject(ToCellRange)
+            If (Not IsNothing(ActiveWs)) Then Marshal.ReleaseComObject(ActiveWs)
+            If (Not IsNothing(ReportWindow)) Then Marshal.ReleaseComObject(ReportWindow)
         End Try
 
     End Sub

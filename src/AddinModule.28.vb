@@ -16,8 +16,8 @@ Partial Public Class AddinModule
     ''' where n is the number of asset names.
     ''' </summary>
     Public Sub cPortfolio_MeanVarianceFullReport(ByVal AssetNames() As String _
-                                           , ByVal MeanMatrix(,) _
-                                           , ByVal VarianceMatrix(,) _
+                                           , ByVal MeanMatrix(,) As Object _
+                                           , ByVal VarianceMatrix(,) As Object _
                                            , ByVal RiskFree As Double _
                                            , ByVal LongOnly As Boolean)
 
@@ -504,19 +504,19 @@ Partial Public Class AddinModule
             ' Releases the COM references so they do not keep Excel alive. Each variable releases
             ' only the object it holds at this point.
             If Not IsNothing(mySelection) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(mySelection)
+                Marshal.ReleaseComObject(mySelection)
             End If
             If Not IsNothing(myStartCell) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(myStartCell)
+                Marshal.ReleaseComObject(myStartCell)
             End If
             If Not IsNothing(myEndCell) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(myEndCell)
+                Marshal.ReleaseComObject(myEndCell)
             End If
             If Not IsNothing(myWS) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(myWS)
+                Marshal.ReleaseComObject(myWS)
             End If
             If Not IsNothing(myWin) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(myWin)
+                Marshal.ReleaseComObject(myWin)
             End If
         End Try
     End Sub

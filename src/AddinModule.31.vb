@@ -1833,12 +1833,12 @@ Partial Public Class AddinModule
 
             ' Releases only the COM objects these variables still hold at the end. The Finally
             ' runs on both normal completion and on the swallowed error path.
-            If Not IsNothing(OffsetCell) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(OffsetCell)
+            If Not IsNothing(OffsetCell) Then Marshal.ReleaseComObject(OffsetCell)
 
-            If Not IsNothing(rng) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(rng)
-            If Not IsNothing(rng2) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(rng2)
-            If Not IsNothing(wks) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(wks)
-            If Not IsNothing(wnd) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(wnd)
+            If Not IsNothing(rng) Then Marshal.ReleaseComObject(rng)
+            If Not IsNothing(rng2) Then Marshal.ReleaseComObject(rng2)
+            If Not IsNothing(wks) Then Marshal.ReleaseComObject(wks)
+            If Not IsNothing(wnd) Then Marshal.ReleaseComObject(wnd)
 
         End Try
 

@@ -241,57 +241,57 @@ Partial Public Class AddinModule
 
     End Sub
 
-    Private Sub cbtnMultipleValuesFormula(sender As System.Object)
+    Private Sub cbtnMultipleValuesFormula(sender As System.Object) Handles AdxCommandBarButton4.Click
         cMultipleValuesFormula()
     End Sub
 
-    Private Sub cbtnCommentsShowFormula(sender As System.Object)
+    Private Sub cbtnCommentsShowFormula(sender As System.Object) Handles AdxCommandBarButton1.Click
         cCommentsShowFormula()
     End Sub
 
-    Private Sub btnCommentsDelete(sender As System.Object)
+    Private Sub btnCommentsDelete(sender As System.Object) Handles AdxCommandBarButton5.Click
         cCommentsDelete()
     End Sub
 
-    Private Sub btnCommentsShowFormulaPasteValues(sender As System.Object)
+    Private Sub btnCommentsShowFormulaPasteValues(sender As System.Object) Handles AdxCommandBarButton2.Click
         cCommentsShowFormulaPasteValues()
     End Sub
 
-    Private Sub bntCommentsPasteFormula(sender As System.Object)
+    Private Sub bntCommentsPasteFormula(sender As System.Object) Handles AdxCommandBarButton3.Click
         cCommentsPasteFormula()
     End Sub
 
-    Private Sub AdxRibbonButtonQuickIntro_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean)
+    Private Sub AdxRibbonButtonQuickIntro_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean) Handles AdxRibbonButtonQuickIntro.OnClick
         Process.Start("http://learning.example/slearncenter.html")
     End Sub
 
-    Private Sub AdxRibbonButtonAbout_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean)
+    Private Sub AdxRibbonButtonAbout_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean) Handles AdxRibbonButtonAbout.OnClick
 
         Dim frm As New FormAbout
         frm.Show()
     End Sub
 
-    Private Sub AdxRibbonButtonMultipleValuesFormula_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean)
+    Private Sub AdxRibbonButtonMultipleValuesFormula_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean) Handles AdxRibbonButtonMultipleValuesFormula.OnClick
         cMultipleValuesFormula()
     End Sub
 
-    Private Sub AdxRibbonButton1_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean)
+    Private Sub AdxRibbonButton1_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean) Handles AdxRibbonButton1.OnClick
         cCommentsShowFormula()
     End Sub
 
-    Private Sub AdxRibbonButton2_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean)
+    Private Sub AdxRibbonButton2_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean) Handles AdxRibbonButton2.OnClick
         cCommentsShowFormulaPasteValues()
     End Sub
 
-    Private Sub AdxRibbonButton3_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean)
+    Private Sub AdxRibbonButton3_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean) Handles AdxRibbonButton3.OnClick
         cCommentsDelete()
     End Sub
 
-    Private Sub AdxRibbonButton4_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean)
+    Private Sub AdxRibbonButton4_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean) Handles AdxRibbonButton4.OnClick
         cCommentsPasteFormula()
     End Sub
 
-    Private Sub AdxRibbonButton5_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean)
+    Private Sub AdxRibbonButton5_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean) Handles AdxRibbonButton5.OnClick
         SAFETaskPane.TaskPaneInstance.Visible = True
 
         Dim BtnStartSimulation As System.Windows.Forms.Button = Nothing, TabControl1 As TabControl = Nothing
@@ -320,7 +320,7 @@ Partial Public Class AddinModule
 
     End Sub
 
-    Private Sub AdxRibbonButton6_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean)
+    Private Sub AdxRibbonButton6_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean) Handles AdxRibbonButton6.OnClick
         SAFETaskPane.TaskPaneInstance.Visible = True
 
         Dim BtnInsertSimulation As System.Windows.Forms.Button = Nothing, TabControl1 As TabControl = Nothing
@@ -339,7 +339,7 @@ Partial Public Class AddinModule
         End With
     End Sub
 
-    Private Sub AdxRibbonButton10_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean)
+    Private Sub AdxRibbonButton10_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean) Handles AdxRibbonButton10.OnClick
         SAFETaskPane.TaskPaneInstance.Visible = True
 
         Dim BtnFitDistribution As System.Windows.Forms.Button = Nothing, TabControl1 As TabControl = Nothing
@@ -417,7 +417,7 @@ Partial Public Class AddinModule
         End With
     End Sub
 
-    Private Sub AdxRibbonButton7_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean)
+    Private Sub AdxRibbonButton7_OnClick(sender As Object, control As AddinExpress.MSO.IRibbonControl, pressed As Boolean) Handles AdxRibbonButton7.OnClick
         SAFETaskPane.TaskPaneInstance.Visible = True
 
         Dim btnEconometricRunQuick As System.Windows.Forms.Button = Nothing, TabControl1 As TabControl = Nothing

@@ -18,7 +18,7 @@ Partial Public Class AddinModule
     ''' user had done it. Any exception, including one from a control that is not found, ends the
     ''' handler without a message.
     ''' </summary>
-    Private Sub AdxRibbonButton8_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub AdxRibbonButton8_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles AdxRibbonButton8.OnClick
         SafeTaskPane.TaskPaneInstance.Visible = True
         Dim myButton As Button = Nothing
         Dim myTabControl As TabControl = Nothing
@@ -56,7 +56,7 @@ Partial Public Class AddinModule
     ''' Same sequence as the sensitivity handler, on tab page 4, ending with a click on the Jacobian
     ''' button.
     ''' </summary>
-    Private Sub AdxRibbonButton9_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean)
+    Private Sub AdxRibbonButton9_OnClick(ByVal sender As Object, ByVal control As AddinExpress.MSO.IRibbonControl, ByVal pressed As Boolean) Handles AdxRibbonButton9.OnClick
         SafeTaskPane.TaskPaneInstance.Visible = True
         Dim myButton As Button = Nothing
         Dim myTabControl As TabControl = Nothing

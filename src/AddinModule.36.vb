@@ -7,11 +7,6 @@ Inherits ADXXLLModule
 
 Partial Friend Class XLLContainer
 
-    ''' <summary>
-    ''' This is the default for the optional arguments and is passed to the sMx helpers for
-    ''' arguments left unused.
-    ''' </summary>
-    Public Const sMissing As Long = 8348712389471288784L
 
 ''''  Macro functions
 

@@ -43,12 +43,12 @@ Partial Public Class AddinModule
         Catch ex As Exception
         Finally
             ' Releases the COM references still held at exit.
-            If Not IsNothing(c) Then Runtime.InteropServices.Marshal.ReleaseComObject(c)
-            If Not IsNothing(sc) Then Runtime.InteropServices.Marshal.ReleaseComObject(sc)
-            If Not IsNothing(series) Then Runtime.InteropServices.Marshal.ReleaseComObject(series)
-            If Not IsNothing(serieFormat) Then Runtime.InteropServices.Marshal.ReleaseComObject(serieFormat)
-            If Not IsNothing(seriesfill) Then Runtime.InteropServices.Marshal.ReleaseComObject(seriesfill)
-            If Not IsNothing(serieforecolor) Then Runtime.InteropServices.Marshal.ReleaseComObject(serieforecolor)
+            If Not IsNothing(c) Then Marshal.ReleaseComObject(c)
+            If Not IsNothing(sc) Then Marshal.ReleaseComObject(sc)
+            If Not IsNothing(series) Then Marshal.ReleaseComObject(series)
+            If Not IsNothing(serieFormat) Then Marshal.ReleaseComObject(serieFormat)
+            If Not IsNothing(seriesfill) Then Marshal.ReleaseComObject(seriesfill)
+            If Not IsNothing(serieforecolor) Then Marshal.ReleaseComObject(serieforecolor)
         End Try
     End Sub
     ''' <summary>
@@ -174,12 +174,12 @@ Partial Public Class AddinModule
             Next
         Catch ex As Exception
         Finally
-            If Not IsNothing(c) Then Runtime.InteropServices.Marshal.ReleaseComObject(c)
-            If Not IsNothing(sc) Then Runtime.InteropServices.Marshal.ReleaseComObject(sc)
-            If Not IsNothing(series) Then Runtime.InteropServices.Marshal.ReleaseComObject(series)
-            If Not IsNothing(serieFormat) Then Runtime.InteropServices.Marshal.ReleaseComObject(serieFormat)
-            If Not IsNothing(seriesfill) Then Runtime.InteropServices.Marshal.ReleaseComObject(seriesfill)
-            If Not IsNothing(serieforecolor) Then Runtime.InteropServices.Marshal.ReleaseComObject(serieforecolor)
+            If Not IsNothing(c) Then Marshal.ReleaseComObject(c)
+            If Not IsNothing(sc) Then Marshal.ReleaseComObject(sc)
+            If Not IsNothing(series) Then Marshal.ReleaseComObject(series)
+            If Not IsNothing(serieFormat) Then Marshal.ReleaseComObject(serieFormat)
+            If Not IsNothing(seriesfill) Then Marshal.ReleaseComObject(seriesfill)
+            If Not IsNothing(serieforecolor) Then Marshal.ReleaseComObject(serieforecolor)
         End Try
     End Sub
     Public Sub cExcelappCalculate()

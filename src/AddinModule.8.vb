@@ -35,7 +35,7 @@ Partial Public Class AddinModule
 
         Finally
 
-            If Not IsNothing(ArrayRange) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ArrayRange)
+            If Not IsNothing(ArrayRange) Then Marshal.ReleaseComObject(ArrayRange)
 
         End Try
 
@@ -60,8 +60,8 @@ Partial Public Class AddinModule
 
         Finally
 
-            If Not IsNothing(ArrayRange) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ArrayRange)
-            If Not IsNothing(ArrayRangeOffset) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ArrayRangeOffset)
+            If Not IsNothing(ArrayRange) Then Marshal.ReleaseComObject(ArrayRange)
+            If Not IsNothing(ArrayRangeOffset) Then Marshal.ReleaseComObject(ArrayRangeOffset)
 
         End Try
 
@@ -168,12 +168,12 @@ Partial Public Class AddinModule
 
         Finally
 
-            If Not IsNothing(ArrayRange) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ArrayRange)
-            If Not IsNothing(ArrayRangeOffset) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ArrayRangeOffset)
-            If Not IsNothing(ArrayRange1) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ArrayRange1)
-            If Not IsNothing(ArrayRange2) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ArrayRange2)
-            If Not IsNothing(ArrayCell1) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ArrayCell1)
-            If Not IsNothing(ArrayCell2) Then System.Runtime.InteropServices.Marshal.ReleaseComObject(ArrayCell2)
+            If Not IsNothing(ArrayRange) Then Marshal.ReleaseComObject(ArrayRange)
+            If Not IsNothing(ArrayRangeOffset) Then Marshal.ReleaseComObject(ArrayRangeOffset)
+            If Not IsNothing(ArrayRange1) Then Marshal.ReleaseComObject(ArrayRange1)
+            If Not IsNothing(ArrayRange2) Then Marshal.ReleaseComObject(ArrayRange2)
+            If Not IsNothing(ArrayCell1) Then Marshal.ReleaseComObject(ArrayCell1)
+            If Not IsNothing(ArrayCell2) Then Marshal.ReleaseComObject(ArrayCell2)
 
         End Try
 
@@ -451,7 +451,7 @@ Partial Public Class AddinModule
         End If
         For i = 0 To 99
             If Not IsNothing(ArrayRange(i)) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(ArrayRange(i))
+                Marshal.ReleaseComObject(ArrayRange(i))
             End If
         Next
         Exit Sub
@@ -466,7 +466,7 @@ ErrHandler:
         LabelSimulationsTimer.Hide()
         For i = 0 To 99
             If Not IsNothing(ArrayRange(i)) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(ArrayRange(i))
+                Marshal.ReleaseComObject(ArrayRange(i))
             End If
         Next
         Exit Sub

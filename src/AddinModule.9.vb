@@ -401,7 +401,7 @@ Partial Public Class AddinModule
             ' Release happens in Finally so the COM reference to Excel is dropped even when the
             ' lookup throws.
             If IsNothing(RangeToUse) = False Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(RangeToUse)
+                Marshal.ReleaseComObject(RangeToUse)
             End If
         End Try
 

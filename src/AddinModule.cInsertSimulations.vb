@@ -998,16 +998,16 @@ Partial Public Class AddinModule
             ' Releases the COM wrappers still held in these variables, so Excel objects are not
             ' kept alive until garbage collection.
             If Not IsNothing(xOffset) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xOffset)
+                Marshal.ReleaseComObject(xOffset)
             End If
             If Not IsNothing(xRng) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(xRng)
+                Marshal.ReleaseComObject(xRng)
             End If
             If Not IsNothing(StartRng) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(StartRng)
+                Marshal.ReleaseComObject(StartRng)
             End If
             If Not IsNothing(RangeStart) Then
-                System.Runtime.InteropServices.Marshal.ReleaseComObject(RangeStart)
+                Marshal.ReleaseComObject(RangeStart)
             End If
         End Try
     End Sub

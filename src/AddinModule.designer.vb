@@ -28,4 +28,13 @@ Partial Public Class AddinModule
     Friend WithEvents AdxRibbonGroup1 As AddinExpress.MSO.ADXRibbonGroup
     Friend WithEvents AdxRibbonButtonSafeFunctions As AddinExpress.MSO.ADXRibbonButton
     Friend WithEvents ImageList3 As System.Windows.Forms.ImageList
+    Friend WithEvents AdxRibbonButtonMultipleValuesFormula, AdxRibbonButton1, AdxRibbonButton2, AdxRibbonButton4, AdxRibbonButton3, AdxRibbonButton5, AdxRibbonButton6, AdxRibbonButton10, AdxRibbonButton7, AdxRibbonButton8, AdxRibbonButton9, AdxRibbonButtonQuickIntro, AdxRibbonButtonAbout As AddinExpress.MSO.ADXRibbonButton
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents AdxRibbonGroup3, AdxRibbonGroupLearningCenter, AdxRibbonGroupAbout As AddinExpress.MSO.ADXRibbonGroup
+    Friend WithEvents AdxRibbonSeparator2 As AddinExpress.MSO.ADXRibbonSeparator
+    Friend WithEvents TaskPanesManager As AddinExpress.XL.ADXExcelTaskPanesManager
+    Friend WithEvents AdxTaskPane1 As AddinExpress.MSO.ADXTaskPane
+    Friend WithEvents ExcelCommandBarContextMenu As AddinExpress.MSO.ADXContextMenu
+    Friend WithEvents AdxCommandBarPopup1 As AddinExpress.MSO.ADXCommandBarPopup
+    Friend WithEvents AdxCommandBarButton1, AdxCommandBarButton2, AdxCommandBarButton3, AdxCommandBarButton5, AdxCommandBarButton4 As AddinExpress.MSO.ADXCommandBarButton
 End Class

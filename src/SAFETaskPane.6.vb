@@ -59,7 +59,7 @@ Partial Public Class SAFETaskPane
 
         Catch ex As Exception
         Finally
-            If Not IsNothing(range) Then Runtime.InteropServices.Marshal.ReleaseComObject(range)
+            If Not IsNothing(range) Then Marshal.ReleaseComObject(range)
         End Try
     End Sub
 

@@ -3,12 +3,6 @@ Partial Public Class XLLModule1
 
     Partial Friend Class XLLContainer
 
-        ''' <summary>
-        ''' Default for every Optional parameter below and the argument passed to
-        ''' sRAND_StandardNormal. The liability functions hand it on unchanged to the cash-flow
-        ''' functions.
-        ''' </summary>
-        Public Const sMissing As Long = 8348712389471288784L
 
         '=================================================================================
         'Actuarial Accounting Methods

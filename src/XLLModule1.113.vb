@@ -14,11 +14,6 @@ Imports System.Windows.Forms.DataVisualization
 Partial Public Class XLLModule1
     Inherits AddinExpress.MSO.ADXXLLModule
     Partial Friend Class XLLContainer
-        ''' <summary>
-        ''' Sentinel value used as the default for optional arguments and as the fill value when
-        ''' matrices of different widths are bound together. sIsMissing tests arguments against it.
-        ''' </summary>
-        Public Const sMissing As Long = 8348712389471288784L
 #Region "Stepwise Regression"
 
         Public Shared Function sForwardStepwiseRegression_Model(ByVal TimeSeries As Object(,), ByVal VariablesNames As Object(), ByVal PValueEntry As Double, ByVal PValueLeave As Double)

@@ -5,11 +5,6 @@ Partial Public Class XLLModule1
     
     Partial Friend Class XLLContainer
         
-        ''' <summary>
-        ''' Sentinel default for the optional out-of-sample argument; sIsMissing tests for it, and
-        ''' it is also passed as the missing marker to sMxBindRows and sMxStandardDeviation.
-        ''' </summary>
-        Public Const sMissing As Long = 8348712389471288784L
         
         Public Shared Function sLogisticRegression_Model(ByVal TimeSeries As Object(,), ByVal VariablesNames As Object()) As Object
             Dim LogisticRegressionModelSummaryMatrix As Object(,)

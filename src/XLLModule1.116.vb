@@ -6,11 +6,6 @@ Partial Public Class XLLModule1
 
   Partial Friend Class XLLContainer
 
-    ''' <summary>
-    ''' Marker for an omitted argument. It is the default of RegressorsOutOfSample and is also
-    ''' passed to sMxStandardDeviation and sMxBindRows as their missing marker.
-    ''' </summary>
-    Public Const sMissing As Long = 8348712389471288784L
 
     ''' <summary>
     ''' Fits a Poisson regression with a log link. Column 0 of TimeSeries is the dependent variable

@@ -5,7 +5,6 @@ Partial Public Class XLLModule1
 
     Partial Friend Class XLLContainer
 
-        Public Const sMissing As Long = 8348712389471288784L
 
 #Region "Econometrics"
 

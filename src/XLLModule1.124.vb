@@ -585,8 +585,8 @@ Partial Public Class XLLModule1
         End Function
 
         Public Shared Function sInterestRatesConvert_ForwardToSpot(ByVal ForwardYieldVector() As Double, _
-                                                                   Optional ByVal TenorVector = sMissing, _
-                                                                   Optional ByVal ContinuousCompoundedReturns = sMissing) As Object
+                                                                   Optional ByVal TenorVector As Object = sMissing, _
+                                                                   Optional ByVal ContinuousCompoundedReturns As Object = sMissing) As Object
 
             '***************************************************************************************************************************
             If sIsMissing(ContinuousCompoundedReturns) Then ContinuousCompoundedReturns = True
@@ -678,8 +678,8 @@ Partial Public Class XLLModule1
         End Function
 
         Public Shared Function sInterestRatesConvert_SpotToForward(ByVal SpotYieldVector() As Double, _
-                                                                 Optional ByVal TenorVector = sMissing, _
-                                                                 Optional ByVal ContinuousCompoundedReturns = sMissing) As Object
+                                                                 Optional ByVal TenorVector As Object = sMissing, _
+                                                                 Optional ByVal ContinuousCompoundedReturns As Object = sMissing) As Object
 
             '***************************************************************************************************************************
             If sIsMissing(ContinuousCompoundedReturns) Then ContinuousCompoundedReturns = True

@@ -11,7 +11,6 @@ Partial Public Class XLLModule1
 
     Partial Friend Class XLLContainer
 
-        Public Const sMissing As Long = 8348712389471288784L
 
 #Region "Portfolio Optimization"
 

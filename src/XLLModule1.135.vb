@@ -59,7 +59,6 @@ Partial Public Class XLLModule1
 
         End Function
 
-        Public Const sMissing As Long = 8348712389471288784L
 
         ''' <summary>
         ''' Fits A and B of P(+1 | score) = 1/(1+exp(A*score+B)) by minimizing cross-entropy, using

@@ -13,29 +13,29 @@ Partial Public Class XLLModule1
         ''' 8348712389471288784L, which sIsMissing is given to test.
         ''' </summary>
         Public Shared Function sOptimizationUnivariate_Brent(fxname As String, _
-                                                               Optional Minimum = 8348712389471288784L, _
-                                                               Optional lowerBound = 8348712389471288784L, _
-                                                               Optional upperBound = 8348712389471288784L, _
-                                                               Optional arg1 = 8348712389471288784L, _
-                                                               Optional arg2 = 8348712389471288784L, _
-                                                               Optional arg3 = 8348712389471288784L, _
-                                                               Optional arg4 = 8348712389471288784L, _
-                                                               Optional arg5 = 8348712389471288784L, _
-                                                               Optional arg6 = 8348712389471288784L, _
-                                                               Optional arg7 = 8348712389471288784L, _
-                                                               Optional arg8 = 8348712389471288784L, _
-                                                               Optional arg9 = 8348712389471288784L, _
-                                                               Optional arg10 = 8348712389471288784L, _
-                                                               Optional arg11 = 8348712389471288784L, _
-                                                               Optional arg12 = 8348712389471288784L, _
-                                                               Optional arg13 = 8348712389471288784L, _
-                                                               Optional arg14 = 8348712389471288784L, _
-                                                               Optional arg15 = 8348712389471288784L, _
-                                                               Optional arg16 = 8348712389471288784L, _
-                                                               Optional arg17 = 8348712389471288784L, _
-                                                               Optional arg18 = 8348712389471288784L, _
-                                                               Optional arg19 = 8348712389471288784L, _
-                                                               Optional arg20 = 8348712389471288784L)
+                                                               Optional Minimum As Object = 8348712389471288784L, _
+                                                               Optional lowerBound As Object = 8348712389471288784L, _
+                                                               Optional upperBound As Object = 8348712389471288784L, _
+                                                               Optional arg1 As Object = 8348712389471288784L, _
+                                                               Optional arg2 As Object = 8348712389471288784L, _
+                                                               Optional arg3 As Object = 8348712389471288784L, _
+                                                               Optional arg4 As Object = 8348712389471288784L, _
+                                                               Optional arg5 As Object = 8348712389471288784L, _
+                                                               Optional arg6 As Object = 8348712389471288784L, _
+                                                               Optional arg7 As Object = 8348712389471288784L, _
+                                                               Optional arg8 As Object = 8348712389471288784L, _
+                                                               Optional arg9 As Object = 8348712389471288784L, _
+                                                               Optional arg10 As Object = 8348712389471288784L, _
+                                                               Optional arg11 As Object = 8348712389471288784L, _
+                                                               Optional arg12 As Object = 8348712389471288784L, _
+                                                               Optional arg13 As Object = 8348712389471288784L, _
+                                                               Optional arg14 As Object = 8348712389471288784L, _
+                                                               Optional arg15 As Object = 8348712389471288784L, _
+                                                               Optional arg16 As Object = 8348712389471288784L, _
+                                                               Optional arg17 As Object = 8348712389471288784L, _
+                                                               Optional arg18 As Object = 8348712389471288784L, _
+                                                               Optional arg19 As Object = 8348712389471288784L, _
+                                                               Optional arg20 As Object = 8348712389471288784L)
 
             Dim oResult As Double
             Dim oStatus As Object
@@ -113,27 +113,27 @@ Partial Public Class XLLModule1
         ''' extremum, not the function value.
         ''' </summary>
         Public Shared Function sOptimizationMultivariate_NelderMead(fxname As String, InitialGuess As Object, _
-                                                                     Optional Minimum = 8348712389471288784L, _
-                                                                     Optional arg1 = 8348712389471288784L, _
-                                                                     Optional arg2 = 8348712389471288784L, _
-                                                                     Optional arg3 = 8348712389471288784L, _
-                                                                     Optional arg4 = 8348712389471288784L, _
-                                                                     Optional arg5 = 8348712389471288784L, _
-                                                                     Optional arg6 = 8348712389471288784L, _
-                                                                     Optional arg7 = 8348712389471288784L, _
-                                                                     Optional arg8 = 8348712389471288784L, _
-                                                                     Optional arg9 = 8348712389471288784L, _
-                                                                     Optional arg10 = 8348712389471288784L, _
-                                                                     Optional arg11 = 8348712389471288784L, _
-                                                                     Optional arg12 = 8348712389471288784L, _
-                                                                     Optional arg13 = 8348712389471288784L, _
-                                                                     Optional arg14 = 8348712389471288784L, _
-                                                                     Optional arg15 = 8348712389471288784L, _
-                                                                     Optional arg16 = 8348712389471288784L, _
-                                                                     Optional arg17 = 8348712389471288784L, _
-                                                                     Optional arg18 = 8348712389471288784L, _
-                                                                     Optional arg19 = 8348712389471288784L, _
-                                                                     Optional arg20 = 8348712389471288784L)
+                                                                     Optional Minimum As Object = 8348712389471288784L, _
+                                                                     Optional arg1 As Object = 8348712389471288784L, _
+                                                                     Optional arg2 As Object = 8348712389471288784L, _
+                                                                     Optional arg3 As Object = 8348712389471288784L, _
+                                                                     Optional arg4 As Object = 8348712389471288784L, _
+                                                                     Optional arg5 As Object = 8348712389471288784L, _
+                                                                     Optional arg6 As Object = 8348712389471288784L, _
+                                                                     Optional arg7 As Object = 8348712389471288784L, _
+                                                                     Optional arg8 As Object = 8348712389471288784L, _
+                                                                     Optional arg9 As Object = 8348712389471288784L, _
+                                                                     Optional arg10 As Object = 8348712389471288784L, _
+                                                                     Optional arg11 As Object = 8348712389471288784L, _
+                                                                     Optional arg12 As Object = 8348712389471288784L, _
+                                                                     Optional arg13 As Object = 8348712389471288784L, _
+                                                                     Optional arg14 As Object = 8348712389471288784L, _
+                                                                     Optional arg15 As Object = 8348712389471288784L, _
+                                                                     Optional arg16 As Object = 8348712389471288784L, _
+                                                                     Optional arg17 As Object = 8348712389471288784L, _
+                                                                     Optional arg18 As Object = 8348712389471288784L, _
+                                                                     Optional arg19 As Object = 8348712389471288784L, _
+                                                                     Optional arg20 As Object = 8348712389471288784L)
 
             Dim oStatus As Object
 

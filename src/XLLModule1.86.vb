@@ -21,7 +21,7 @@ Partial Public Class XLLModule1
             End If
         End Function
 
-        Public Shared Function sGetStringBetweenCharacters(TargetString As String, Characters, NumOccur, StartingFrom) As Object ' Characters: character or string of characters that beginning and ending a substring of TargetString.  Characters may be a vector of strings of characters, in such a case must be a k x 1 column vector. sGetStringBetweenCharacters returns the substring of TargetString after the first appearence of any of the Characters.
+        Public Shared Function sGetStringBetweenCharacters(TargetString As String, Characters As Object, NumOccur As Object, StartingFrom As Object) As Object ' Characters: character or string of characters that beginning and ending a substring of TargetString.  Characters may be a vector of strings of characters, in such a case must be a k x 1 column vector. sGetStringBetweenCharacters returns the substring of TargetString after the first appearence of any of the Characters.
             If sGetType(NumOccur) = "Missing" Then NumOccur = 1
             Dim Length As Integer = Len(TargetString)
             If Length = 0 Then Return "Empty"
@@ -44,7 +44,7 @@ Partial Public Class XLLModule1
             End Try
         End Function
 
-        Public Shared Function sGetCharactersPositions(TargetString As String, Caracters) As Object ' returns a matrix whose entries are the positions of the characters in TargetString.
+        Public Shared Function sGetCharactersPositions(TargetString As String, Caracters As Object) As Object ' returns a matrix whose entries are the positions of the characters in TargetString.
             Dim carkPosition = Nothing
             Dim Length As Integer = Len(TargetString)
             If Length = 0 Then Return 0

@@ -9,11 +9,6 @@ Partial Public Class XLLModule1
     Inherits AddinExpress.MSO.ADXXLLModule
     Partial Friend Class XLLContainer
         ''' <summary>
-        ''' Every optional parameter below defaults to this value, so an omitted worksheet argument
-        ''' arrives holding it and sIsMissing is applied to tell it apart from a supplied one.
-        ''' </summary>
-        Public Const sMissing As Long = 8348712389471288784L
-        ''' <summary>
         ''' Joins two one-dimensional arrays end to end, Vector1 first.
         ''' </summary>
         Public Shared Function sVecBind(ByVal Vector1 As Object(), ByVal Vector2 As Object()) As Object

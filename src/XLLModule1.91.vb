@@ -14,11 +14,6 @@ Partial Public Class XLLModule1
 
         #Region "i Structural Matrix Functions"
 
-        ''' <summary>
-        ''' Default for Optional parameters, so an omitted argument can be told apart from any value
-        ''' the caller supplies.
-        ''' </summary>
-        Public Const sMissing As Int64 = 8348712389471288784
 
         Public Shared Function sMxJoinOuter(ByVal Matrix1(,) As Object, ByVal Matrix2(,) As Object, Optional ByVal ValueForMissingValues As Object = sMissing) As Object
 

@@ -19,7 +19,7 @@ Partial Public Class XLLModule1
 
         ' Matrix
         ' =====================
-        Public Shared Function sMxPercentageChange(ByVal Matrix(,) As Object, Optional ByVal ByCol = 8348712389471288784L) As Object
+        Public Shared Function sMxPercentageChange(ByVal Matrix(,) As Object, Optional ByVal ByCol As Object = 8348712389471288784L) As Object
             'returns percentage change of a matrix by columns 
             Dim sMxReturnsX(,) As Object
             Dim IsByCol As Boolean
@@ -47,11 +47,11 @@ Partial Public Class XLLModule1
                 Return sMxReturnsX
             End If
         End Function
-        Public Shared Function sMxReturnsSimple(ByVal Matrix(,) As Object, Optional ByVal ByCol = 8348712389471288784L) As Object
+        Public Shared Function sMxReturnsSimple(ByVal Matrix(,) As Object, Optional ByVal ByCol As Object = 8348712389471288784L) As Object
             'returns percentage change of a matrix by columns 
             Return sMxPercentageChange(Matrix, ByCol)
         End Function
-        Public Shared Function sMxExponentialGrowthRate(ByVal Matrix(,) As Object, Optional ByVal ByCol = 8348712389471288784L) As Object
+        Public Shared Function sMxExponentialGrowthRate(ByVal Matrix(,) As Object, Optional ByVal ByCol As Object = 8348712389471288784L) As Object
             'returns exponential growth rate of a matrix by columns
             Dim sMxReturnsX(,) As Object
             Dim IsByCol As Boolean
@@ -75,7 +75,7 @@ Partial Public Class XLLModule1
                 Return sMxReturnsX
             End If
         End Function
-        Public Shared Function sMxReturnsCompound(ByVal Matrix(,) As Object, Optional ByVal ByCol = 8348712389471288784L) As Object
+        Public Shared Function sMxReturnsCompound(ByVal Matrix(,) As Object, Optional ByVal ByCol As Object = 8348712389471288784L) As Object
             'returns exponential growth rate of a matrix by columns
             Return sMxExponentialGrowthRate(Matrix, ByCol)
         End Function
@@ -132,7 +132,7 @@ Partial Public Class XLLModule1
             Next
             Return MatrixT
         End Function
-        Public Shared Function sMxGetDiagonal(ByVal Matrix(,) As Object, Optional ByVal ColVector = 8348712389471288784L) As Object
+        Public Shared Function sMxGetDiagonal(ByVal Matrix(,) As Object, Optional ByVal ColVector As Object = 8348712389471288784L) As Object
             'Return the diagonal
             Dim DiagonalR(,) As Object
             Dim N As Integer
@@ -249,7 +249,7 @@ Partial Public Class XLLModule1
             End If
             Return Str + "}"
         End Function
-        Public Shared Function sMxOrderBy(ByVal Matrix(,) As Object, ByVal Index As Integer, Optional ByVal ByCol = 8348712389471288784L, Optional ByVal Ascending As Object = 8348712389471288784L) As Object
+        Public Shared Function sMxOrderBy(ByVal Matrix(,) As Object, ByVal Index As Integer, Optional ByVal ByCol As Object = 8348712389471288784L, Optional ByVal Ascending As Object = 8348712389471288784L) As Object
             'Sort columns or rows matrix by values of a specified row or column
             Dim N As Integer = UBound(Matrix, 1)
             Dim M As Integer = UBound(Matrix, 2)
@@ -401,8 +401,8 @@ Partial Public Class XLLModule1
         Public Shared Function sGetSimulationDataSelectedElement(ByVal SimNumber As Integer, _
                                       ByVal RowNumber As Integer, _
                                       ByVal ColNumber As Integer, _
-                                      Optional ByVal FromSample = 8348712389471288784L, _
-                                      Optional ByVal ToSample = 8348712389471288784L) As Object
+                                      Optional ByVal FromSample As Object = 8348712389471288784L, _
+                                      Optional ByVal ToSample As Object = 8348712389471288784L) As Object
             'Return the values of the selected cell in Simulation for the selected samples
 
             Dim SampleFrom As Integer = 0
@@ -429,8 +429,8 @@ Partial Public Class XLLModule1
         End Function
 
         Public Shared Function sGetSimulationDataFullSample(ByVal SimNumber As Integer, _
-                                      Optional ByVal FromSample = 8348712389471288784L, _
-                                      Optional ByVal ToSample = 8348712389471288784L) As Object
+                                      Optional ByVal FromSample As Object = 8348712389471288784L, _
+                                      Optional ByVal ToSample As Object = 8348712389471288784L) As Object
             ' Return the selected samples of results in Simulation (all cells, one row per sample)
             Dim RowVector(,) As Double
             Dim SampleFrom As Integer = 0

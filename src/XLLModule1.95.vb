@@ -27,11 +27,6 @@ Partial Public Class XLLModule1
 
     Partial Friend Class XLLContainer
 
-        ''' <summary>
-        ''' Optional Object parameters default to this value so that sIsMissing can tell an
-        ''' omitted argument apart from one that was supplied.
-        ''' </summary>
-        Public Const sMissing As Long = 8348712389471288784L
 
 #Region "Simulation Data"
 

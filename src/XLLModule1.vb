@@ -30,6 +30,26 @@ Partial Public Class XLLModule1
     ''' WithEvents lets methods in this partial class attach to these descriptors with Handles
     ''' clauses, so renaming a field breaks any such clause that names it.
     ''' </summary>
+    Friend WithEvents SAFE_Actuarial, SAFE_Econometrics, SAFE_Financial, SAFE_General, SAFE_Simulation As ADXExcelFunctionCategory
+    Friend WithEvents FunDesc_sGetColorPalette, FunDesc_sGetColorPalettesNames, FunDesc_sIndirectFunctionCall, FunDesc_sOptimizationUnivariate_GoldenSection, _
+        FunDesc_sOptimization_LinearProgramming, FunDesc_sTimeSeries_CategoricalToNumerical As ADXExcelFunctionDescriptor
+    Friend WithEvents PramDesc_sGetColorPaletteNumberOfColors, PramDesc_sGetColorPalettePaletteName, PramDesc_sGetColorPaletteSequenceOrQualitativeOrDivergent, _
+        PramDesc_sGetColorPalettesNamesSequenceOrQualitativeOrDivergent, PramDesc_sIndirectFunctionCallarg1, PramDesc_sIndirectFunctionCallarg10, _
+        PramDesc_sIndirectFunctionCallarg11, PramDesc_sIndirectFunctionCallarg12, PramDesc_sIndirectFunctionCallarg13, PramDesc_sIndirectFunctionCallarg14, _
+        PramDesc_sIndirectFunctionCallarg15, PramDesc_sIndirectFunctionCallarg16, PramDesc_sIndirectFunctionCallarg17, PramDesc_sIndirectFunctionCallarg18, _
+        PramDesc_sIndirectFunctionCallarg19, PramDesc_sIndirectFunctionCallarg2, PramDesc_sIndirectFunctionCallarg20, PramDesc_sIndirectFunctionCallarg3, _
+        PramDesc_sIndirectFunctionCallarg4, PramDesc_sIndirectFunctionCallarg5, PramDesc_sIndirectFunctionCallarg6, PramDesc_sIndirectFunctionCallarg7, _
+        PramDesc_sIndirectFunctionCallarg8, PramDesc_sIndirectFunctionCallarg9, PramDesc_sIndirectFunctionCallfxname, PramDesc_sIndirectFunctionCallx, _
+        PramDesc_sOptimizationUnivariate_GoldenSectionMinimum, PramDesc_sOptimizationUnivariate_GoldenSectionarg1, _
+        PramDesc_sOptimizationUnivariate_GoldenSectionarg2, PramDesc_sOptimizationUnivariate_GoldenSectionarg3, _
+        PramDesc_sOptimizationUnivariate_GoldenSectionarg4, PramDesc_sOptimizationUnivariate_GoldenSectionarg5, _
+        PramDesc_sOptimizationUnivariate_GoldenSectionarg6, PramDesc_sOptimizationUnivariate_GoldenSectionarg7, _
+        PramDesc_sOptimizationUnivariate_GoldenSectionfxname, PramDesc_sOptimizationUnivariate_GoldenSectionlowerBound, _
+        PramDesc_sOptimizationUnivariate_GoldenSectionupperBound, PramDesc_sOptimization_LinearProgrammingConstraintsSignsVector, _
+        PramDesc_sOptimization_LinearProgrammingLeftHandSideCoefficientsMatrix, PramDesc_sOptimization_LinearProgrammingMinimumOrMaximum, _
+        PramDesc_sOptimization_LinearProgrammingObjectiveFunctionCoefficients, PramDesc_sOptimization_LinearProgrammingRealOrRealPosOrIntOrIntPosVector, _
+        PramDesc_sOptimization_LinearProgrammingReturnOnlyOptimalVariables, PramDesc_sOptimization_LinearProgrammingRightHandSideCoefficientsVector, _
+        PramDesc_sTimeSeries_CategoricalToNumericalCategoricalTimeSeries As ADXExcelParameterDescriptor
     Friend WithEvents PramDesc_sOptimizationUnivariate_GoldenSectionarg8 As ADXExcelParameterDescriptor
     Friend WithEvents PramDesc_sOptimizationUnivariate_GoldenSectionarg9 As ADXExcelParameterDescriptor
     Friend WithEvents PramDesc_sOptimizationUnivariate_GoldenSectionarg10 As ADXExcelParameterDescriptor
