@@ -61,7 +61,7 @@ Partial Friend Class XLLContainer
         Return ExpectedReturn
     End Function
 
-    Public Shared Function AptFit(ExplanatoryIndexReturns(,) As Object, ExplanatoryIndexNames() As Object,
+    Public Shared Function sAPT_FIT(ExplanatoryIndexReturns(,) As Object, ExplanatoryIndexNames() As Object,
                                   AssetReturns(,) As Object, AssetNames() As Object, PercentualExplained As Double) As Object
     ' Perform Asset Pricing Theory of Ross (1976) Multivariate Regression returning the assets betas, excluding
     ' the risk free rate
@@ -124,7 +124,7 @@ Partial Friend Class XLLContainer
                     ' XVariables is a 1-D array, which Excel treats as one row, so the component
                     ' scores are transposed to one row per component. That way LINEST pairs each
                     ' row with the asset's returns.
-                    FirstStageMatrix = Transpose(sMxMult(ExplanatoryIndexReturns, DiagonalMatrix, sMissing, sMissing, sMissing,
+                    FirstStageMatrix = sMxT(sMxMult(ExplanatoryIndexReturns, DiagonalMatrix, sMissing, sMissing, sMissing,
                                                          sMissing, sMissing, sMissing, sMissing, sMissing))
                     ReDim BetaMatrix(ExplanatoryBase + 1, AssetsBase)
                     Dim LinestResult As Object = Nothing

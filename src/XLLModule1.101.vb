@@ -304,7 +304,7 @@ Partial Public Class XLLModule1
                 ' layout.
                 mX = UBound(TableNumberOrNameOrRange, 2)
                 If mX = globalLastAgeIndex Then
-                    sActuarialTableValues = Transpose(TableNumberOrNameOrRange)
+                    sActuarialTableValues = sMxT(TableNumberOrNameOrRange)
                     Exit Function
                 End If
             Catch

@@ -15,7 +15,7 @@ Partial Public Class XLLModule1
             ' A single row (row size 0, column size above 0) is turned into a column. Scalars
             ' were already wrapped as 1x1 above.
             If MatrixSize(0, 0) = 0 And MatrixSize(0, 1) > 0 Then
-                Return Transpose(Matrix)
+                Return sMxT(Matrix)
             Else
                 Return Matrix
             End If

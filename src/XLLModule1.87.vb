@@ -180,11 +180,11 @@ PlugOut:
             End If
         End Sub
 
-        Public Shared Function AsArray(ByVal Rng As Object) As Object
+        Public Shared Function sMx(ByVal Rng As Object) As Object
             ' SAFE version of attribute 'Value' or 'Value2' in global scope of VBA - in C++ use CRange ...
             If sGetType(Rng) = "Missing" Then
                 ' An omitted range gives 0, not an empty array.
-                AsArray = 0
+                sMx = 0
                 Exit Function
             End If
             Dim ans As Object
@@ -195,13 +195,13 @@ PlugOut:
             Catch
                 ans = Rng
             End Try
-            AsArray = ans
+            sMx = ans
         End Function
 
-        Public Shared Function Transpose(ByVal Matrix) As Object
+        Public Shared Function sMxT(ByVal Matrix) As Object
             ' SAFE version of VBA Application.Transpose
             If sIsEscalar(Matrix) Then
-                Transpose = Matrix
+                sMxT = Matrix
                 Exit Function
             End If
             Dim Mx_Size As Object, MxT(,) As Object, Col As Object, row As Object
@@ -213,7 +213,7 @@ PlugOut:
                     MxT(Col, row) = Matrix(row, Col)
                 Next row
             Next Col
-            Transpose = MxT
+            sMxT = MxT
         End Function
 
         Public Shared Function sMxSize(ByVal Matrix As Object, Optional ByVal Base0 As Object = sMissing) As Double(,)
