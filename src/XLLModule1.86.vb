@@ -49,7 +49,7 @@ Partial Public Class XLLModule1
             Dim Length As Integer = Len(TargetString)
             If Length = 0 Then Return 0
             Dim Caracters_2
-            Caracters_2 = AsArray(Caracters)
+            Caracters_2 = sMx(Caracters)
             Dim Length2 As Integer = sMxSize(Caracters_2, sMissing)(0, 0)
             Dim Result
             ' There is one row per character. Rows past the last match stay Nothing, which
@@ -76,7 +76,7 @@ Partial Public Class XLLModule1
         End Function
 
         Public Shared Function sBelongsTo(element, TargetSet) As Boolean 'TargetSet can be a row or column vector, or a matrix
-            TargetSet = AsArray(TargetSet)
+            TargetSet = sMx(TargetSet)
             Dim NumberOfRows As Integer = sMxSize(TargetSet, sMissing)(0, 0)
             Dim NumberOfCols As Integer = sMxSize(TargetSet, sMissing)(0, 1)
             sBelongsTo = False
@@ -103,7 +103,7 @@ Partial Public Class XLLModule1
             Return sBelongsTo
         End Function
 
-        Public Shared Function sStringSplit(StringToEval As String, delimiters() As Object) As Object ' splits a string by the elements of delimiters vector, i.e. Dim a() As Object = sStringSplit("what do you think", {" "}), "what","do","you","think" are the elements of "a". Delimiters must be a column vector.
+        Public Shared Function sStringSplit(StringToEval As String, ParamArray delimiters() As Object) As Object ' splits a string by the elements of delimiters vector, i.e. Dim a() As Object = sStringSplit("what do you think", {" "}), "what","do","you","think" are the elements of "a". Delimiters must be a column vector.
             Dim Length As Integer = StringToEval.Length - 1
             Dim LimitDelimiters As Integer = UBound(delimiters)
             Dim Result(Length) As String

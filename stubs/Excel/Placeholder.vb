@@ -1,1 +1,0 @@
-' Stand-in for Excel (placeholder; filled by its issue).
