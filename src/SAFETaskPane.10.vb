@@ -91,7 +91,7 @@ Partial Public Class SAFETaskPane
                                             "Square", "Series-Mean_Squared", "Power(n)", "Fitted_AR(p)", "Fitted_MA(q)", "Fitted_ARIMA(p,d,q)", "EWMA(lamda)",
                                             "Fitted_Garch(p,q)", "Error"}
         Dim items2() As String = {"Linear", "Logistic", "Binomial_Logit", "Binomial_Probit", "Binomial_ComplementaryLogLog", "Poisson_Log", "Gamma_Reciprocal", "InverseGaussian_ReciprocalSquared"}
-        Dim items3() As String = {"ARIMA(p,d,q)", "AR(p)", "MA(q)", "GARCH(p,q)", "Holt-Winters_Additive(alpha, beta, gamma, seasonalcycle)", "Holt-Winters_Multiplicative(alpha, beta, gamma, seasonalcycle)",
+        Dim items3() As String = {"ARIMA(p,d,q)", "AR(p)", "MA(q)", "Holt-Winters_Additive(alpha, beta, gamma, seasonalcycle)", "Holt-Winters_Multiplicative(alpha, beta, gamma, seasonalcycle)",
                                             "Holt-Winters_ExponentialSmoothing(alpha, beta)",
                                             "ForecastLastValue()", "ForecastHistoricalMean()",
                                             "MovingAverage(n)", "LinearTimeTendency()", "QuadraticTimeTendency()", "CubicTimeTendency()"}

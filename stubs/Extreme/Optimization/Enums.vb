@@ -1,0 +1,39 @@
+' Stand-in for the Extreme numerics library (enumerations of Extreme.Mathematics.Optimization).
+Namespace Extreme.Mathematics.Optimization
+    Public Enum ExtremumType
+        Minimum = 0
+        Maximum = 1
+    End Enum
+    Public Enum QuasiNewtonMethod
+        Bfgs = 0
+    End Enum
+    Public Enum IterativeAlgorithmStatus
+        Busy = 0
+        Converged = -1
+        IterationLimitExceeded = 1
+        EvaluationLimitExceeded = 2
+        RoundOffError = 3
+        Divergent = 4
+        NoConvergence = 5
+        Failed = 6
+    End Enum
+    Public Enum OptimizationModelStatus
+        Unknown = 0
+        Infeasible = 1
+        Unbounded = 2
+        IterationLimitExceeded = 3
+        Solved = 4
+    End Enum
+    Public Enum SolutionStatus
+        Unknown = 0
+        OptimalSolutionFound = 1
+        Infeasible = 2
+        Unbounded = 3
+        IterationLimitExceeded = 4
+    End Enum
+    Public Enum ConstraintType
+        LessThanOrEqual = 0
+        GreaterThanOrEqual = 1
+        Equal = 2
+    End Enum
+End Namespace
