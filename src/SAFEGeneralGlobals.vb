@@ -7,6 +7,10 @@ Public Class SAFEGeneralGlobals
 
     Public Shared globalVariaveisPersistentesImportadas As Boolean = False
 
+    ' Slots of sCounter and sLag, one per counter or lag number minus 1.
+    Public Shared counterX(100) As Double
+    Public Shared laggedX(100) As Object
+
     ' Used to store a collection of Name-Value pairs
     Public Shared sHashTable As New Hashtable
     Public Shared sHashKey As Integer

@@ -211,7 +211,7 @@ Partial Public Class XLLModule1
 
 #Region "Econometrics: Multiple Linear Regression Model, Specification and Estimation"
         Public Shared Function sMultipleLinearRegression_Model(TimeSeries(,) As Object,
-                                                         VariablesNames() As Object) As Object
+                                                         ParamArray VariablesNames() As Object) As Object
 
             'Introduction:  Generates an Multiple Linear Regression Model given a set of samples-
             '               for the dependent and independent variables of the Linear Regression.

@@ -6,7 +6,6 @@ Imports H = SAFE.Heston
 Imports INTR = SAFE.InterestRates
 Imports GF = SAFE.GeneralFunctions
 Imports LIN = SAFE.Linear
-Imports MS = SAFE.MathematicalSpecialFunctions
 Imports OptMaths = SAFE.OptionsMaths
 Imports OptStrat = SAFE.OptionsStrategies
 Imports ST = SAFE.SafeTypes

@@ -49,6 +49,8 @@ Partial Public Class XLLModule1
 PlugOut:
         End Function
 
+        Private Shared Area1 As Object
+
         Public Shared Function sSomethingChangedHere(ByVal TargetArea As Object, ByVal AreaNumber As Integer) As Boolean
             Dim PythonIronTolerance As Integer
 

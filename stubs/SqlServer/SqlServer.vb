@@ -1,12 +1,18 @@
 ' Stands in for SQL Server: a TDS server on 127.0.0.1 that runs each SQL batch or sp_executesql call on SQLite.
 ' Usage: mono SqlServer.exe [port=14330] [schema and seed file=SAFEdb.sql beside the exe]
-Module SqlServer
+Public Module SqlServer
     Private Db As SqliteConnection
     Private ReadOnly Collation As Byte() = {&H9, &H4, &HD0, &H0, &H34}
 
     Sub Main(args As String())
-        Dim port = If(args.Length > 0, CInt(args(0)), 14330)
-        Dim file = If(args.Length > 1, args(1), Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SAFEdb.sql"))
+        Start(If(args.Length > 0, CInt(args(0)), 14330), If(args.Length > 1, args(1), Nothing))
+        Console.WriteLine("SQL Server stand-in listening on 127.0.0.1:" & If(args.Length > 0, args(0), "14330"))
+        Thread.Sleep(Timeout.Infinite)
+    End Sub
+
+    ' Loads the schema and seed file into a new in-memory database and serves it on a background thread.
+    Public Sub Start(Optional port As Integer = 14330, Optional file As String = Nothing)
+        If file Is Nothing Then file = Path.Combine(Path.GetDirectoryName(GetType(SqlServer).Assembly.Location), "SAFEdb.sql")
         Db = New SqliteConnection("Data Source=:memory:")
         Db.Open()
         Using c = Db.CreateCommand()
@@ -15,11 +21,12 @@ Module SqlServer
         End Using
         Dim listener As New TcpListener(IPAddress.Loopback, port)
         listener.Start()
-        Console.WriteLine("SQL Server stand-in listening on 127.0.0.1:" & port)
-        Do
-            Dim client = listener.AcceptTcpClient()
-            Call New Thread(Sub() Serve(client)) With {.IsBackground = True}.Start()
-        Loop
+        Call New Thread(Sub()
+                            Do
+                                Dim client = listener.AcceptTcpClient()
+                                Call New Thread(Sub() Serve(client)) With {.IsBackground = True}.Start()
+                            Loop
+                        End Sub) With {.IsBackground = True}.Start()
     End Sub
 
     Private Sub Serve(client As TcpClient)

@@ -1,1 +1,0 @@
-' Stand-in for Controls (placeholder; filled by its issue).

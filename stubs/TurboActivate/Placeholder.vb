@@ -1,1 +1,0 @@
-' Stand-in for TurboActivate (placeholder; filled by its issue).
