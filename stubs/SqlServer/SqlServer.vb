@@ -12,7 +12,7 @@ Public Module SqlServer
 
     ' Loads the schema and seed file into a new in-memory database and serves it on a background thread.
     Public Sub Start(Optional port As Integer = 14330, Optional file As String = Nothing)
-        If file Is Nothing Then file = Path.Combine(Path.GetDirectoryName(GetType(SqlServer).Assembly.Location), "SAFEdb.sql")
+        If file Is Nothing Then file = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SAFEdb.sql")
         Db = New SqliteConnection("Data Source=:memory:")
         Db.Open()
         Using c = Db.CreateCommand()
