@@ -254,7 +254,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Return FormulaOf(B.R1, B.C1)
             End Get
             Set(v As Object)
-                Ws.WriteArray(B, CStr(v))
+                If TypeOf v Is Array Then Assign(v) Else Ws.WriteArray(B, CStr(v))
             End Set
         End Property
         Public ReadOnly Property HasFormula As Object
