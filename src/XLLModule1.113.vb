@@ -159,7 +159,7 @@ Partial Public Class XLLModule1
             OutputArray2(5, 1) = WorkingModel.FStatistic
             ' The right-tail probability uses sk and MaxAcc - sk degrees of freedom. With 50 rows
             ' and 3 regressors that is 3 and 46.
-            OutputArray2(6, 1) = 1 - sCDF_F(WorkingModel.FStatistic, sk, MaxAcc - sk)
+            OutputArray2(6, 1) = 1 - sCDF_F(WorkingModel.FStatistic, sk, MaxAcc + 1 - sk)
 
             OutputArray2(0, 3) = "Mean dependent var"
             OutputArray2(1, 3) = "S.D. dependent var"
@@ -397,7 +397,7 @@ Partial Public Class XLLModule1
             OutputArray2(3, 1) = WorkingModel.ResidualSumOfSquares
             OutputArray2(4, 1) = WorkingModel.GetLogLikelihood()
             OutputArray2(5, 1) = WorkingModel.FStatistic
-            OutputArray2(6, 1) = 1 - sCDF_F(WorkingModel.FStatistic, sk, MaxAcc - sk)
+            OutputArray2(6, 1) = 1 - sCDF_F(WorkingModel.FStatistic, sk, MaxAcc + 1 - sk)
 
             OutputArray2(0, 3) = "Mean dependent var"
             OutputArray2(1, 3) = "S.D. dependent var"

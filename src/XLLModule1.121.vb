@@ -242,7 +242,7 @@ Partial Friend Class XLLContainer
     End Function
 
     Public Shared Function sJarqueBera(ByVal Sample As Double())
-        Dim N As Integer = UBound(Sample)
+        Dim N As Integer = UBound(Sample) + 1
         Dim S As Double = Stats.PopulationSkewness(Sample)
         Dim k As Double = Stats.PopulationKurtosis(Sample)
         Dim output As Double

@@ -25,9 +25,7 @@ Partial Public Class XLLModule1
             ' Substring(0, 3) needs at least three characters in AccumulationScheme.
             AccumulationScheme = LCase(AccumulationScheme).Substring(0, 3)
             Dim TimeStep As Double = -1
-            ' Substring(0, 4) needs at least four characters, so shorter codes or numbers such as
-            ' "0.5" raise an exception here.
-            Select Case LCase(FrequencyName).Substring(0, 4)
+            Select Case Left(LCase(FrequencyName), 4)
                 Case "weekly".Substring(0, 4)
                     TimeStep = 1 / 48
                 Case "biweekly".Substring(0, 4)

@@ -400,7 +400,7 @@ Partial Public Class XLLModule1
         Private Shared Function HttpGetCurrentQuote(ByVal symbols() As Object, ByVal field As String) As Object
 
             Dim SymbolsString As String
-            Dim url1 As String = "https://query.yahooapis.com/v1/public/yql?q=select%20*%20from%20yahoo.finance.quotes%20where%20symbol%20in%20("
+            Dim url1 As String = My.Settings.QuoteServiceUrl & "v1/public/yql?q=select%20*%20from%20yahoo.finance.quotes%20where%20symbol%20in%20("
             Dim url2 As String = ")&format=json&diagnostics=true&env=store%3A%2F%2Fdatatables.org%2Falltableswithkeys&callback="
 
             Dim StockerConnection As Object

@@ -17,7 +17,7 @@ Namespace Extreme.Statistics.Distributions
         ''' <summary>Hands on to a MathNet distribution, shifted by a location.</summary>
         Protected Sub Use(d As MD.IContinuousDistribution, Optional inverse As Func(Of Double, Double) = Nothing, Optional shift As Double = 0)
             Pdf = Function(x) d.Density(x - shift)
-            Cdf = Function(x) d.CumulativeDistribution(x - shift)
+            Cdf = Function(x) If(x - shift <= d.Minimum, 0, If(x - shift >= d.Maximum, 1, d.CumulativeDistribution(x - shift)))
             If inverse IsNot Nothing Then Inv = Function(p) inverse(p) + shift
             Smp = Function() d.Sample() + shift
             Lo = d.Minimum + shift : Hi = d.Maximum + shift

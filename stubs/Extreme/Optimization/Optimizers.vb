@@ -52,7 +52,11 @@ Namespace Extreme.Mathematics.Optimization
         End Function
         ' Downhill expansion from the two given points until the middle one is lowest.
         Private Function Bracket() As Boolean
-            Dim a = _a, b = _b, fa = F(a), fb = F(b)
+            Dim a = _a, b = _b, fa = F(a), fb = F(b), m0 = a + 0.381966011250105 * (b - a), fm = F(m0)
+            ' The given points already hold a lower point between them: search there.
+            If fm < fa AndAlso fm < fb Then
+                lo = Math.Min(a, b) : hi = Math.Max(a, b) : mid = m0 : Return True
+            End If
             If fb > fa Then
                 Dim t = a : a = b : b = t : t = fa : fa = fb : fb = t
             End If

@@ -1,1 +1,0 @@
-' Stand-in for AddinExpress (placeholder; filled by its issue).

@@ -1,1 +1,0 @@
-' Stand-in for the Extreme numerics library (placeholder).
