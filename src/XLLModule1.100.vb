@@ -217,7 +217,7 @@ Partial Public Class XLLModule1
                 Called = Called + 1
                 Try
                     TableOfComputationResults(Called, 1) = DistributionName
-                    Parameters = sFIT_ChiSquare(data)
+                    Parameters = {sFIT_ChiSquare(data)}
                     NumParameters = UBound(Parameters) + 1
                     If NumParameters > MaxNumberOfParameters Then MaxNumberOfParameters = NumParameters
                     For i = nCount To nCount + NumParameters - 1
@@ -253,7 +253,7 @@ Partial Public Class XLLModule1
                 Called = Called + 1
                 Try
                     TableOfComputationResults(Called, 1) = DistributionName
-                    Parameters = sFIT_Exponential(data)
+                    Parameters = {sFIT_Exponential(data)}
                     NumParameters = UBound(Parameters) + 1
                     If NumParameters > MaxNumberOfParameters Then MaxNumberOfParameters = NumParameters
                     For i = nCount To nCount + NumParameters - 1
@@ -325,7 +325,7 @@ Partial Public Class XLLModule1
                 Called = Called + 1
                 Try
                     TableOfComputationResults(Called, 1) = DistributionName
-                    Parameters = sFIT_Geometric(data)
+                    Parameters = {sFIT_Geometric(data)}
                     NumParameters = UBound(Parameters) + 1
                     If NumParameters > MaxNumberOfParameters Then MaxNumberOfParameters = NumParameters
                     For i = nCount To nCount + NumParameters - 1
@@ -469,7 +469,7 @@ Partial Public Class XLLModule1
                 Called = Called + 1
                 Try
                     TableOfComputationResults(Called, 1) = DistributionName
-                    Parameters = sFIT_Logarithmic(data)
+                    Parameters = {sFIT_Logarithmic(data)}
                     NumParameters = UBound(Parameters) + 1
                     If NumParameters > MaxNumberOfParameters Then MaxNumberOfParameters = NumParameters
                     For i = nCount To nCount + NumParameters - 1
@@ -541,7 +541,7 @@ Partial Public Class XLLModule1
                 Called = Called + 1
                 Try
                     TableOfComputationResults(Called, 1) = DistributionName
-                    Parameters = sFIT_Maxwell(data)
+                    Parameters = {sFIT_Maxwell(data)}
                     NumParameters = UBound(Parameters) + 1
                     If NumParameters > MaxNumberOfParameters Then MaxNumberOfParameters = NumParameters
                     For i = nCount To nCount + NumParameters - 1
@@ -670,7 +670,7 @@ Partial Public Class XLLModule1
                 Called = Called + 1
                 Try
                     TableOfComputationResults(Called, 1) = DistributionName
-                    Parameters = sFIT_Poisson(data)
+                    Parameters = {sFIT_Poisson(data)}
                     NumParameters = UBound(Parameters) + 1
                     If NumParameters > MaxNumberOfParameters Then MaxNumberOfParameters = NumParameters
                     For i = nCount To nCount + NumParameters - 1
@@ -688,7 +688,7 @@ Partial Public Class XLLModule1
                 Called = Called + 1
                 Try
                     TableOfComputationResults(Called, 1) = DistributionName
-                    Parameters = sFIT_Rayleigh(data)
+                    Parameters = {sFIT_Rayleigh(data)}
                     NumParameters = UBound(Parameters) + 1
                     If NumParameters > MaxNumberOfParameters Then MaxNumberOfParameters = NumParameters
                     For i = nCount To nCount + NumParameters - 1
@@ -760,7 +760,7 @@ Partial Public Class XLLModule1
                 Called = Called + 1
                 Try
                     TableOfComputationResults(Called, 1) = DistributionName
-                    Parameters = sFIT_TStudent(data)
+                    Parameters = {sFIT_TStudent(data)}
                     NumParameters = UBound(Parameters) + 1
                     If NumParameters > MaxNumberOfParameters Then MaxNumberOfParameters = NumParameters
                     For i = nCount To nCount + NumParameters - 1
@@ -796,7 +796,7 @@ Partial Public Class XLLModule1
                 Called = Called + 1
                 Try
                     TableOfComputationResults(Called, 1) = DistributionName
-                    Parameters = sFIT_TStudentStandardized(data)
+                    Parameters = {sFIT_TStudentStandardized(data)}
                     NumParameters = UBound(Parameters) + 1
                     If NumParameters > MaxNumberOfParameters Then MaxNumberOfParameters = NumParameters
                     For i = nCount To nCount + NumParameters - 1
@@ -814,7 +814,7 @@ Partial Public Class XLLModule1
                 Called = Called + 1
                 Try
                     TableOfComputationResults(Called, 1) = DistributionName
-                    Parameters = sFIT_Wald(data)
+                    Parameters = {sFIT_Wald(data)}
                     NumParameters = UBound(Parameters) + 1
                     If NumParameters > MaxNumberOfParameters Then MaxNumberOfParameters = NumParameters
                     For i = nCount To nCount + NumParameters - 1

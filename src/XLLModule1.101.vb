@@ -420,11 +420,10 @@ Partial Public Class XLLModule1
                 If oTablesList(i, 0) = iTable Then
                     globalActuarialBufferedTableNumber(vIndexOfTable) = CInt(oTablesList(i, 0))
                     globalActuarialBufferedTableName(vIndexOfTable) = CStr(oTablesList(i, 1))
+                    globalActuarialBufferedTableValues(vIndexOfTable) = oData
                 End If
 
             Next
-
-            globalActuarialBufferedTableValues(vIndexOfTable) = oData
 
             sActuarialTableValues = oData
 

@@ -20,6 +20,7 @@ Public Class Host
     End Function
 
     Private Sub New()
+        StartServices()
         App = New Microsoft.Office.Interop.Excel.Application()
         Dim sb As New StringBuilder()
         Xll = New SAFE.XLLModule1()
@@ -38,6 +39,18 @@ Public Class Host
         sb.Append(Help)
         StartMessage = sb.ToString()
         Application.DoEvents()
+    End Sub
+
+    ' The add-in's database and quote service: the stand-ins run in this process on 127.0.0.1, unless they already run.
+    Private Shared Sub StartServices()
+        Try
+            SqlServer.Start()
+        Catch ex As Net.Sockets.SocketException
+        End Try
+        Try
+            QuoteServer.Start()
+        Catch ex As Exception When TypeOf ex Is Net.Sockets.SocketException OrElse TypeOf ex Is Net.HttpListenerException
+        End Try
     End Sub
 
     Public Shared Sub Main()
