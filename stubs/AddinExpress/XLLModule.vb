@@ -189,7 +189,8 @@ Namespace AddinExpress.MSO
             While given > 0 AndAlso IsOmitted(args(given - 1))
                 given -= 1
             End While
-            Dim m = ms.Where(Function(x) x.GetParameters().Length >= given).OrderBy(Function(x) x.GetParameters().Length).FirstOrDefault()
+            Dim isPA = Function(x As MethodInfo) x.GetParameters().Length > 0 AndAlso x.GetParameters().Last().IsDefined(GetType(ParamArrayAttribute), False)
+            Dim m = ms.Where(Function(x) x.GetParameters().Length >= given OrElse isPA(x)).OrderBy(Function(x) x.GetParameters().Length).FirstOrDefault()
             If m Is Nothing Then Return ToExcel(ADXExcelError.xlErrorValue)
             Dim ps = m.GetParameters()
             Dim vals(ps.Length - 1) As Object
@@ -197,6 +198,7 @@ Namespace AddinExpress.MSO
                 For i = 0 To ps.Length - 1
                     vals(i) = ToParam(If(i < args.Length, args(i), System.Reflection.Missing.Value), ps(i))
                 Next
+                If isPA(m) AndAlso given > ps.Length Then vals(ps.Length - 1) = args.Take(given).Skip(ps.Length - 1).Select(AddressOf ToValue).ToArray()
             Catch e As ArgError
                 Return ToExcel(e.Code)
             End Try

@@ -34,7 +34,7 @@ Public Class Host
             sb.AppendLine("Ribbon: " & String.Join(", ", Addin.Ribbon.Select(Function(t) "tab " & t.Caption)))
         End If
         For Each f As Form In Application.OpenForms
-            sb.AppendLine($"Form shown: {f.Name} ""{f.Text}""")
+            sb.AppendLine($"Form shown: {f.GetType().Name} ""{f.Text}""")
         Next
         sb.Append(Help)
         StartMessage = sb.ToString()
@@ -57,7 +57,7 @@ Public Class Host
         Dim h = Start()
         Console.WriteLine(h.StartMessage)
         Do Until h.Quit
-            Console.Write("> ")
+            If Not Console.IsInputRedirected Then Console.Write("> ")
             Dim line = Console.ReadLine()
             If line Is Nothing Then Exit Do
             Dim r = h.Execute(line)
@@ -81,8 +81,9 @@ Public Class Host
             Next
             If changed.Count > 40 Then sb.AppendLine().Append($"... and {changed.Count - 40} more cells changed")
             For Each f In Application.OpenForms.Cast(Of Form)().Except(forms)
-                sb.AppendLine().Append($"Form opened: {f.Name} ""{f.Text}""")
+                sb.AppendLine().Append($"Form opened: {f.GetType().Name} ""{f.Text}""")
             Next
+            If changed.Any(Function(kv) kv.Value = "#NAME?") Then sb.AppendLine().Append("#NAME?: the formula names a function or sheet that does not exist.")
             If ADXXLLModule.LastError IsNot Nothing AndAlso changed.Any(Function(kv) kv.Value = "#VALUE!") Then sb.AppendLine().Append("A worksheet function failed: " & ADXXLLModule.LastError.Message)
             Return sb.ToString().Trim()
         Catch ex As Exception

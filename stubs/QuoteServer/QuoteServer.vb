@@ -63,6 +63,7 @@ Public Module QuoteServer
         End Try
         Dim b = Encoding.UTF8.GetBytes(body)
         c.Response.StatusCode = status
+        c.Response.KeepAlive = False
         c.Response.ContentType = type & "; charset=utf-8"
         c.Response.ContentLength64 = b.Length
         c.Response.OutputStream.Write(b, 0, b.Length)
