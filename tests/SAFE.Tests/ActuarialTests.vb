@@ -1,0 +1,58 @@
+' Life tables from the database (seeded tables 1 "Makeham M" and 2 "Makeham F", ages 0-130) and from a range, and the
+' life-table products built on them (area CA60:CZ200).
+<Collection("host")>
+Public Class ActuarialTests
+    Private ReadOnly F As HostFixture
+
+    Public Sub New(f As HostFixture)
+        Me.F = f
+    End Sub
+
+    ' The seed: qx = 1 - exp(-(A + B c^x (c-1)/ln c)), c = 1.1, table 1 A = 0.0005, B = 0.00003, table 2 A = 0.0004, B = 0.00002,
+    ' to 8 decimals, closed by q130 = 1: q0 = 0.00053133, q60 = 0.01003325 (table 1), q60 = 0.00676628 (table 2).
+    <Fact>
+    Public Sub StoredTables()
+        Dim l = F.CalcArray("CA60:CB61", "=sActuarialTablesList()")
+        Assert.Equal({"1", "Makeham M", "2", "Makeham F"}, {CStr(l(1, 1)), CStr(l(1, 2)), CStr(l(2, 1)), CStr(l(2, 2))})
+        Assert.Equal("Makeham F", F.Calc("=sActuarialTableName(2)"))
+        Dim q = F.CalcArray("CC60:CC190", "=sActuarialqxVector(1)")
+        Assert.Equal({0.00053133, 0.01003325, 1}, {CDbl(q(1, 1)), CDbl(q(61, 1)), CDbl(q(131, 1))})
+        Assert.Equal(0.00676628, CDbl(F.Calc("=sActuarialqxValue(""makeham f"",60)")), 10)
+    End Sub
+
+    ' Asking for a table that is not stored leaves the tables read before intact.
+    <Fact>
+    Public Sub MissingTableKeepsBufferedTable()
+        F.Calc("=sActuarialqxValue(1,60)")
+        F.Calc("=sActuarialqxValue(7,60)")
+        Assert.Equal(0.01003325, CDbl(F.Calc("=sActuarialqxValue(1,60)")), 10)
+    End Sub
+
+    ' A table typed into CD60:CD190: qx = 1% up to 129, q130 = 1. Then 10p60 = 0.99^10; e60 = sum of kp60 for k = 1..70
+    ' + 1/2 = 99 (1 - 0.99^70) + 0.5; omega = 131; l60 = 1000 * 0.99^60, d60 = l60 / 100. With flat 3% forwards:
+    ' annuity sum (0.99/1.03)^t and assurance sum 0.99^(t-1) 0.01 / 1.03^t for t = 1..5; annuities certain
+    ' (1 - 1.03^-5)/0.03 and (1.03^5 - 1)/0.03.
+    <Theory>
+    <InlineData("sActuarialqxValue(CD60:CD190,60)", 0.01)>
+    <InlineData("sActuarialnpxValue(10,CD60:CD190,60)", 0.904382075009)>
+    <InlineData("sActuarialexValue(CD60:CD190,60)", 50.51097269958)>
+    <InlineData("sActuarialOmegaValue(CD60:CD190)", 131)>
+    <InlineData("sActuariallxValue(CD60:CD190,60,1000)", 547.15664239076)>
+    <InlineData("sActuarialdxValue(CD60:CD190,60,1000)", 5.47156642391)>
+    <InlineData("sActuarialAnnuityLiability(CE60:CE64,CD60:CD190,60,5)", 4.446773820085)>
+    <InlineData("sActuarialAssuranceLiability(CE60:CE64,CD60:CD190,60,5)", 0.044916907274)>
+    <InlineData("sActuarialAnnuityCertainPresentValue(CE60:CE64,5)", 4.579707187195)>
+    <InlineData("sActuarialAnnuityCertainFutureValue(CE60:CE64,5)", 5.30913581)>
+    Public Sub TableFromRange(formula As String, expected As Double)
+        F.Fill("CD60", Enumerable.Range(0, 131).Select(Function(x) New Object() {If(x = 130, 1, 0.01), If(x < 5, 0.03, "")}).ToArray())
+        Assert.Equal(expected, CDbl(F.Calc("=" & formula)), 9)
+    End Sub
+
+    ' A table name that is not stored, and a range one age short of a table: #VALUE!.
+    <Theory>
+    <InlineData("sActuarialqxValue(""no such table"",60)")>
+    <InlineData("sActuarialqxValue(CF60:CF189,60)")>
+    Public Sub BadTablesAreValueErrors(formula As String)
+        Assert.Equal("#VALUE!", F.Calc("=" & formula).ToString())
+    End Sub
+End Class
