@@ -252,9 +252,10 @@ Partial Public Class XLLModule1
         End Function
 
         ''' <summary>
-        ''' Soft barrier option (Hart and Ross): knocked in (or out) in proportion to how far the
-        ''' asset falls into the band between UpperBarrier and LowerBarrier. TypeFlag "cdi", "cdo",
-        ''' "pdi", "pdo".
+        ''' Soft barrier option (Hart and Ross): knocked in (or out) in proportion to how deep the
+        ''' asset goes into the band between the barriers, i.e. the average of standard barrier options
+        ''' over barriers spread evenly in the band. TypeFlag "cdi", "cdo": call, band below the asset
+        ''' and the strike; "pdi", "pdo": put, band above the asset and the strike.
         ''' </summary>
         Public Shared Function sOptions_SoftBarrier(ByVal TypeFlag As String, ByVal AssetPrice As Double, ByVal StrikePrice As Double, ByVal LowerBarrier As Double, ByVal UpperBarrier As Double, ByVal TimeToMaturity As Double, ByVal RiskFreeRate As Double, ByVal CostOfCarry As Double, ByVal Volatility As Double) As Double
             Dim S As Double = AssetPrice, X As Double = StrikePrice, L As Double = LowerBarrier, U As Double = UpperBarrier

@@ -210,6 +210,7 @@ Namespace Extreme.Statistics
         Poisson = 2
         Gamma = 3
         InverseGaussian = 4
+        NegativeBinomial = 5
     End Enum
 
     Public Enum LinkFunction
@@ -228,6 +229,8 @@ Namespace Extreme.Statistics
         Inherits UnivariateModel
         Public Property ModelFamily As ModelFamily
         Public Property LinkFunction As LinkFunction
+        ' Negative binomial (NB2) dispersion: variance m + alpha m^2, re-estimated by moments while fitting.
+        Private alpha As Double = 1
 
         Public Sub New(data As VariableCollection, dependentVariable As String, independentVariables As String())
             MyBase.New(data, dependentVariable, independentVariables)
@@ -270,6 +273,7 @@ Namespace Extreme.Statistics
             Select Case ModelFamily
                 Case ModelFamily.Binomial : Return m * (1 - m)
                 Case ModelFamily.Poisson : Return m
+                Case ModelFamily.NegativeBinomial : Return m + alpha * m * m
                 Case ModelFamily.Gamma : Return m * m
                 Case ModelFamily.InverseGaussian : Return m * m * m
                 Case Else : Return 1
@@ -285,7 +289,7 @@ Namespace Extreme.Statistics
             Dim mu0 = y.Select(Function(v)
                                    Select Case ModelFamily
                                        Case ModelFamily.Binomial : Return (v + 0.5) / 2
-                                       Case ModelFamily.Poisson : Return v + 0.1
+                                       Case ModelFamily.Poisson, ModelFamily.NegativeBinomial : Return v + 0.1
                                        Case ModelFamily.Normal : Return v
                                        Case Else : Return If(v > 0, v, ym)
                                    End Select
@@ -304,6 +308,8 @@ Namespace Extreme.Statistics
                 Dim nb = If(p > 0, xw.QR(ML.Factorization.QRMethod.Thin).Solve(z), beta)
                 Dim ev = x * nb
                 eta = ev.ToArray() : m = eta.Select(Function(e) Clamp(Mu(e))).ToArray()
+                Dim mm = m
+                If ModelFamily = ModelFamily.NegativeBinomial Then alpha = Math.Max(0.00000001, Enumerable.Range(0, n).Sum(Function(i) ((y(i) - mm(i)) ^ 2 - mm(i)) / (mm(i) * mm(i))) / Math.Max(1, n - p))
                 Dim delta = If(p > 0, (nb - beta).AbsoluteMaximum(), 0)
                 beta = nb
                 If delta < 0.0000000001 * (1 + beta.AbsoluteMaximum()) Then Exit For
@@ -311,7 +317,7 @@ Namespace Extreme.Statistics
             For i = 0 To n - 1
                 Dim d = DMu(eta(i)) : w(i) = d * d / Variance(m(i))
             Next
-            Dim fixedDisp = ModelFamily = ModelFamily.Binomial OrElse ModelFamily = ModelFamily.Poisson
+            Dim fixedDisp = ModelFamily = ModelFamily.Binomial OrElse ModelFamily = ModelFamily.Poisson OrElse ModelFamily = ModelFamily.NegativeBinomial
             Dim phi = If(fixedDisp, 1.0, Enumerable.Range(0, n).Sum(Function(i) (y(i) - m(i)) ^ 2 / Variance(m(i))) / (n - p))
             Dim xtwx = x.TransposeThisAndMultiply(ML.Matrix(Of Double).Build.DenseOfDiagonalArray(w) * x)
             Dim cov = If(p > 0, xtwx.Inverse() * phi, xtwx)
@@ -344,6 +350,10 @@ Namespace Extreme.Statistics
                     Dim nu = n / dev
                     For i = 0 To n - 1
                         s += nu * Math.Log(nu * y(i) / m(i)) - nu * y(i) / m(i) - Math.Log(y(i)) - MathNet.Numerics.SpecialFunctions.GammaLn(nu)
+                    Next
+                Case ModelFamily.NegativeBinomial
+                    For i = 0 To n - 1
+                        s += MathNet.Numerics.SpecialFunctions.GammaLn(y(i) + 1 / alpha) - MathNet.Numerics.SpecialFunctions.GammaLn(1 / alpha) - MathNet.Numerics.SpecialFunctions.GammaLn(y(i) + 1) + y(i) * Math.Log(alpha * m(i) / (1 + alpha * m(i))) - Math.Log(1 + alpha * m(i)) / alpha
                     Next
                 Case ModelFamily.InverseGaussian
                     Dim phi = Enumerable.Range(0, n).Sum(Function(i) (y(i) - m(i)) ^ 2 / (m(i) * m(i) * y(i))) / n
