@@ -30,6 +30,7 @@ Public Class ActuarialTests
 
     ' A table typed into CD60:CD190: qx = 1% up to 129, q130 = 1. Then 10p60 = 0.99^10; e60 = sum of kp60 for k = 1..70
     ' + 1/2 = 99 (1 - 0.99^70) + 0.5; omega = 131; l60 = 1000 * 0.99^60, d60 = l60 / 100. With flat 3% forwards:
+    ' forecast row 10 from age 60 is 10p60 again; a flat-rate vector holds the rate at each of the 131 ages;
     ' annuity sum (0.99/1.03)^t and assurance sum 0.99^(t-1) 0.01 / 1.03^t for t = 1..5; annuities certain
     ' (1 - 1.03^-5)/0.03 and (1.03^5 - 1)/0.03.
     <Theory>
@@ -43,6 +44,8 @@ Public Class ActuarialTests
     <InlineData("sActuarialAssuranceLiability(CE60:CE64,CD60:CD190,60,5)", 0.044916907274)>
     <InlineData("sActuarialAnnuityCertainPresentValue(CE60:CE64,5)", 4.579707187195)>
     <InlineData("sActuarialAnnuityCertainFutureValue(CE60:CE64,5)", 5.30913581)>
+    <InlineData("INDEX(sActuarialnpxForecastVector(CD60:CD190,60),10,1)", 0.904382075009)>
+    <InlineData("INDEX(sActuarialFlatRateVector(0.03),131,1)", 0.03)>
     Public Sub TableFromRange(formula As String, expected As Double)
         F.Fill("CD60", Enumerable.Range(0, 131).Select(Function(x) New Object() {If(x = 130, 1, 0.01), If(x < 5, 0.03, "")}).ToArray())
         Assert.Equal(expected, CDbl(F.Calc("=" & formula)), 9)

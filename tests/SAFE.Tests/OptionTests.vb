@@ -46,6 +46,12 @@ Public Class OptionTests
     <InlineData("EquityLinkedFXO(""c"",1.5,100,1.52,0.25,0.08,0.05,0.04,0.2,0.12,-0.4)", 2.9942961543, 0.00000001)>
     <InlineData("Swaption(""p"",4,2,0.07,0.075,2,0.06,0.2)", 0.0179644286, 0.0000000001)>
     <InlineData("VasicekBondOption(""p"",100,98,2,0.5,0.08,0.09,0.1,0.03)", 9.0045993248, 0.00000001)>
+    <InlineData("CashOrNothing(""p"",100,80,10,0.75,0.06,0,0.35)", 2.671, 0.00006)>
+    <InlineData("AssetOrNothing(""p"",70,65,0.5,0.07,0.02,0.27)", 20.2069, 0.00006)>
+    <InlineData("GapOption(""c"",50,50,57,0.5,0.09,0.09,0.2)", -0.0053, 0.00006)>
+    <InlineData("SuperShare(100,90,110,0.25,0.1,0,0.2)", 0.7389, 0.00006)>
+    <InlineData("GeometricAverageRateOption(""p"",80,80,85,0.25,0.25,0.05,0.08,0.2)", 4.6922, 0.00006)>
+    <InlineData("DoubleBarrier(""co"",100,100,50,150,0.25,0.1,0.1,0.15,0,0)", 4.3515, 0.00006)>
     Public Sub Price(call_ As String, expected As Double, tolerance As Double)
         Assert.Equal(expected, CDbl(F.Calc("=sOptions_" & call_)), tolerance)
     End Sub

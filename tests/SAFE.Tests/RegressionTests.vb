@@ -57,6 +57,7 @@ Public Class RegressionTests
     <InlineData("sGeneralizedLinearRegression_BinomialProbit_Model", "BA60:BB67", -0.674489750196, 1.34897950039)>
     <InlineData("sGeneralizedLinearRegression_BinomialComplementaryLogLog_Model", "BA60:BB67", -1.24589932371, 1.57253358369)>
     <InlineData("sGeneralizedLinearRegression_PoissonLog_Model", "BC60:BD67", 0.405465108108, 0.69314718056)>
+    <InlineData("sGeneralizedLinearRegression_NegativeBinomialLog_Model", "BC60:BD67", 0.405465108108, 0.69314718056)>
     <InlineData("sGeneralizedLinearRegression_GammaReciprocal_Model", "BC60:BD67", 0.666666666667, -0.333333333333)>
     <InlineData("sGeneralizedLinearRegression_InverseGaussianReciprocalSquared_Model", "BC60:BD67", 0.444444444444, -0.333333333333)>
     Public Sub GeneralizedLinearModels(fn As String, data As String, c As Double, x As Double)
@@ -72,6 +73,7 @@ Public Class RegressionTests
     <InlineData("sGeneralizedLinearRegression_BinomialProbit_Predicted", "BA60:BB67", 0.25, 0.75)>
     <InlineData("sGeneralizedLinearRegression_BinomialComplementaryLogLog_Predicted", "BA60:BB67", 0.25, 0.75)>
     <InlineData("sGeneralizedLinearRegression_PoissonLog_Predicted", "BC60:BD67", 1.5, 3)>
+    <InlineData("sGeneralizedLinearRegression_NegativeBinomialLog_Predicted", "BC60:BD67", 1.5, 3)>
     <InlineData("sGeneralizedLinearRegression_GammaReciprocal_Predicted", "BC60:BD67", 1.5, 3)>
     <InlineData("sGeneralizedLinearRegression_InverseGaussianReciprocalSquared_Predicted", "BC60:BD67", 1.5, 3)>
     Public Sub GeneralizedLinearPredicted(fn As String, data As String, m0 As Double, m1 As Double)
