@@ -437,7 +437,8 @@ Partial Public Class XLLModule1
             request = StockerConnection.GetResponse()
             dataStream = request.GetResponseStream()
             reader = New IO.StreamReader(dataStream)
-            Return reader.ReadToEnd.Trim()
+            HttpGetCurrentQuote = reader.ReadToEnd.Trim()
+            request.Close()
 
         End Function
 

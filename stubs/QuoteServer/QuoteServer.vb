@@ -33,15 +33,15 @@ Public Module QuoteServer
                                     Dim c = l.GetContext()
                                     ThreadPool.QueueUserWorkItem(Sub() Serve(c))
                                 Loop
-                            Catch When Not l.IsListening
+                            Catch ' closed by Stop
                             End Try
                         End Sub) With {.IsBackground = True}.Start()
     End Sub
 
     Public Sub [Stop]()
-        If Listener Is Nothing Then Return
-        Listener.Close()
+        Dim l = Listener
         Listener = Nothing
+        If l IsNot Nothing Then l.Close()
     End Sub
 
     Private Function Load(file As String) As IEnumerable(Of String())
@@ -61,13 +61,16 @@ Public Module QuoteServer
             status = If(TypeOf ex Is KeyNotFoundException, 404, 400) : type = "application/json"
             body = "{""error"":{""lang"":""en-US"",""description"":" & Js(ex.Message) & "}}"
         End Try
-        Dim b = Encoding.UTF8.GetBytes(body)
-        c.Response.StatusCode = status
-        c.Response.KeepAlive = False
-        c.Response.ContentType = type & "; charset=utf-8"
-        c.Response.ContentLength64 = b.Length
-        c.Response.OutputStream.Write(b, 0, b.Length)
-        c.Response.Close()
+        Try
+            Dim b = Encoding.UTF8.GetBytes(body)
+            c.Response.StatusCode = status
+            c.Response.KeepAlive = False
+            c.Response.ContentType = type & "; charset=utf-8"
+            c.Response.ContentLength64 = b.Length
+            c.Response.OutputStream.Write(b, 0, b.Length)
+            c.Response.Close()
+        Catch ' the client went away
+        End Try
     End Sub
 
     Private Function Prices(symbol As String) As List(Of String())
