@@ -5,6 +5,7 @@ Public Class StartTests
 
     Public Sub New(f As HostFixture)
         Me.F = f
+        CType(f.App.ActiveWorkbook.Worksheets("Sheet1"), Microsoft.Office.Interop.Excel.Worksheet).Activate()
     End Sub
 
     <Fact>

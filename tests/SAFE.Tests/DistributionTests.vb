@@ -1,0 +1,140 @@
+' Group 1: univariate distributions (density, distribution function, inverse, log-likelihood, fit, ranking) and special functions.
+<Collection("host")>
+Public Class DistributionTests
+    Private ReadOnly F As HostFixture
+    Private Shared ReadOnly Y As Object() = {0.8, 1.3, 2.1, 2.7, 3.2, 1.9, 4.5, 2.2, 3.8, 1.1, 2.9, 5.6, 1.7, 3.3, 2.4, 6.1, 2.0, 3.5, 1.5, 2.6}
+    Private Shared ReadOnly X As Object() = {1, 2, 2, 3, 3, 3, 4, 4, 5, 6, 1, 2, 3, 7, 2, 4, 3, 5, 2, 8}
+
+    Public Sub New(f As HostFixture)
+        Me.F = f
+        f.Fill("AY1", Enumerable.Range(0, 20).Select(Function(i) New Object() {X(i), Y(i)}).ToArray())
+    End Sub
+
+    ' Every family: density (probability for discrete ones) at x, distribution function at x and inverse at 0.3.
+    ' References computed independently (mpmath, 20 digits) from the textbook formulas: pmf sums for discrete families,
+    ' quadrature for Hyperbolic/NIG, the normal-kernel estimate with h = (4 s^5 / 3n)^(1/5) for KernelNormal, bisection
+    ' on the distribution function for the inverses (discrete: least k with F(k) >= 0.3). TStudentGeneralized and
+    ' TStudentStandardized read standard_dev as the t scale in the density but as the standard deviation elsewhere.
+    <Theory>
+    <InlineData("DiscreteUniform", "1,6", 3, 0.166666666667, 0.5, 2)>
+    <InlineData("DiscreteWeighted", "{1,2,3},{0.2,0.3,0.5}", 2, 0.3, 0.5, 2)>
+    <InlineData("Poisson", "3", 2, 0.224041807655, 0.423190081127, 2)>
+    <InlineData("Binomial", "10,0.4", 3, 0.214990848, 0.3822806016, 3)>
+    <InlineData("NegativeBinomial", "3,0.5", 2, 0.1875, 0.5, 1)>
+    <InlineData("Hypergeometric", "5,4,20", 2, 0.216718266254, 0.968008255934, 1)>
+    <InlineData("Geometric", "0.3", 2, 0.147, 0.657, 0)>
+    <InlineData("StandardNormal", "", 1, 0.241970724519, 0.841344746069, -0.524400512708)>
+    <InlineData("Normal", "0,2", 1, 0.176032663382, 0.691462461274, -1.04880102542)>
+    <InlineData("TStudent", "4", 1.5, 0.12288, 0.896, -0.56864906305)>
+    <InlineData("TStudentGeneralized", "1,2,4", 1.5, 0.180371457826, 0.629239471846, 0.195808782804)>
+    <InlineData("TStudentStandardized", "4", 1.5, 0.12288, 0.949404246391, -0.402095608598)>
+    <InlineData("Cauchy", "0,2", 1, 0.127323954474, 0.64758361765, -1.45308505601)>
+    <InlineData("Triangular", "0,2,4", 1, 0.25, 0.125, 1.54919333848)>
+    <InlineData("Lognormal", "0,1", 1.5, 0.244973651711, 0.657432169485, 0.59191010061)>
+    <InlineData("Gumbel", "0,2", 1, 0.165352149445, 0.545239211893, -0.371253517725)>
+    <InlineData("Beta", "2,3", 0.3, 1.764, 0.3483, 0.272383942075)>
+    <InlineData("Uniform", "", 0.3, 1, 0.3, 0.3)>
+    <InlineData("Pert", "0,2,4", 1, 0.263671875, 0.103515625, 1.55927340212)>
+    <InlineData("KernelNormal", "{0,1,2,3,5}", 1, 0.162924247444, 0.318237446161, 0.887139269497)>
+    <InlineData("PiecewiseLinear", "0,4,{1,2,3},{0.1,0.5,0.8}", 1.5, 0.4, 0.3, 1.5)>
+    <InlineData("Pareto", "2,1", 3, 0.0740740740741, 0.888888888889, 1.19522860933)>
+    <InlineData("GeneralizedPareto", "0.5,1,0", 1, 0.296296296296, 0.555555555556, 0.390457218669)>
+    <InlineData("ChiSquare", "3", 2, 0.20755374871, 0.427593295529, 1.42365224304)>
+    <InlineData("Erlang", "3,1.5", 2, 0.156205711476, 0.150631443849, 2.87066369119)>
+    <InlineData("Exponential", "0.5", 2, 0.183939720586, 0.632120558829, 0.713349887877)>
+    <InlineData("F", "5,10", 1.5, 0.286458626661, 0.726713484524, 0.602603110836)>
+    <InlineData("Gamma", "3,1.5,0", 2, 0.156205711476, 0.150631443849, 2.87066369119)>
+    <InlineData("Laplace", "0,2", 1, 0.151632664928, 0.696734670144, -1.02165124753)>
+    <InlineData("Logistic", "0,2", 1, 0.117501856101, 0.622459331202, -1.69459572077)>
+    <InlineData("Rayleigh", "2", 1, 0.220624225646, 0.117503097415, 1.6892008618)>
+    <InlineData("TransformedBeta", "2,3,1.5,2", 1, 0.329218106996, 0.0864197530864, 1.44598654226)>
+    <InlineData("Burr", "2,3,2", 1, 0.526748971193, 0.20987654321, 1.16023104659)>
+    <InlineData("InverseBurr", "2,3,2", 1, 0.0384, 0.008, 2.84612360412)>
+    <InlineData("InversePareto", "3,2", 1, 0.0740740740741, 0.037037037037, 4.05020978497)>
+    <InlineData("LogLogistic", "3,2,0", 2, 0.375, 0.5, 1.50789488226)>
+    <InlineData("Paralogistic", "2,3,2", 1, 0.512, 0.36, 0.883693633188)>
+    <InlineData("Weibull", "1.5,2,0", 2, 0.275909580879, 0.632120558829, 1.00587742983)>
+    <InlineData("Hyperbolic", "0,2,0.5,1", 1, 0.310176799081, 0.736934062491, -0.0535017280711)>
+    <InlineData("InverseGamma", "3,2", 1, 0.541341132946, 0.676676416183, 0.55316348215)>
+    <InlineData("InverseGaussian", "2,3", 1, 0.474908849633, 0.287386744405, 1.02669710968)>
+    <InlineData("Wald", "2", 1, 0.564189583548, 0.627697838155, 0.570399933736)>
+    <InlineData("Maxwell", "2", 1, 0.0880163316911, 0.0308595957837, 2.38633798364)>
+    <InlineData("NormalInverseGaussian", "0,2,0.5,1", 1, 0.254138404563, 0.862479568336, -0.113419390549)>
+    <InlineData("TransformedGamma", "2,3,2", 1, 0.0413670423087, 0.00719098459233, 2.06290049875)>
+    <InlineData("Logarithmic", "0.4", 2, 0.156609215118, 0.939655290706, 1)>
+    Public Sub DensityDistributionInverse(family As String, pars As String, x As Double, pdf As Double, cdf As Double, inv As Double)
+        Dim p = If(pars = "", "", "," & pars)
+        Assert.Equal(pdf, CDbl(F.Calc($"=sPDF_{family}({x}{p})")), 7)
+        Assert.Equal(cdf, CDbl(F.Calc($"=sCDF_{family}({x}{p})")), 7)
+        Assert.Equal(inv, CDbl(F.Calc($"=sINV_{family}(0.3{p})")), 7)
+    End Sub
+
+    ' Sums of log densities over the 20 data points at the given parameters (references: mpmath).
+    <Theory>
+    <InlineData("Normal", "AZ1:AZ20,2,1.5", -37.5102950485)>
+    <InlineData("Exponential", "AZ1:AZ20,0.5", -41.4629436112)>
+    <InlineData("Gamma", "AZ1:AZ20,2,1.5,0", -35.2136715288)>
+    <InlineData("Weibull", "AZ1:AZ20,1.5,3,0", -35.1882846981)>
+    <InlineData("Poisson", "AY1:AY20,3", -40.3398334946)>
+    Public Sub LogLikelihood(family As String, args As String, expected As Double)
+        Assert.Equal(expected, CDbl(F.Calc($"=sLOGLIK_{family}({args})")), 7)
+    End Sub
+
+    ' Maximum-likelihood fits: normal mean and population sd (2.76, 1.37927517); lognormal the same on the logs;
+    ' exponential rate 1/mean; inverse Gaussian mu = mean, lambda = n / sum(1/x - 1/mean); Gumbel solves
+    ' beta = mean - sum(x e^(-x/beta)) / sum(e^(-x/beta)), mu = -beta ln(mean(e^(-x/beta))); Poisson: the mean 3.5.
+    <Theory>
+    <InlineData("Normal", "AZ", 2.76, 1.37927517197, 0.000001)>
+    <InlineData("Lognormal", "AZ", 0.890246639777, 0.510742857408, 0.000001)>
+    <InlineData("InverseGaussian", "AZ", 2.76, 9.3479386695, 0.00001)>
+    <InlineData("Gumbel", "AZ", 2.13540550355, 1.04930208992, 0.00001)>
+    <InlineData("Exponential", "AZ", 0.36231884058, 0.36231884058, 0.000001)>
+    <InlineData("Poisson", "AY", 3.5, 3.5, 0.001)>
+    Public Sub Fit(family As String, col As String, p1 As Double, p2 As Double, tol As Double)
+        Dim r = F.CalcArray("AA30:AB30", $"=sFIT_{family}({col}1:{col}20)")
+        Assert.InRange(CDbl(r(1, 1)), p1 - tol, p1 + tol)
+        Assert.InRange(CDbl(r(1, 2)), p2 - tol, p2 + tol)
+    End Sub
+
+    ' Ranked by AIC = 2k - 2 ln L at the fitted parameters (lognormal: 4 - 2(-32.7459...) = 69.4918); a one-parameter fit
+    ' (Exponential: 2 - 2(-40.3046...) = 82.6092) is ranked too, and a name it does not know comes last with no AIC.
+    <Fact>
+    Public Sub RankDistributions()
+        F.Fill("AX1", {New Object() {"Normal"}, New Object() {"Lognormal"}, New Object() {"Exponential"}, New Object() {"Nonesuch"}})
+        Dim r = F.CalcArray("AA32:AF36", "=sRankDistributions(AZ1:AZ20,AX1:AX4)")
+        Assert.Equal({"Lognormal", "Normal", "Exponential"}, {r(2, 2), r(3, 2), r(4, 2)})
+        Assert.Equal(69.4918457233, CDbl(r(2, 3)), 7)
+        Assert.Equal(82.6092271892, CDbl(r(4, 3)), 7)
+        Assert.Equal("*", r(5, 3))
+    End Sub
+
+    ' Arguments the functions refuse themselves, and a text cell where a number is expected.
+    <Theory>
+    <InlineData("=sLOGLIK_Normal(AZ1:AZ20,0,-1)", "#VALUE!")>
+    <InlineData("=sCDF_TStudentGeneralized(1,0,1,2)", "#VALUE!")>
+    <InlineData("=sPDF_Pert(1,2,0,4)", "#NUM!")>
+    <InlineData("=sINV_Pert(1,0,2,4)", "#NUM!")>
+    <InlineData("=sPDF_DiscreteWeighted(2,{1,2,3},{0.2,0.3,0.4})", "#NUM!")>
+    <InlineData("=sRAND_Beta(0,3)", "#VALUE!")>
+    <InlineData("=sPDF_Normal(""a"",0,1)", "#VALUE!")>
+    Public Sub RefusedArguments(formula As String, expected As String)
+        Assert.Equal(expected, F.Calc(formula).ToString())
+    End Sub
+
+    ' Special functions (references: mpmath): erf, erfc and their inverses, Gamma(4.5) = 105 sqrt(pi) / 16, ln 9!,
+    ' B(2,3) = 1/12, the unregularised incomplete beta B(0.4; 2,3), the regularised P(2, 1.5) = 1 - 2.5 e^-1.5, 17 mod 5.
+    <Theory>
+    <InlineData("=sErrorFunction(0.5)", 0.520499877813)>
+    <InlineData("=sComplementaryErrorFunction(0.5)", 0.479500122187)>
+    <InlineData("=sInverseErrorFunction(0.520499877813)", 0.5)>
+    <InlineData("=sInverseComplementaryErrorFunction(0.479500122187)", 0.5)>
+    <InlineData("=sGammaFunction(4.5)", 11.6317283966)>
+    <InlineData("=sGammaFunctionLn(10)", 12.8018274801)>
+    <InlineData("=sBetaFunction(2,3)", 0.0833333333333)>
+    <InlineData("=sIncompleteBetaFunction(2,3,0.4)", 0.0437333333333)>
+    <InlineData("=sIncompleteGamma(2,1.5)", 0.442174599629)>
+    <InlineData("=sRemainder(17,5)", 2)>
+    Public Sub SpecialFunction(formula As String, expected As Double)
+        Assert.Equal(expected, CDbl(F.Calc(formula)), 9)
+    End Sub
+End Class

@@ -1,0 +1,75 @@
+' Group 4: matrices and vectors. A = [[4,1,2],[1,3,0],[2,0,5]] (symmetric, det 43), B = [[1,2],[3,4],[5,6]], v = (3,1,4,1,5).
+<Collection("host")>
+Public Class MatrixTests
+    Private ReadOnly F As HostFixture
+
+    Public Sub New(f As HostFixture)
+        Me.F = f
+        f.Fill("AA60", {New Object() {4, 1, 2, Nothing, 1, 2, Nothing, 3}, New Object() {1, 3, 0, Nothing, 3, 4, Nothing, 1},
+                        New Object() {2, 0, 5, Nothing, 5, 6, Nothing, 4}, New Object() {Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, 1},
+                        New Object() {Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, 5}})
+        f.Sheet.Range("AA66:AK71").ClearContents()
+    End Sub
+
+    ' Expected values by hand: inverse = adj(A)/43; products; Cholesky L with L L' = A (sqrt(11)/2, -1/sqrt(11), sqrt(43/11));
+    ' LU with partial pivoting (no row swaps here): l21 = 1/4, l31 = 1/2, l32 = -2/11, u33 = 43/11; eigenvalues of A are the roots
+    ' of t^3 - 12t^2 + 42t - 43; singular values of B are sqrt((91 +- sqrt(8185))/2); pseudo-inverse (B'B)^-1 B'; sample
+    ' covariance and correlation of the columns; log returns down the columns of B; sorting and ordering of v.
+    <Theory>
+    <InlineData("=sMxInv(AA60:AC62)", "AA66:AC68", "15,-5,-6,-5,16,2,-6,2,11", 43)>
+    <InlineData("=sMxMult(AA60:AC62,AE60:AF62)", "AA66:AB68", "17,24,10,14,27,34", 1)>
+    <InlineData("=sMxSolve(AA60:AC62,AE60:AF62)", "AA66:AB68", "-30,-26,53,66,55,62", 43)>
+    <InlineData("=sMxDecompositionCholesky(AA60:AC62)", "AA66:AC68", "2,0,0,0.5,1.65831239518,0,1,-0.301511344578,1.97714210645", 1)>
+    <InlineData("=sMxDecompositionLU(AA60:AC62,""L"")", "AA66:AC68", "1,0,0,0.25,1,0,0.5,-0.181818181818,1", 1)>
+    <InlineData("=sMxDecompositionLU(AA60:AC62,""U"")", "AA66:AC68", "4,1,2,0,2.75,-0.5,0,0,3.90909090909", 1)>
+    <InlineData("=sMxDecompositionEigen(AA60:AC62,""L"")", "AA66:AA68", "6.66907908828,3.47602360292,1.8548973088", 1)>
+    <InlineData("=sMxDecompositionSingularValue(AE60:AF62,""D"")", "AA66:AB68", "9.52551809157,0,0,0.514300580659,0,0", 1)>
+    <InlineData("=sMxPseudoInverse(AE60:AF62)", "AA66:AC67", "-16,-4,8,13,4,-5", 12)>
+    <InlineData("=sMxCovariance(AE60:AF62)", "AA66:AB67", "4,4,4,4", 1)>
+    <InlineData("=sMxCorrelation(AA60:AC62)", "AA66:AC68", "1,-0.5,0.216777492381,-0.5,1,-0.953820966477,0.216777492381,-0.953820966477,1", 1)>
+    <InlineData("=sMxReturnsCompound(AE60:AF62)", "AA66:AB67", "1.09861228867,0.69314718056,0.510825623766,0.405465108108", 1)>
+    <InlineData("=sMxT(AE60:AF62)", "AA66:AC67", "1,3,5,2,4,6", 1)>
+    <InlineData("=sMxStackUp(AE60:AF62)", "AA66:AA71", "1,3,5,2,4,6", 1)>
+    <InlineData("=sMxBindRows(AE60:AF61,AE62:AF62)", "AA66:AB68", "1,2,3,4,5,6", 1)>
+    <InlineData("=sMxGetSubMatrix(AA60:AC62,2,3,2,3)", "AA66:AB67", "3,0,0,5", 1)>
+    <InlineData("=sMxOrderBy(AA60:AC62,1)", "AA66:AC68", "1,3,0,2,0,5,4,1,2", 1)>
+    <InlineData("=sMxElementApply(AA60:AC62,""x^2"",""x"")", "AA66:AC68", "16,1,4,1,9,0,4,0,25", 1)>
+    <InlineData("=sMxRowApply(AA60:AC62,""SUM(x)"",""x"")", "AA66:AA68", "7,4,7", 1)>
+    <InlineData("=sVecSort(AH60:AH64)", "AA66:AE66", "1,1,3,4,5", 1)>
+    <InlineData("=sVecSort(AH60:AH64,FALSE)", "AA66:AE66", "5,4,3,1,1", 1)>
+    <InlineData("=sVecOrder(AH60:AH64)", "AA66:AE66", "3,1,4,1,5", 1)>
+    Public Sub ArrayResult(formula As String, block As String, expected As String, divisor As Double)
+        Dim r = F.CalcArray(block, formula).Cast(Of Object)().Select(Function(x) CDbl(x)).ToArray()
+        Dim e = expected.Split(","c).Select(Function(s) Double.Parse(s, Globalization.CultureInfo.InvariantCulture) / divisor).ToArray()
+        Assert.Equal(e.Length, r.Length)
+        For i = 0 To e.Length - 1
+            Assert.Equal(e(i), r(i), 9)
+        Next
+    End Sub
+
+    <Theory>
+    <InlineData("=sMxSumElements(AA60:AC62)", 18.0)>
+    <InlineData("=sMxCount(AA60:AC62)", 9.0)>
+    <InlineData("=sMxGetElement(AA60:AC62,3,1)", 2.0)>
+    <InlineData("=sMxIsSymmetric(AA60:AC62)", True)>
+    <InlineData("=sMxIsPositiveDefinite(AA60:AC62)", True)>
+    <InlineData("=sMxIsPositiveDefinite(AE60:AF61)", False)>
+    <InlineData("=sMxIsSingular(AA60:AC62)", False)>
+    <InlineData("=sMxIsEqual(AA60:AC62,AA60:AC62)", True)>
+    Public Sub ScalarResult(formula As String, expected As Object)
+        Assert.Equal(expected, F.Calc(formula))
+    End Sub
+
+    ' Sizes that do not fit (non-square inverse and Cholesky of a non-positive-definite matrix, 3x2 times 3x2, a 5-row
+    ' right-hand side for a 3x3 system) and a text cell in a matrix give #VALUE!.
+    <Theory>
+    <InlineData("=sMxInv(AE60:AF62)")>
+    <InlineData("=sMxMult(AE60:AF62,AE60:AF62)")>
+    <InlineData("=sMxSolve(AA60:AC62,AH60:AH64)")>
+    <InlineData("=sMxDecompositionCholesky(AE60:AF61)")>
+    <InlineData("=sMxInv(AJ60:AK61)")>
+    Public Sub RefusedArguments(formula As String)
+        F.Fill("AJ60", {New Object() {1, 2}, New Object() {"x", 4}})
+        Assert.Equal("#VALUE!", F.Calc(formula).ToString())
+    End Sub
+End Class
