@@ -675,7 +675,7 @@ Partial Public Class AddinModule
                                                 & ")" _
                                                 & strformulaSeparator _
                                                 & strInflationAddress _
-                                                & strformulaSeparator _
+                                                & strformulaSeparator & strformulaSeparator _
                                                 & strBenefit_ConvRateAddress)
 
 
@@ -871,7 +871,7 @@ Partial Public Class AddinModule
                                                 & strInflationAddress _
                                                 & strformulaSeparator _
                                                 & strExtraWorkerContributionAddress _
-                                                & strformulaSeparator _
+                                                & strformulaSeparator & strformulaSeparator _
                                                 & strBenefit_ConvRateAddress)
 
             End Select

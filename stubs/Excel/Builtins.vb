@@ -144,6 +144,10 @@ Namespace Microsoft.Office.Interop.Excel
                 Case "RAND"
                     app.MarkVolatile()
                     Return Rnd.NextDouble()
+                Case "NORMSINV", "NORM.S.INV"
+                    Dim p = Num(Arg(a, 0))
+                    If p <= 0 OrElse p >= 1 Then Throw NumErr()
+                    Return Distributions.Normal.InvCDF(0, 1, p)
                 Case "TODAY", "NOW"
                     app.MarkVolatile()
                     Return If(n = "TODAY", Date.Today, Date.Now).ToOADate()
