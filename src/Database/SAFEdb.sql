@@ -4,7 +4,52 @@ CREATE TABLE GlobalPersistentVariablesTable (VariableName NVARCHAR(100) COLLATE 
 INSERT INTO GlobalPersistentVariablesTable VALUES ('PersistentCalendarName', 0, 'TARGET'), ('Variable1', 0, ''), ('Variable2', 0, ''), ('Variable3', 0, '');
 
 CREATE TABLE CalendarNames (CalendarNumber INT PRIMARY KEY, CalendarName NVARCHAR(100));
-INSERT INTO CalendarNames VALUES (1, 'TARGET');
+-- The task pane's calendar list: TARGET with its holidays, the others with New Year's Day only (sample data).
+INSERT INTO CalendarNames VALUES (1, 'TARGET'),
+ (2, 'Argentina (Exchange)'),
+ (3, 'Australia'),
+ (4, 'Brazil (Exchange)'),
+ (5, 'Brazil (Settlement)'),
+ (6, 'Canada (Settlement)'),
+ (7, 'Canada (Exchange)'),
+ (8, 'China'),
+ (9, 'China (Exchange)'),
+ (10, 'Czech Republic (Exchange)'),
+ (11, 'Denmark'),
+ (12, 'Finland'),
+ (13, 'Germany (Eurex)'),
+ (14, 'Germany (Frankfurt)'),
+ (15, 'Germany (Settlement)'),
+ (16, 'Germany (Xetra)'),
+ (17, 'Hong Kong (Exchange)'),
+ (18, 'Hungary'),
+ (19, 'Iceland (Exchange)'),
+ (20, 'India (Exchange)'),
+ (21, 'Indonesia (Exchange)'),
+ (22, 'Italy (Exchange)'),
+ (23, 'Italy (Settlement)'),
+ (24, 'Japan'),
+ (25, 'Mexican (Exchange)'),
+ (26, 'New Zealand'),
+ (27, 'Norway'),
+ (28, 'Poland'),
+ (29, 'Russia (Settlement)'),
+ (30, 'Singapore (Exchange)'),
+ (31, 'Slovakia (Exchange)'),
+ (32, 'South Africa'),
+ (33, 'South Korea (Exchange)'),
+ (34, 'Sweden'),
+ (35, 'Switzerland'),
+ (36, 'Taiwan (Exchange)'),
+ (37, 'Turkey'),
+ (38, 'Ukraine (Exchange)'),
+ (39, 'United Kingdom (Exchange)'),
+ (40, 'United Kingdom (Metals)'),
+ (41, 'United Kingdom (Settlement)'),
+ (42, 'United States (Government Bond)'),
+ (43, 'United States (NERC)'),
+ (44, 'United States (NYSE)'),
+ (45, 'United States (Settlement)');
 CREATE TABLE Calendars (CalendarNumber INT, Holidays INT, Description NVARCHAR(100));
 INSERT INTO Calendars VALUES (1, 45292, 'New Year 2024'), (1, 45380, 'Good Friday 2024'), (1, 45383, 'Easter Monday 2024'),
  (1, 45413, 'Labour Day 2024'), (1, 45651, 'Christmas 2024'), (1, 45652, 'Boxing Day 2024'),
@@ -12,6 +57,7 @@ INSERT INTO Calendars VALUES (1, 45292, 'New Year 2024'), (1, 45380, 'Good Frida
  (1, 45778, 'Labour Day 2025'), (1, 46016, 'Christmas 2025'), (1, 46017, 'Boxing Day 2025'),
  (1, 46023, 'New Year 2026'), (1, 46115, 'Good Friday 2026'), (1, 46118, 'Easter Monday 2026'),
  (1, 46143, 'Labour Day 2026'), (1, 46381, 'Christmas 2026');
+INSERT INTO Calendars SELECT CalendarNumber, Holiday, 'New Year' FROM CalendarNames, (SELECT 45292 AS Holiday UNION SELECT 45658 UNION SELECT 46023) WHERE CalendarNumber > 1;
 
 CREATE TABLE ActuarialTableNames (TableNumber INT PRIMARY KEY, TableName NVARCHAR(100) COLLATE NOCASE, Kind NVARCHAR(50), Year INT, Country NVARCHAR(50),
  Sex NVARCHAR(10), Basis NVARCHAR(50), Provider NVARCHAR(100), Description NVARCHAR(255));
