@@ -511,7 +511,7 @@ Partial Public Class AddinModule
                 End If
 
                 If Not cIsNumericRange(TargetCell) Then
-                    FirstTimeSeriesObservation = TargetCell.Offset(1, 0)
+                    TargetCell = TargetCell.Offset(1, 0) : FirstTimeSeriesObservation = TargetCell
                 Else
                     FirstTimeSeriesObservation = TargetCell
                 End If

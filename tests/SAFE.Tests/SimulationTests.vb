@@ -73,8 +73,8 @@ Public Class SimulationTests
 
     <Fact>
     Public Sub FrozenSimulationKeepsItsDataAndClearRemovesIt()
-        Dim s1 = AddAndRun("A1", 10)
-        Dim kept = SimData(s1)(0, 0, 9)
+        Dim s1 = AddAndRun("A1", 20)
+        Dim kept = SimData(s1)(0, 0, 19)
         Dim tree = D.Ctl(Of TreeView)("TreeViewSimulations")
         tree.SelectedNode = tree.Nodes("Simulations").Nodes(0)
         D.Click("BtnFreezeSimulation")
@@ -83,11 +83,11 @@ Public Class SimulationTests
         D.Click("BtnNewSimulation")
         Dim sim = D.Ctl(Of ComboBox)("ComboBoxSimulations1")
         sim.Items.Add(s1 + 2) : sim.SelectedItem = s1 + 2
-        D.AnswerNextDialog("5")
+        D.AnswerNextDialog("14")
         D.Click("BtnStartSimulation")
-        Assert.Equal(5, SimSampleSize(s1 + 1))
-        Assert.Equal(10, SimSampleSize(s1))
-        Assert.Equal(kept, SimData(s1)(0, 0, 9))
+        Assert.Equal(14, SimSampleSize(s1 + 1))
+        Assert.Equal(20, SimSampleSize(s1))
+        Assert.Equal(kept, SimData(s1)(0, 0, 19))
         tree.SelectedNode = tree.Nodes("Simulations").Nodes(0)
         D.Click("BtnExcludeSimulation")
         Assert.Equal(0, SimLoaded(s1))
