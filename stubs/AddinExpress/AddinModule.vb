@@ -1,5 +1,4 @@
 ' Stand-in for Add-in Express (AddinExpress.MSO): the COM add-in module, its ribbon/command-bar controls and enums.
-Imports System.ComponentModel
 
 Namespace AddinExpress.MSO
 

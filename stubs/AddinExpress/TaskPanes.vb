@@ -1,5 +1,4 @@
 ' Stand-in for Add-in Express (AddinExpress.XL): Excel task panes, their manager and items.
-Imports System.ComponentModel
 Imports AddinExpress.MSO
 
 Namespace AddinExpress.XL

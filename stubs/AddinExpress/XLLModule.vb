@@ -1,7 +1,4 @@
 ' Stand-in for Add-in Express (AddinExpress.MSO): the XLL module, function descriptors and the Excel C-API values.
-Imports System.ComponentModel
-Imports System.Globalization
-Imports System.Reflection
 Imports Microsoft.Office.Interop.Excel
 
 Namespace AddinExpress.MSO

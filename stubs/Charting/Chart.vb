@@ -1,9 +1,5 @@
 ' Stand-in for System.Windows.Forms.DataVisualization.Charting (MSChart), whose Mono copy throws NotImplementedException
 ' from BeginInit, AddXY and most other members: the chart model the add-in fills, drawn with GDI+.
-Imports System.ComponentModel
-Imports System.Collections.ObjectModel
-Imports System.Drawing.Drawing2D
-Imports System.Runtime.Serialization.Formatters.Binary
 
 Namespace System.Windows.Forms.DataVisualization.Charting
 

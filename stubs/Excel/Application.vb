@@ -1,5 +1,4 @@
 ' Stand-in for Excel: the application, workbooks, sheets and the window (in memory, no COM).
-Imports System.Reflection
 
 Namespace Microsoft.Office.Interop.Excel
 

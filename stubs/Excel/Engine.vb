@@ -1,7 +1,4 @@
 ' Stand-in for Excel: cell errors, cell storage, the formula parser and evaluator, and recalculation.
-Imports System.Globalization
-Imports System.Reflection
-Imports System.Text.RegularExpressions
 
 Namespace Microsoft.Office.Interop.Excel
 

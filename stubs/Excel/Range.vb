@@ -1,6 +1,4 @@
 ' Stand-in for Excel: Range (cells, values, formulas, array formulas, addresses, copy/paste) and its formats and comments.
-Imports System.Globalization
-Imports System.Text.RegularExpressions
 Imports Microsoft.Office.Core
 
 Namespace Microsoft.Office.Interop.Excel

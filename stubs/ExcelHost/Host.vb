@@ -1,9 +1,5 @@
 ' Stand-in for Excel loading the add-in: starts the Excel stand-in, loads AddinModule and XLLModule1 as Excel/Add-in Express
 ' would, then takes typed commands from standard input.
-Imports System.Globalization
-Imports System.Text
-Imports System.Text.RegularExpressions
-Imports System.Windows.Forms
 Imports AddinExpress.MSO
 Imports AddinExpress.XL
 

@@ -1,7 +1,4 @@
 ' Actuarial tab jobs, behind the licence check: the module's routines and the table form, called as the task pane calls them.
-Imports System.Data
-Imports System.Reflection
-Imports System.Windows.Forms
 Imports Microsoft.Office.Interop.Excel
 
 <Collection("host")>

@@ -1,7 +1,5 @@
 ' Econometrics tab of the task pane: command builder and history, quick analysis run, model tables and comparisons,
 ' re-plots from the charts' menus, series preview. Data: y = 2 + 3x -/+ 0.5 (odd/even x), x = 1..30, headers in row 1.
-Imports System.Windows.Forms
-Imports System.Windows.Forms.DataVisualization.Charting
 
 <Collection("host")>
 Public Class EconometricsPaneTests

@@ -1,7 +1,5 @@
 ' General ("+") tab of the task pane: matrix select/reshape/generate/common operations, level curve, sensitivity,
 ' integrate, and the charts: palettes, formatting, zoom, copy to sheet, values to grid. A = [[1,2,3],[4,5,6],[10,8,9]] at A1.
-Imports System.Windows.Forms
-Imports System.Windows.Forms.DataVisualization.Charting
 
 <Collection("host")>
 Public Class GeneralToolsTests

@@ -1,7 +1,5 @@
 ' Drives the add-in behind its licence check as a user would: the module's ribbon handlers, a task pane of its own
 ' (the Add-in Express pane is disabled while unlicensed) and the forms they open, on a new worksheet for each test.
-Imports System.Reflection
-Imports System.Windows.Forms
 Imports Excel = Microsoft.Office.Interop.Excel
 
 Public Class PaneDriver

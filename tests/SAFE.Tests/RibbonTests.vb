@@ -1,6 +1,5 @@
 ' Ribbon jobs of the add-in module, run through its own handlers behind the licence check: expand an array formula,
 ' formulas in comments, evaluation time, insert function, about.
-Imports System.Windows.Forms
 
 <Collection("host")>
 Public Class RibbonTests

@@ -1,7 +1,5 @@
 ' Simulation tab of the task pane: add cells, run (the number of runs answered in VB's InputBox), stop, freeze, clear,
 ' plots and summary, a result node dropped on the sheet, templates inserted and a distribution fitted.
-Imports System.Windows.Forms
-Imports System.Windows.Forms.DataVisualization.Charting
 Imports SAFE.SAFESimulationsGlobals
 
 <Collection("host")>

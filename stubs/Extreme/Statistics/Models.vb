@@ -1,5 +1,4 @@
 ' Stand-in for the Extreme numerics library: model parameters, UnivariateModel, linear (with stepwise), logistic and generalized linear models.
-Imports System.Collections.ObjectModel
 Imports Extreme.Mathematics
 Imports MathNet.Numerics.Distributions
 Imports ML = MathNet.Numerics.LinearAlgebra

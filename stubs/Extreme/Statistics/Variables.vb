@@ -1,5 +1,4 @@
 ' Stand-in for the Extreme numerics library: NumericalVariable, its transforms, VariableCollection, MissingValueAction.
-Imports System.Collections.ObjectModel
 Imports MStat = MathNet.Numerics.Statistics.Statistics
 
 Namespace Extreme.Statistics
