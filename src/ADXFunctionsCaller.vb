@@ -79,7 +79,7 @@ Partial Friend Class XLLContainer
         ' ByCol keeps the column.
         If Not sIsMissing(ByCol) Then
             If ByCol = False Then
-                ResultArray = sMxT(ResultArray)
+                ResultArray = Transpose(ResultArray)
             End If
         End If
 
@@ -134,7 +134,7 @@ Partial Friend Class XLLContainer
 
         If Not sIsMissing(ByCol) Then
             If ByCol = False Then
-                ResultArray = sMxT(ResultArray)
+                ResultArray = Transpose(ResultArray)
             End If
         End If
 

@@ -2444,7 +2444,7 @@ Partial Public Class AddinModule
 
                         ' The transposed array is written into a one-row block of k cells, so it
                         ' has to come back with one row and k columns.
-                        vTenor = XLLModule1.XLLContainer.sMxT(vTenor)
+                        vTenor = XLLModule1.XLLContainer.Transpose(vTenor)
 
                     Else
 
@@ -3144,7 +3144,7 @@ Partial Public Class AddinModule
 
                         k = UBound(vTenor)
 
-                        vTenor = XLLModule1.XLLContainer.sMxT(vTenor)
+                        vTenor = XLLModule1.XLLContainer.Transpose(vTenor)
 
                     Else
 
@@ -3163,7 +3163,7 @@ Partial Public Class AddinModule
 
                         kc = UBound(vFC)
 
-                        vFC = XLLModule1.XLLContainer.sMxT(vFC)
+                        vFC = XLLModule1.XLLContainer.Transpose(vFC)
 
                     Else
 
@@ -3663,7 +3663,7 @@ Partial Public Class AddinModule
 
                         k = UBound(vTenor)
 
-                        vTenor = XLLModule1.XLLContainer.sMxT(vTenor)
+                        vTenor = XLLModule1.XLLContainer.Transpose(vTenor)
 
                     Else
 
@@ -3680,7 +3680,7 @@ Partial Public Class AddinModule
 
                         kc = UBound(vFC)
 
-                        vFC = XLLModule1.XLLContainer.sMxT(vFC)
+                        vFC = XLLModule1.XLLContainer.Transpose(vFC)
 
                     Else
 

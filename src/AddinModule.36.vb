@@ -124,7 +124,7 @@ Partial Friend Class XLLContainer
                     ' XVariables is a 1-D array, which Excel treats as one row, so the component
                     ' scores are transposed to one row per component. That way LINEST pairs each
                     ' row with the asset's returns.
-                    FirstStageMatrix = sMxT(sMxMult(ExplanatoryIndexReturns, DiagonalMatrix, sMissing, sMissing, sMissing,
+                    FirstStageMatrix = Transpose(sMxMult(ExplanatoryIndexReturns, DiagonalMatrix, sMissing, sMissing, sMissing,
                                                          sMissing, sMissing, sMissing, sMissing, sMissing))
                     ReDim BetaMatrix(ExplanatoryBase + 1, AssetsBase)
                     Dim LinestResult As Object = Nothing

@@ -24,8 +24,8 @@ Partial Public Class FormGeneralIntegral
     Private Sub Run()
         globalFormGeneralIntegralfxaddress = TextBoxfx.Text
         globalFormGeneralIntegralxaddress = TextBoxx.Text
-        globalFormGeneralIntegralMinimum = Val(TextBoxMinimum.Text.Replace(",", "."))
-        globalFormGeneralIntegralMaximum = Val(TextBoxMaximum.Text.Replace(",", "."))
+        globalFormGeneralIntegralMinimum = FormCAPM.Num(TextBoxMinimum.Text)
+        globalFormGeneralIntegralMaximum = FormCAPM.Num(TextBoxMaximum.Text)
         globalFormGeneralIntegralNumberOfPoints = CInt(Val(TextBoxNumberOfPoints.Text))
         globalFormGeneralIntegralChesbyshev = CheckBoxChebyshev.Checked
         AddinModule.CurrentInstance.cGeneralIntegral(globalGeneralActiveDataGrid, TextBoxfx.Text, TextBoxx.Text, CheckBoxChebyshev.Checked, globalFormGeneralIntegralNumberOfPoints, 1,

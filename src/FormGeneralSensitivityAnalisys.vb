@@ -21,8 +21,8 @@ Partial Public Class FormGeneralSensitivityAnalisys
     Private Sub Run()
         globalFormGeneralSensitivityAnalisysfxaddress = TextBoxfx.Text
         globalFormGeneralSensitivityAnalisysxaddress = TextBoxx.Text
-        globalFormGeneralSensitivityAnalisysMinimum = Val(TextBoxMinimum.Text.Replace(",", "."))
-        globalFormGeneralSensitivityAnalisysMaximum = Val(TextBoxMaximum.Text.Replace(",", "."))
+        globalFormGeneralSensitivityAnalisysMinimum = FormCAPM.Num(TextBoxMinimum.Text)
+        globalFormGeneralSensitivityAnalisysMaximum = FormCAPM.Num(TextBoxMaximum.Text)
         globalFormGeneralSensitivityAnalisysNumberOfPoints = CInt(Val(TextBoxNumberOfPoints.Text))
         globalFormGeneralSensitivityAnalisysChesbyshev = CheckBoxChebyshev.Checked
         AddinModule.CurrentInstance.cGeneralSensitivityAnalisys(globalGeneralActiveChart, TextBoxfx.Text, TextBoxx.Text, CheckBoxChebyshev.Checked,

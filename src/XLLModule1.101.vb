@@ -304,7 +304,7 @@ Partial Public Class XLLModule1
                 ' layout.
                 mX = UBound(TableNumberOrNameOrRange, 2)
                 If mX = globalLastAgeIndex Then
-                    sActuarialTableValues = sMxT(TableNumberOrNameOrRange)
+                    sActuarialTableValues = Transpose(TableNumberOrNameOrRange)
                     Exit Function
                 End If
             Catch

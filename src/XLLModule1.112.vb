@@ -363,7 +363,7 @@ Partial Public Class XLLModule1
             RetArr_Reg_Results(3, 1) = MultipleLinearRegression.ResidualSumOfSquares
             RetArr_Reg_Results(4, 1) = MultipleLinearRegression.GetLogLikelihood()
             RetArr_Reg_Results(5, 1) = MultipleLinearRegression.FStatistic
-            ' Upper-tail probability of the F statistic with m and n − m degrees of freedom.
+            ' Upper-tail probability of the F statistic with m and n + 1 − m degrees of freedom.
             RetArr_Reg_Results(6, 1) = 1 - sCDF_F(MultipleLinearRegression.FStatistic, m, (n + 1 - m))
 
             'Prepare the Regression Information Criteria table

@@ -157,8 +157,8 @@ Partial Public Class XLLModule1
             OutputArray2(3, 1) = WorkingModel.ResidualSumOfSquares
             OutputArray2(4, 1) = WorkingModel.GetLogLikelihood()
             OutputArray2(5, 1) = WorkingModel.FStatistic
-            ' The right-tail probability uses sk and MaxAcc - sk degrees of freedom. With 50 rows
-            ' and 3 regressors that is 3 and 46.
+            ' The right-tail probability uses sk and MaxAcc + 1 - sk degrees of freedom. With 50 rows
+            ' and 3 regressors that is 3 and 47.
             OutputArray2(6, 1) = 1 - sCDF_F(WorkingModel.FStatistic, sk, MaxAcc + 1 - sk)
 
             OutputArray2(0, 3) = "Mean dependent var"

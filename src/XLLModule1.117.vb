@@ -294,7 +294,7 @@ Partial Public Class XLLModule1
             Next
 
             ' One frequency per input column, returned as a single row.
-            Return sMxT(ReturnMatrix)
+            Return Transpose(ReturnMatrix)
 
         End Function
 

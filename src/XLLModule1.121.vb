@@ -303,7 +303,7 @@ Partial Friend Class XLLContainer
             ' ByCol = False means variables lie in rows, so the data is transposed; when omitted
             ' or True, each column is a variable.
             If ByCol = False Then
-                data = sMxT(data)
+                data = Transpose(data)
             End If
         End If
 

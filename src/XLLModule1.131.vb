@@ -268,7 +268,7 @@ Partial Public Class XLLModule1
             ' A missing ByCol or any value other than False gives a column. False transposes the
             ' result to a single row, and the same rule holds in the functions below.
             If Not sIsMissing(ByCol) Then
-                If ByCol = False Then ToReturn = sMxT(ToReturn)
+                If ByCol = False Then ToReturn = Transpose(ToReturn)
             End If
             Return ToReturn
         End Function
@@ -417,7 +417,7 @@ Partial Public Class XLLModule1
             Next
 
             If Not sIsMissing(ByCol) Then
-                If ByCol = False Then ToReturn = sMxT(ToReturn)
+                If ByCol = False Then ToReturn = Transpose(ToReturn)
             End If
 
             Return ToReturn
@@ -455,7 +455,7 @@ Partial Public Class XLLModule1
             Next
 
             If Not sIsMissing(ByCol) Then
-                If ByCol = False Then ToReturn = sMxT(ToReturn)
+                If ByCol = False Then ToReturn = Transpose(ToReturn)
             End If
 
             Return ToReturn
@@ -492,7 +492,7 @@ Partial Public Class XLLModule1
             Next
 
             If Not sIsMissing(ByCol) Then
-                If ByCol = False Then ToReturn = sMxT(ToReturn)
+                If ByCol = False Then ToReturn = Transpose(ToReturn)
             End If
 
             Return ToReturn
@@ -529,7 +529,7 @@ Partial Public Class XLLModule1
             Next
 
             If Not sIsMissing(ByCol) Then
-                If ByCol = False Then ToReturn = sMxT(ToReturn)
+                If ByCol = False Then ToReturn = Transpose(ToReturn)
             End If
 
             Return ToReturn
@@ -565,7 +565,7 @@ Partial Public Class XLLModule1
             Next
 
             If Not sIsMissing(ByCol) Then
-                If ByCol = False Then ToReturn = sMxT(ToReturn)
+                If ByCol = False Then ToReturn = Transpose(ToReturn)
             End If
 
             Return ToReturn
@@ -602,7 +602,7 @@ Partial Public Class XLLModule1
             Next
 
             If Not sIsMissing(ByCol) Then
-                If ByCol = False Then ToReturn = sMxT(ToReturn)
+                If ByCol = False Then ToReturn = Transpose(ToReturn)
             End If
 
             Return ToReturn

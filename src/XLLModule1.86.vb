@@ -15,7 +15,7 @@ Partial Public Class XLLModule1
             ' A single row (row size 0, column size above 0) is turned into a column. Scalars
             ' were already wrapped as 1x1 above.
             If MatrixSize(0, 0) = 0 And MatrixSize(0, 1) > 0 Then
-                Return sMxT(Matrix)
+                Return Transpose(Matrix)
             Else
                 Return Matrix
             End If
@@ -49,7 +49,7 @@ Partial Public Class XLLModule1
             Dim Length As Integer = Len(TargetString)
             If Length = 0 Then Return 0
             Dim Caracters_2
-            Caracters_2 = sMx(Caracters)
+            Caracters_2 = AsArray(Caracters)
             Dim Length2 As Integer = sMxSize(Caracters_2, sMissing)(0, 0)
             Dim Result
             ' There is one row per character. Rows past the last match stay Nothing, which
@@ -76,7 +76,7 @@ Partial Public Class XLLModule1
         End Function
 
         Public Shared Function sBelongsTo(element, TargetSet) As Boolean 'TargetSet can be a row or column vector, or a matrix
-            TargetSet = sMx(TargetSet)
+            TargetSet = AsArray(TargetSet)
             Dim NumberOfRows As Integer = sMxSize(TargetSet, sMissing)(0, 0)
             Dim NumberOfCols As Integer = sMxSize(TargetSet, sMissing)(0, 1)
             sBelongsTo = False

@@ -182,11 +182,11 @@ PlugOut:
             End If
         End Sub
 
-        Public Shared Function sMx(ByVal Rng As Object) As Object
+        Public Shared Function AsArray(ByVal Rng As Object) As Object
             ' SAFE version of attribute 'Value' or 'Value2' in global scope of VBA - in C++ use CRange ...
             If sGetType(Rng) = "Missing" Then
                 ' An omitted range gives 0, not an empty array.
-                sMx = 0
+                AsArray = 0
                 Exit Function
             End If
             Dim ans As Object
@@ -197,13 +197,13 @@ PlugOut:
             Catch
                 ans = Rng
             End Try
-            sMx = ans
+            AsArray = ans
         End Function
 
-        Public Shared Function sMxT(ByVal Matrix) As Object
+        Public Shared Function Transpose(ByVal Matrix) As Object
             ' SAFE version of VBA Application.Transpose
             If sIsEscalar(Matrix) Then
-                sMxT = Matrix
+                Transpose = Matrix
                 Exit Function
             End If
             Dim Mx_Size As Object, MxT(,) As Object, Col As Object, row As Object
@@ -215,7 +215,16 @@ PlugOut:
                     MxT(Col, row) = Matrix(row, Col)
                 Next row
             Next Col
-            sMxT = MxT
+            Transpose = MxT
+        End Function
+
+        ' The worksheet functions sMx and sMxT.
+        Public Shared Function sMx(ByVal Rng As Object) As Object
+            Return AsArray(Rng)
+        End Function
+
+        Public Shared Function sMxT(ByVal Matrix As Object) As Object
+            Return Transpose(Matrix)
         End Function
 
         Public Shared Function sMxSize(ByVal Matrix As Object, Optional ByVal Base0 As Object = sMissing) As Double(,)

@@ -240,9 +240,9 @@ Partial Public Class XLLModule1
             If endMaxRow > CurrentMaxRow Then
                 ' ReDim Preserve can only resize the last dimension, so to add rows the array is
                 ' transposed, its last (row) dimension extended, and transposed back.
-                Dim MatrixT(,) As Object = sMxT(ret)
+                Dim MatrixT(,) As Object = Transpose(ret)
                 ReDim Preserve MatrixT(endMaxCol, endMaxRow)
-                ret = sMxT(MatrixT)
+                ret = Transpose(MatrixT)
             End If
 
 
@@ -347,9 +347,9 @@ Partial Public Class XLLModule1
             ' Transposing turns columns into rows so sMxBindRows can do the work. Its default
             ' insert point is then read from the transposed Matrix, so an omitted AfterColNumber
             ' means after the last column.
-            Matrix = sMxT(Matrix)
-            cols = sMxT(cols)
-            Return sMxT(sMxBindRows(Matrix, cols, AfterColNumber))
+            Matrix = Transpose(Matrix)
+            cols = Transpose(cols)
+            Return Transpose(sMxBindRows(Matrix, cols, AfterColNumber))
 
         End Function
 

@@ -280,7 +280,7 @@ Partial Public Class XLLModule1
 
             ' By default the sequence is a column; False turns it into a row.
             If AsCol = False Then
-                ThisOutputMatrix = sMxT(ThisOutputMatrix)
+                ThisOutputMatrix = Transpose(ThisOutputMatrix)
             End If
 
             sVecSequence = ThisOutputMatrix
@@ -347,7 +347,7 @@ Partial Public Class XLLModule1
             Next
 
             If ColMajorOrder = False Then
-                OutputMatrix = sMxT(OutputMatrix)
+                OutputMatrix = Transpose(OutputMatrix)
             End If
 
 

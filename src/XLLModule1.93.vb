@@ -77,7 +77,7 @@ Partial Public Class XLLModule1
             Dim rCov As Extreme.Mathematics.LinearAlgebra.SymmetricMatrix
             '-
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Ar = SAFEExtreme.xToDenseMatrix(sMxT(Matrix))
+                Ar = SAFEExtreme.xToDenseMatrix(Transpose(Matrix))
             Else
                 Ar = SAFEExtreme.xToDenseMatrix(Matrix)
             End If
@@ -93,7 +93,7 @@ Partial Public Class XLLModule1
             Dim rCor As Extreme.Mathematics.LinearAlgebra.SymmetricMatrix
             '-
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Ar = SAFEExtreme.xToDenseMatrix(sMxT(Matrix))
+                Ar = SAFEExtreme.xToDenseMatrix(Transpose(Matrix))
             Else
                 Ar = SAFEExtreme.xToDenseMatrix(Matrix)
             End If
@@ -150,7 +150,7 @@ Partial Public Class XLLModule1
             ' Transposing lets the by-row case reuse the column loops. The result is transposed
             ' back at the end, so by-row means come out as one column.
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Matrix = sMxT(Matrix)
+                Matrix = Transpose(Matrix)
             End If
 
             nColumns = UBound(Matrix, 2)
@@ -178,7 +178,7 @@ Partial Public Class XLLModule1
             Next
 
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Return sMxT(A)
+                Return Transpose(A)
             Else
                 Return A
             End If
@@ -192,7 +192,7 @@ Partial Public Class XLLModule1
             Dim nColumns As Integer
             '---
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Matrix = sMxT(Matrix)
+                Matrix = Transpose(Matrix)
             End If
             nColumns = UBound(Matrix, 2)
             ReDim A(0, nColumns)
@@ -204,7 +204,7 @@ Partial Public Class XLLModule1
                 A(0, i) = rVar.GetPercentile(Percentile * 100)
             Next
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Return sMxT(A)
+                Return Transpose(A)
             Else
                 Return A
             End If
@@ -229,7 +229,7 @@ Partial Public Class XLLModule1
             Dim nColumns As Integer
             '---
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Matrix = sMxT(Matrix)
+                Matrix = Transpose(Matrix)
             End If
             nColumns = UBound(Matrix, 2)
             ReDim A(0, nColumns)
@@ -239,7 +239,7 @@ Partial Public Class XLLModule1
                 A(0, i) = rVar.Maximum
             Next
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Return sMxT(A)
+                Return Transpose(A)
             Else
                 Return A
             End If
@@ -252,7 +252,7 @@ Partial Public Class XLLModule1
             Dim nColumns As Integer
             '---
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Matrix = sMxT(Matrix)
+                Matrix = Transpose(Matrix)
             End If
             nColumns = UBound(Matrix, 2)
             ReDim A(0, nColumns)
@@ -262,7 +262,7 @@ Partial Public Class XLLModule1
                 A(0, i) = rVar.Minimum
             Next
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Return sMxT(A)
+                Return Transpose(A)
             Else
                 Return A
             End If
@@ -275,7 +275,7 @@ Partial Public Class XLLModule1
             Dim nColumns As Integer
             '---
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Matrix = sMxT(Matrix)
+                Matrix = Transpose(Matrix)
             End If
             nColumns = UBound(Matrix, 2)
             ReDim A(0, nColumns)
@@ -286,7 +286,7 @@ Partial Public Class XLLModule1
                 A(0, i) = Extreme.Statistics.Stats.PopulationStandardDeviation(rVar)
             Next
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Return sMxT(A)
+                Return Transpose(A)
             Else
                 Return A
             End If
@@ -299,7 +299,7 @@ Partial Public Class XLLModule1
             Dim nColumns As Integer
             '---
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Matrix = sMxT(Matrix)
+                Matrix = Transpose(Matrix)
             End If
             nColumns = UBound(Matrix, 2)
             ReDim A(0, nColumns)
@@ -309,7 +309,7 @@ Partial Public Class XLLModule1
                 A(0, i) = Extreme.Statistics.Stats.PopulationVariance(rVar)
             Next
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Return sMxT(A)
+                Return Transpose(A)
             Else
                 Return A
             End If
@@ -322,7 +322,7 @@ Partial Public Class XLLModule1
             Dim nColumns As Integer
             '---
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Matrix = sMxT(Matrix)
+                Matrix = Transpose(Matrix)
             End If
             nColumns = UBound(Matrix, 2)
             ReDim A(0, nColumns)
@@ -332,7 +332,7 @@ Partial Public Class XLLModule1
                 A(0, i) = Extreme.Statistics.Stats.StandardDeviation(rVar)
             Next
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Return sMxT(A)
+                Return Transpose(A)
             Else
                 Return A
             End If
@@ -345,7 +345,7 @@ Partial Public Class XLLModule1
             Dim nColumns As Integer
             '---
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Matrix = sMxT(Matrix)
+                Matrix = Transpose(Matrix)
             End If
             nColumns = UBound(Matrix, 2)
             ReDim A(0, nColumns)
@@ -357,7 +357,7 @@ Partial Public Class XLLModule1
                 A(0, i) = Extreme.Statistics.Stats.Variance(rVar)
             Next
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Return sMxT(A)
+                Return Transpose(A)
             Else
                 Return A
             End If
@@ -370,7 +370,7 @@ Partial Public Class XLLModule1
             Dim nColumns As Integer
             '---
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Matrix = sMxT(Matrix)
+                Matrix = Transpose(Matrix)
             End If
             nColumns = UBound(Matrix, 2)
             ReDim A(0, nColumns)
@@ -380,7 +380,7 @@ Partial Public Class XLLModule1
                 A(0, i) = Extreme.Statistics.Stats.Skewness(rVar)
             Next
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Return sMxT(A)
+                Return Transpose(A)
             Else
                 Return A
             End If
@@ -393,7 +393,7 @@ Partial Public Class XLLModule1
             Dim nColumns As Integer
             '---
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Matrix = sMxT(Matrix)
+                Matrix = Transpose(Matrix)
             End If
             nColumns = UBound(Matrix, 2)
             ReDim A(0, nColumns)
@@ -403,7 +403,7 @@ Partial Public Class XLLModule1
                 A(0, i) = Extreme.Statistics.Stats.PopulationSkewness(rVar)
             Next
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Return sMxT(A)
+                Return Transpose(A)
             Else
                 Return A
             End If
@@ -416,7 +416,7 @@ Partial Public Class XLLModule1
             Dim nColumns As Integer
             '---
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Matrix = sMxT(Matrix)
+                Matrix = Transpose(Matrix)
             End If
             nColumns = UBound(Matrix, 2)
             ReDim A(0, nColumns)
@@ -426,7 +426,7 @@ Partial Public Class XLLModule1
                 A(0, i) = Extreme.Statistics.Stats.Kurtosis(rVar)
             Next
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Return sMxT(A)
+                Return Transpose(A)
             Else
                 Return A
             End If
@@ -439,7 +439,7 @@ Partial Public Class XLLModule1
             Dim nColumns As Integer
             '---
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Matrix = sMxT(Matrix)
+                Matrix = Transpose(Matrix)
             End If
             nColumns = UBound(Matrix, 2)
             ReDim A(0, nColumns)
@@ -449,7 +449,7 @@ Partial Public Class XLLModule1
                 A(0, i) = Extreme.Statistics.Stats.PopulationKurtosis(rVar)
             Next
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Return sMxT(A)
+                Return Transpose(A)
             Else
                 Return A
             End If
@@ -462,7 +462,7 @@ Partial Public Class XLLModule1
             Dim nCols As Integer
 
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Matrix = sMxT(Matrix)
+                Matrix = Transpose(Matrix)
             End If
 
             nRows = UBound(Matrix, 1)
@@ -482,7 +482,7 @@ Partial Public Class XLLModule1
 
 
             If Not sIsMissing(ByCol) AndAlso ByCol = False Then
-                Return sMxT(A)
+                Return Transpose(A)
             Else
                 Return A
             End If

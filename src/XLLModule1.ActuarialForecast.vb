@@ -34,14 +34,7 @@ Partial Public Class XLLModule1
 
         ' Row k: probability that a life aged x is alive at the end of year k, (k+1)p(x); row 0 is p(x).
         Public Shared Function sActuarialnpxForecastVector(ByVal TableNumberOrNameOrRange As Object, ByVal x As Integer) As Object
-            Dim px As Object = sActuarialpxVector(TableNumberOrNameOrRange)
-            Dim Vector(globalLastAgeIndex, 0) As Object
-            Dim s As Double = 1
-            For k = 0 To globalLastAgeIndex
-                s *= If(x + k <= globalLastAgeIndex, px(x + k, 0), 0)
-                Vector(k, 0) = s
-            Next
-            Return Vector
+            Return sActuarialAgeToForecastVector(sActuarialnpxVector(TableNumberOrNameOrRange, x), x)
         End Function
 
         ' Row k: probability that a life aged x dies in year k, kp(x) * q(x+k); the rows sum to 1.

@@ -15,48 +15,19 @@ Namespace AddinExpress.MSO
         Large = 1
     End Enum
 
+    ''' <summary>The control a ribbon event comes from (the handlers read nothing of it).</summary>
     Public Interface IRibbonControl
-        ReadOnly Property Id As String
-        ReadOnly Property Tag As String
-        ReadOnly Property Context As Object
     End Interface
 
-    Friend Class RibbonControlRef
-        Implements IRibbonControl
-        Private ReadOnly _id, _tag As String, _ctx As Object
-        Sub New(id As String, tag As String, ctx As Object)
-            _id = id : _tag = tag : _ctx = ctx
-        End Sub
-        ReadOnly Property Id As String Implements IRibbonControl.Id
-            Get
-                Return _id
-            End Get
-        End Property
-        ReadOnly Property Tag As String Implements IRibbonControl.Tag
-            Get
-                Return _tag
-            End Get
-        End Property
-        ReadOnly Property Context As Object Implements IRibbonControl.Context
-            Get
-                Return _ctx
-            End Get
-        End Property
-    End Class
-
+    ''' <summary>A message posted to the add-in's window (nothing in the stand-in host posts one).</summary>
     Public Class ADXSendMessageEventArgs
         Inherits EventArgs
-        Public ReadOnly Message As Integer, WParam As IntPtr, LParam As IntPtr
-        Sub New(message As Integer, wParam As IntPtr, lParam As IntPtr)
-            Me.Message = message : Me.WParam = wParam : Me.LParam = lParam
-        End Sub
+        Public ReadOnly Message As Integer
     End Class
 
     ''' <summary>A control of the ribbon or of a command bar: what the designer sets, and its children.</summary>
     Public MustInherit Class ADXControlBase
         Inherits Component
-        Sub New()
-        End Sub
         Sub New(container As IContainer)
             container.Add(Me)
         End Sub
@@ -66,21 +37,15 @@ Namespace AddinExpress.MSO
         Public Property ImageTransparentColor As System.Drawing.Color
         Public Property Enabled As Boolean = True
         Public Property Visible As Boolean = True
-        Public Property Tag As String
         ''' <summary>Raises the control's click event as the host does when the user clicks it.</summary>
         Public Overridable Sub PerformClick()
         End Sub
-        Public Overridable ReadOnly Property Children As IEnumerable(Of ADXControlBase)
-            Get
-                Return New ADXControlBase() {}
-            End Get
-        End Property
+        Public ReadOnly Property Controls As New List(Of ADXControlBase)
     End Class
 
     Public Class ADXRibbonControl
         Inherits ADXControlBase
-        Sub New()
-        End Sub
+        Implements IRibbonControl
         Sub New(container As IContainer)
             MyBase.New(container)
         End Sub
@@ -90,20 +55,12 @@ Namespace AddinExpress.MSO
         Public Property SuperTip As String
         Public Property ShowCaption As Boolean = True
         Public Property Size As ADXRibbonXControlSize
-        Public ReadOnly Property Controls As New List(Of ADXRibbonControl)
-        Public Overrides ReadOnly Property Children As IEnumerable(Of ADXControlBase)
-            Get
-                Return Controls
-            End Get
-        End Property
     End Class
 
     Public Delegate Sub ADXRibbonOnAction_EventHandler(sender As Object, control As IRibbonControl, pressed As Boolean)
 
     Public Class ADXRibbonTab
         Inherits ADXRibbonControl
-        Sub New()
-        End Sub
         Sub New(container As IContainer)
             MyBase.New(container)
         End Sub
@@ -111,8 +68,6 @@ Namespace AddinExpress.MSO
 
     Public Class ADXRibbonGroup
         Inherits ADXRibbonControl
-        Sub New()
-        End Sub
         Sub New(container As IContainer)
             MyBase.New(container)
         End Sub
@@ -120,8 +75,6 @@ Namespace AddinExpress.MSO
 
     Public Class ADXRibbonGallery
         Inherits ADXRibbonControl
-        Sub New()
-        End Sub
         Sub New(container As IContainer)
             MyBase.New(container)
         End Sub
@@ -129,8 +82,6 @@ Namespace AddinExpress.MSO
 
     Public Class ADXRibbonSeparator
         Inherits ADXRibbonControl
-        Sub New()
-        End Sub
         Sub New(container As IContainer)
             MyBase.New(container)
         End Sub
@@ -138,22 +89,17 @@ Namespace AddinExpress.MSO
 
     Public Class ADXRibbonButton
         Inherits ADXRibbonControl
-        Sub New()
-        End Sub
         Sub New(container As IContainer)
             MyBase.New(container)
         End Sub
         Public Event OnClick As ADXRibbonOnAction_EventHandler
         Public Overrides Sub PerformClick()
-            Dim m = ADXAddinModule.CurrentInstance
-            RaiseEvent OnClick(Me, New RibbonControlRef(Id, Tag, If(m Is Nothing, Nothing, m.HostApplication)), False)
+            RaiseEvent OnClick(Me, Me, False)
         End Sub
     End Class
 
     Public Class ADXCommandBarControl
         Inherits ADXControlBase
-        Sub New()
-        End Sub
         Sub New(container As IContainer)
             MyBase.New(container)
         End Sub
@@ -161,20 +107,12 @@ Namespace AddinExpress.MSO
         Public Property TooltipText As String
         Public Property Temporary As Boolean
         Public Property UpdateCounter As Integer
-        Public ReadOnly Property Controls As New List(Of ADXCommandBarControl)
-        Public Overrides ReadOnly Property Children As IEnumerable(Of ADXControlBase)
-            Get
-                Return Controls
-            End Get
-        End Property
     End Class
 
     Public Delegate Sub ADXClick_EventHandler(sender As Object)
 
     Public Class ADXCommandBarButton
         Inherits ADXCommandBarControl
-        Sub New()
-        End Sub
         Sub New(container As IContainer)
             MyBase.New(container)
         End Sub
@@ -186,8 +124,6 @@ Namespace AddinExpress.MSO
 
     Public Class ADXCommandBarPopup
         Inherits ADXCommandBarControl
-        Sub New()
-        End Sub
         Sub New(container As IContainer)
             MyBase.New(container)
         End Sub
@@ -196,8 +132,6 @@ Namespace AddinExpress.MSO
     ''' <summary>A context menu of the host (CommandBarName "Cell" is the cell menu).</summary>
     Public Class ADXContextMenu
         Inherits ADXCommandBarControl
-        Sub New()
-        End Sub
         Sub New(container As IContainer)
             MyBase.New(container)
         End Sub
@@ -209,8 +143,6 @@ Namespace AddinExpress.MSO
 
     Public Class ADXTaskPane
         Inherits Component
-        Sub New()
-        End Sub
         Sub New(container As IContainer)
             container.Add(Me)
         End Sub
@@ -226,7 +158,6 @@ Namespace AddinExpress.MSO
     Public Class ADXAddinModule
         Inherits Component
         Private Shared _current As ADXAddinModule
-        Public Shared ReadOnly RegisteredTypes As New List(Of Type)
         Public Shared ReadOnly Property CurrentInstance As ADXAddinModule
             Get
                 Return _current
@@ -251,11 +182,10 @@ Namespace AddinExpress.MSO
             Return Nothing
         End Function
 
+        ' COM registration with Office: the stand-in host loads the module directly, so there is nothing to register.
         Public Shared Sub ADXRegister(t As Type)
-            If Not RegisteredTypes.Contains(t) Then RegisteredTypes.Add(t)
         End Sub
         Public Shared Sub ADXUnregister(t As Type)
-            RegisteredTypes.Remove(t)
         End Sub
 
         Public Sub OnConnection(application As Object)
@@ -283,8 +213,8 @@ Namespace AddinExpress.MSO
         Private Function Find(list As IEnumerable(Of ADXControlBase), caption As String) As ADXControlBase
             For Each c In list
                 If c.Site Is Nothing OrElse Not c.Visible Then Continue For
-                If String.Equals(c.Caption, caption, StringComparison.OrdinalIgnoreCase) AndAlso Not c.Children.Any() Then Return c
-                Dim r = Find(c.Children, caption)
+                If String.Equals(c.Caption, caption, StringComparison.OrdinalIgnoreCase) AndAlso c.Controls.Count = 0 Then Return c
+                Dim r = Find(c.Controls, caption)
                 If r IsNot Nothing Then Return r
             Next
             Return Nothing
@@ -294,10 +224,6 @@ Namespace AddinExpress.MSO
         Public Function CallWorksheetFunction(fn As ADXExcelWorksheetFunction, ParamArray args() As Object) As Object
             Return ADXXLLModule.CallWorksheetFunction(HostApplication, fn, args)
         End Function
-
-        Public Sub SendMessage(message As Integer, Optional wParam As IntPtr = Nothing, Optional lParam As IntPtr = Nothing)
-            RaiseEvent OnSendMessage(Me, New ADXSendMessageEventArgs(message, wParam, lParam))
-        End Sub
     End Class
 
 End Namespace

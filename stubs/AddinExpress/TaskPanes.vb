@@ -5,21 +5,14 @@ Namespace AddinExpress.XL
 
     Public Enum ADXRegionState
         Normal = 0
-        Minimized = 1
-        Hidden = 2
         Restored = 0
     End Enum
 
     Public Enum ADXExcelTaskPanePosition
-        Left = 0
-        Top = 1
-        Bottom = 2
         Right = 3
     End Enum
 
     <Flags> Public Enum ADXExcelAllowedDropPositions
-        Left = 1
-        Top = 2
         Right = 4
         Bottom = 8
     End Enum
@@ -30,11 +23,6 @@ Namespace AddinExpress.XL
         Public Property RegionState As ADXRegionState
         ''' <summary>The add-in module that owns the pane (typed loosely: the callers reach their own module's members through it).</summary>
         Public Property AddinModule As Object
-        Public ReadOnly Property ExcelAppObj As Object
-            Get
-                Return If(AddinModule Is Nothing, Nothing, AddinModule.HostApplication)
-            End Get
-        End Property
         Sub New()
             AddinModule = ADXAddinModule.CurrentInstance
             ShowInTaskbar = False
@@ -45,8 +33,6 @@ Namespace AddinExpress.XL
         Inherits Component
         Private _instance As ADXExcelTaskPane
         Private _enabled As Boolean = True
-        Sub New()
-        End Sub
         Sub New(container As IContainer)
             container.Add(Me)
         End Sub
@@ -72,10 +58,7 @@ Namespace AddinExpress.XL
             Get
                 If _instance Is Nothing AndAlso _enabled Then
                     Dim owner As ADXAddinModule = If(Manager IsNot Nothing AndAlso Manager.Owner IsNot Nothing, Manager.Owner, ADXAddinModule.CurrentInstance)
-                    Dim t = If(owner Is Nothing, Nothing, owner.GetType().Assembly.GetType(TaskPaneClassName))
-                    If t Is Nothing Then t = AppDomain.CurrentDomain.GetAssemblies().Select(Function(a) a.GetType(TaskPaneClassName)).FirstOrDefault(Function(x) x IsNot Nothing)
-                    If t Is Nothing Then Throw New TypeLoadException("Task pane class not found: " & TaskPaneClassName)
-                    _instance = CType(Activator.CreateInstance(t), ADXExcelTaskPane)
+                    _instance = CType(Activator.CreateInstance(owner.GetType().Assembly.GetType(TaskPaneClassName, True)), ADXExcelTaskPane)
                     _instance.AddinModule = owner
                 End If
                 Return _instance
@@ -87,10 +70,6 @@ Namespace AddinExpress.XL
             Dim p = TaskPaneInstance
             p.RegionState = ADXRegionState.Normal
             p.Show()
-        End Sub
-
-        Public Sub HideTaskPane()
-            If _instance IsNot Nothing Then _instance.Hide()
         End Sub
     End Class
 
@@ -108,11 +87,8 @@ Namespace AddinExpress.XL
 
     Public Class ADXExcelTaskPanesManager
         Inherits Component
-        Sub New()
-            Items = New ADXExcelTaskPanesCollection(Me)
-        End Sub
         Sub New(container As IContainer)
-            Me.New()
+            Items = New ADXExcelTaskPanesCollection(Me)
             container.Add(Me)
         End Sub
         Public ReadOnly Property Items As ADXExcelTaskPanesCollection

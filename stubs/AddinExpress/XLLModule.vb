@@ -5,10 +5,8 @@ Namespace AddinExpress.MSO
 
     Public Enum ADXExcelError
         xlErrorNull = 0
-        xlErrorDiv0 = 7
         xlErrorValue = 15
         xlErrorRef = 23
-        xlErrorName = 29
         xlErrorNum = 36
         xlErrorNA = 42
         ' other spellings the callers use
@@ -50,8 +48,6 @@ Namespace AddinExpress.MSO
 
     Public Class ADXExcelFunctionCategory
         Inherits Component
-        Sub New()
-        End Sub
         Sub New(container As IContainer)
             container.Add(Me)
         End Sub
@@ -61,8 +57,6 @@ Namespace AddinExpress.MSO
 
     Public Class ADXExcelFunctionDescriptor
         Inherits Component
-        Sub New()
-        End Sub
         Sub New(container As IContainer)
             container.Add(Me)
         End Sub
@@ -73,8 +67,6 @@ Namespace AddinExpress.MSO
 
     Public Class ADXExcelParameterDescriptor
         Inherits Component
-        Sub New()
-        End Sub
         Sub New(container As IContainer)
             container.Add(Me)
         End Sub
@@ -87,7 +79,6 @@ Namespace AddinExpress.MSO
     Public Class ADXXLLModule
         Inherits Component
         Private Shared _current As ADXXLLModule
-        Public Shared ReadOnly RegisteredTypes As New List(Of Type)
         ''' <summary>The last exception a worksheet function threw (Excel shows #VALUE! for it).</summary>
         Public Shared LastError As Exception
         Private _app As Object
@@ -105,11 +96,10 @@ Namespace AddinExpress.MSO
         Public Overridable Function GetContainer() As IContainer
             Return Nothing
         End Function
+        ' Registration of the XLL with Excel: the stand-in host loads the module directly (OnXLLAutoOpen).
         Public Shared Sub RegisterXLLInternal(t As Type)
-            If Not RegisteredTypes.Contains(t) Then RegisteredTypes.Add(t)
         End Sub
         Public Shared Sub UnregisterXLLInternal(t As Type)
-            RegisteredTypes.Remove(t)
         End Sub
 
         Private ReadOnly Property App As Object

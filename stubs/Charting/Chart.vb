@@ -4,32 +4,29 @@
 Namespace System.Windows.Forms.DataVisualization.Charting
 
     Public Enum SeriesChartType
-        Point = 0 : FastPoint = 1 : Bubble = 2 : Line = 3 : Spline = 4 : StepLine = 5 : FastLine = 6 : Bar = 7 : StackedBar = 8
-        StackedBar100 = 9 : Column = 10 : StackedColumn = 11 : StackedColumn100 = 12 : Area = 13 : SplineArea = 14 : StackedArea = 15
-        StackedArea100 = 16 : Pie = 17 : Doughnut = 18 : Stock = 19 : Candlestick = 20 : Range = 21 : SplineRange = 22 : RangeBar = 23
-        RangeColumn = 24 : Radar = 25 : Polar = 26 : ErrorBar = 27 : BoxPlot = 28
+        Point = 0 : Line = 1 : Column = 2 : SplineRange = 3 : BoxPlot = 4
     End Enum
     Public Enum MarkerStyle
-        None = 0 : Square = 1 : Circle = 2 : Diamond = 3 : Triangle = 4 : Cross = 5 : Star4 = 6 : Star5 = 7 : Star6 = 8 : Star10 = 9
+        None = 0 : Circle = 1
     End Enum
     Public Enum ChartDashStyle
-        NotSet = 0 : Dash = 1 : DashDot = 2 : DashDotDot = 3 : Dot = 4 : Solid = 5
+        Dash = 0 : Solid = 1
     End Enum
     Public Enum GradientStyle
-        None = 0 : LeftRight = 1 : TopBottom = 2 : Center = 3 : DiagonalLeft = 4 : DiagonalRight = 5 : HorizontalCenter = 6 : VerticalCenter = 7
+        None = 0 : LeftRight = 1
     End Enum
     Public Enum Docking
-        Top = 0 : Right = 1 : Bottom = 2 : Left = 3
+        Right = 0 : Bottom = 1
     End Enum
     Public Enum ChartImageFormat
-        Jpeg = 0 : Png = 1 : Bmp = 2 : Tiff = 3 : Gif = 4 : Emf = 5
+        Jpeg
     End Enum
 
     <Serializable> Public MustInherit Class ChartNamedElement
         Public Property Name As String = ""
     End Class
 
-    <Serializable> Public Class ChartNamedElementCollection(Of T As {ChartNamedElement, New})
+    <Serializable> Public Class ChartNamedElementCollection(Of T As ChartNamedElement)
         Inherits Collection(Of T)
         Private ReadOnly _prefix As String
         Sub New(prefix As String)
@@ -37,24 +34,13 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Sub
         Default Public Overloads ReadOnly Property Item(name As String) As T
             Get
-                Return FindByName(name)
+                Return Me.FirstOrDefault(Function(x) x.Name = name)
             End Get
         End Property
-        Public Function FindByName(name As String) As T
-            Return Me.FirstOrDefault(Function(x) x.Name = name)
-        End Function
-        Public Overloads Function IndexOf(name As String) As Integer
-            Return IndexOf(FindByName(name))
-        End Function
-        Public Overridable Overloads Function Add(name As String) As T
-            Dim x As New T With {.Name = name}
-            Add(x)
-            Return x
-        End Function
         Protected Overrides Sub InsertItem(index As Integer, item As T)
             If item.Name = "" Then
                 Dim n = Count + 1
-                While FindByName(_prefix & n) IsNot Nothing : n += 1 : End While
+                While Me(_prefix & n) IsNot Nothing : n += 1 : End While
                 item.Name = _prefix & n
             End If
             MyBase.InsertItem(index, item)
@@ -68,15 +54,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property LineDashStyle As ChartDashStyle = ChartDashStyle.Solid
         Public Property Interval As Double
     End Class
-    <Serializable> Public Class TickMark
-        Inherits Grid
-    End Class
     <Serializable> Public Class LabelStyle
-        Public Property Enabled As Boolean = True
         Public Property Interval As Double
-        Public Property Format As String = ""
-        Public Property Angle As Integer
-        Public Property Font As Font = New Font("Microsoft Sans Serif", 8)
     End Class
 
     ''' <summary>An axis: its range (NaN = from the data), grid, ticks and title.</summary>
@@ -85,18 +64,11 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property Maximum As Double = Double.NaN
         Public Property Interval As Double
         Public Property IsStartedFromZero As Boolean = True
-        Public Property IsReversed As Boolean
-        Public Property IsLogarithmic As Boolean
         Public Property Title As String = ""
-        Public Property TitleFont As Font = New Font("Microsoft Sans Serif", 8)
-        Public Property LineColor As Color = Color.Black
         Public Property MajorGrid As New Grid
-        Public Property MinorGrid As New Grid With {.Enabled = False}
-        Public Property MajorTickMark As New TickMark
+        Public Property MajorTickMark As New Grid
         Public Property LabelStyle As New LabelStyle
         Public Property LabelAutoFitMaxFontSize As Integer = 10
-        Public Property LabelAutoFitMinFontSize As Integer = 6
-        Public Property Enabled As Boolean = True
         ''' <summary>Rounds the set limits outward to whole steps of a 1-2-5 interval.</summary>
         Public Sub RoundAxisValues()
             If Double.IsNaN(Minimum) OrElse Double.IsNaN(Maximum) OrElse Maximum <= Minimum Then Return
@@ -120,34 +92,20 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Sub
         Public Property AxisX As New Axis
         Public Property AxisY As New Axis
-        Public Property AxisX2 As New Axis With {.Enabled = False}
-        Public Property AxisY2 As New Axis With {.Enabled = False}
         Public Property BackColor As Color = Color.Transparent
-        Public Property Visible As Boolean = True
     End Class
 
     <Serializable> Public Class Title
         Inherits ChartNamedElement
-        Sub New()
-        End Sub
-        Sub New(text As String)
-            Me.Text = text
-        End Sub
         Public Property Text As String = ""
         Public Property Font As Font = New Font("Microsoft Sans Serif", 8)
-        Public Property ForeColor As Color = Color.Black
-        Public Property Docking As Docking = Docking.Top
-        Public Property Alignment As ContentAlignment = ContentAlignment.MiddleCenter
-        Public Property Visible As Boolean = True
     End Class
 
     <Serializable> Public Class Legend
         Inherits ChartNamedElement
-        Public Property Enabled As Boolean = True
         Public Property Font As Font = New Font("Microsoft Sans Serif", 8)
         Public Property Docking As Docking = Docking.Right
         Public Property Alignment As StringAlignment = StringAlignment.Near
-        Public Property IsDockedInsideChartArea As Boolean
     End Class
 
     ''' <summary>The look of a series or of one of its points; a point takes its series' look where it sets none.</summary>
@@ -158,35 +116,19 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Property BackSecondaryColor As Color = Color.Empty
         Public Property BackGradientStyle As GradientStyle
         Public Property BorderWidth As Integer = 1
-        Public Property BorderColor As Color = Color.Empty
         Public Property BorderDashStyle As ChartDashStyle = ChartDashStyle.Solid
         Public Property MarkerStyle As MarkerStyle
         Public Property MarkerSize As Integer = 5
         Public Property MarkerColor As Color = Color.Empty
         Public Property MarkerBorderColor As Color = Color.Empty
-        Public Property MarkerBorderWidth As Integer = 1
         Public Property ToolTip As String = ""
-        Public Property Label As String = ""
-        Public Property LabelFormat As String = ""
-        Public Property IsValueShownAsLabel As Boolean
         Public Property IsVisibleInLegend As Boolean = True
-        Public Property AxisLabel As String = ""
-        Public Property LegendText As String = ""
         Public Sub SetCustomProperty(name As String, propertyValue As String)
             Custom(name) = propertyValue
         End Sub
-        Public Function GetCustomProperty(name As String) As String
-            Return If(Custom.ContainsKey(name), Custom(name), Nothing)
-        End Function
-        Public Function IsCustomPropertySet(name As String) As Boolean
-            Return Custom.ContainsKey(name)
-        End Function
-        Public Sub DeleteCustomProperty(name As String)
-            Custom.Remove(name)
-        End Sub
         Default Public Property Item(name As String) As String
             Get
-                Return GetCustomProperty(name)
+                Return If(Custom.ContainsKey(name), Custom(name), Nothing)
             End Get
             Set(value As String)
                 SetCustomProperty(name, value)
@@ -196,68 +138,27 @@ Namespace System.Windows.Forms.DataVisualization.Charting
 
     <Serializable> Public Class DataPoint
         Inherits DataPointCustomProperties
-        Sub New()
-        End Sub
-        Sub New(xValue As Double, yValue As Double)
-            Me.XValue = xValue
-            YValues = {yValue}
-        End Sub
-        Sub New(xValue As Double, yValues As Double())
-            Me.XValue = xValue
-            Me.YValues = yValues
-        End Sub
         Public Property XValue As Double
-        Public Property YValues As Double() = {0.0}
+        Public Property YValues As Double()
         Public Property IsEmpty As Boolean
-        Public Sub SetValueY(ParamArray yValue As Object())
-            YValues = yValue.Select(Function(v) Convert.ToDouble(v)).ToArray()
-        End Sub
-        Public Sub SetValueXY(xValue As Object, ParamArray yValue As Object())
-            XValue = ToX(xValue)
-            SetValueY(yValue)
-        End Sub
-        Friend Shared Function ToX(x As Object) As Double
-            If TypeOf x Is Date Then Return CDate(x).ToOADate()
-            Dim d As Double
-            Return If(Double.TryParse(Convert.ToString(x, Globalization.CultureInfo.InvariantCulture), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, d), d, 0)
-        End Function
     End Class
 
-    ''' <summary>Points of a series; a point added with a text X (or none) takes its 1-based index as X and the text as axis label.</summary>
+    ''' <summary>Points of a series; a point added with a text X takes its 1-based index as X.</summary>
     <Serializable> Public Class DataPointCollection
         Inherits Collection(Of DataPoint)
         Public Function AddXY(xValue As Object, ParamArray yValue As Object()) As Integer
             Dim p As New DataPoint With {.YValues = yValue.Select(Function(v) If(v Is Nothing OrElse TypeOf v Is DBNull, Double.NaN, Convert.ToDouble(v))).ToArray()}
-            If TypeOf xValue Is String AndAlso Not IsNumeric(xValue) Then
-                p.XValue = Count + 1 : p.AxisLabel = CStr(xValue)
-            Else
-                p.XValue = DataPoint.ToX(xValue)
+            Dim d As Double
+            If TypeOf xValue Is Date Then
+                p.XValue = CDate(xValue).ToOADate()
+            ElseIf TypeOf xValue Is String AndAlso Not IsNumeric(xValue) Then
+                p.XValue = Count + 1
+            ElseIf Double.TryParse(Convert.ToString(xValue, Globalization.CultureInfo.InvariantCulture), Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, d) Then
+                p.XValue = d
             End If
             p.IsEmpty = p.YValues.Any(Function(v) Double.IsNaN(v))
             Add(p)
             Return Count - 1
-        End Function
-        Public Function AddY(ParamArray yValue As Object()) As Integer
-            Dim i = AddXY(0.0, yValue)
-            Item(i).XValue = i + 1
-            Return i
-        End Function
-        Public Sub DataBindY(ParamArray yValue As IEnumerable())
-            Clear()
-            For Each v In yValue(0) : AddY(v) : Next
-        End Sub
-        Public Sub DataBindXY(xValue As IEnumerable, ParamArray yValues As IEnumerable())
-            Clear()
-            Dim ys = yValues(0).Cast(Of Object)().ToList(), i = 0
-            For Each x In xValue
-                AddXY(x, ys(i)) : i += 1
-            Next
-        End Sub
-        Public Function FindMaxByValue() As DataPoint
-            Return Me.OrderByDescending(Function(p) p.YValues(0)).FirstOrDefault()
-        End Function
-        Public Function FindMinByValue() As DataPoint
-            Return Me.OrderBy(Function(p) p.YValues(0)).FirstOrDefault()
         End Function
     End Class
 
@@ -270,9 +171,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Sub
         Public Property ChartType As SeriesChartType = SeriesChartType.Column
         Public Property ChartArea As String = ""
-        Public Property Legend As String = ""
-        Public Property Enabled As Boolean = True
-        Public Property YValuesPerPoint As Integer = 1
         Public ReadOnly Property Points As New DataPointCollection
     End Class
 
@@ -294,8 +192,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             MyBase.New("Title")
         End Sub
         ''' <summary>Adds a title showing the given text.</summary>
-        Public Overrides Function Add(text As String) As Title
-            Dim t As New Title(text)
+        Public Overloads Function Add(text As String) As Title
+            Dim t As New Title With {.Text = text}
             Add(t)
             Return t
         End Function
@@ -315,7 +213,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Sub
         Public Sub Save(stream As IO.Stream)
             Dim c = _chart
-            Call New BinaryFormatter().Serialize(stream, New Object() {c.ChartAreas.ToList(), c.Series.ToList(), c.Titles.ToList(), c.Legends.ToList(), c.BackColor, c.Palette})
+            Call New BinaryFormatter().Serialize(stream, New Object() {c.ChartAreas.ToList(), c.Series.ToList(), c.Titles.ToList(), c.Legends.ToList(), c.BackColor})
         End Sub
         Public Sub Load(stream As IO.Stream)
             If stream.CanSeek Then stream.Position = 0
@@ -323,7 +221,6 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Dim c = _chart
             Refill(c.ChartAreas, o(0)) : Refill(c.Series, o(1)) : Refill(c.Titles, o(2)) : Refill(c.Legends, o(3))
             c.BackColor = CType(o(4), Color)
-            c.Palette = CType(o(5), Color())
             c.Invalidate()
         End Sub
         Private Shared Sub Refill(Of T)(col As Collection(Of T), items As Object)
@@ -365,7 +262,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public ReadOnly Property Legends As New LegendCollection
         Public ReadOnly Property Serializer As ChartSerializer
         Public ReadOnly Property DataManipulator As DataManipulator
-        Public Property Palette As Color() = {Color.FromArgb(65, 140, 240), Color.FromArgb(252, 180, 65), Color.FromArgb(224, 64, 10), Color.FromArgb(5, 100, 146), Color.FromArgb(191, 191, 191), Color.FromArgb(26, 59, 105)}
+        Private Shared ReadOnly Palette As Color() = {Color.FromArgb(65, 140, 240), Color.FromArgb(252, 180, 65), Color.FromArgb(224, 64, 10), Color.FromArgb(5, 100, 146), Color.FromArgb(191, 191, 191), Color.FromArgb(26, 59, 105)}
         Sub New()
             _Serializer = New ChartSerializer(Me)
             _DataManipulator = New DataManipulator(Me)
@@ -377,45 +274,33 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Sub EndInit() Implements ISupportInitialize.EndInit
         End Sub
         Public Sub SaveImage(stream As IO.Stream, format As ChartImageFormat)
-            Using bm = Image()
-                bm.Save(stream, {Imaging.ImageFormat.Jpeg, Imaging.ImageFormat.Png, Imaging.ImageFormat.Bmp, Imaging.ImageFormat.Tiff, Imaging.ImageFormat.Gif, Imaging.ImageFormat.Png}(format))
+            Using bm As New Bitmap(Math.Max(Width, 1), Math.Max(Height, 1))
+                Using g = Graphics.FromImage(bm)
+                    Draw(g, New Rectangle(0, 0, bm.Width, bm.Height))
+                End Using
+                bm.Save(stream, Imaging.ImageFormat.Jpeg)
             End Using
         End Sub
-        Public Sub SaveImage(fileName As String, format As ChartImageFormat)
-            Using f = IO.File.Create(fileName)
-                SaveImage(f, format)
-            End Using
-        End Sub
-        Private Function Image() As Bitmap
-            Dim bm As New Bitmap(Math.Max(Width, 1), Math.Max(Height, 1))
-            Using g = Graphics.FromImage(bm)
-                Draw(g, New Rectangle(0, 0, bm.Width, bm.Height))
-            End Using
-            Return bm
-        End Function
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
             MyBase.OnPaint(e)
             Draw(e.Graphics, ClientRectangle)
         End Sub
 
-        ' Titles on top, then each visible area stacked vertically: grid, axes, the series of that area.
+        ' Titles on top, then each area stacked vertically: grid, axes, the series of that area.
         Private Sub Draw(g As Graphics, r As Rectangle)
             g.Clear(BackColor)
             g.SmoothingMode = SmoothingMode.AntiAlias
             Dim y = r.Top + 2
-            For Each t In Titles.Where(Function(x) x.Visible AndAlso x.Text <> "")
+            For Each t In Titles.Where(Function(x) x.Text <> "")
                 Dim sz = g.MeasureString(t.Text, t.Font)
-                Using b As New SolidBrush(t.ForeColor)
-                    g.DrawString(t.Text, t.Font, b, r.Left + (r.Width - sz.Width) / 2, y)
-                End Using
+                g.DrawString(t.Text, t.Font, Brushes.Black, r.Left + (r.Width - sz.Width) / 2, y)
                 y += CInt(sz.Height)
             Next
-            Dim areas = ChartAreas.Where(Function(a) a.Visible).ToList()
-            If areas.Count = 0 Then Return
-            Dim h = (r.Bottom - y) \ areas.Count
-            For i = 0 To areas.Count - 1
-                Dim a = areas(i), first = (i = 0)
-                DrawArea(g, a, New Rectangle(r.Left, y + i * h, r.Width, h), Series.Where(Function(s) s.Enabled AndAlso (s.ChartArea = a.Name OrElse (s.ChartArea = "" AndAlso first))).ToList())
+            If ChartAreas.Count = 0 Then Return
+            Dim h = (r.Bottom - y) \ ChartAreas.Count
+            For i = 0 To ChartAreas.Count - 1
+                Dim a = ChartAreas(i), first = (i = 0)
+                DrawArea(g, a, New Rectangle(r.Left, y + i * h, r.Width, h), Series.Where(Function(s) s.ChartArea = a.Name OrElse (s.ChartArea = "" AndAlso first)).ToList())
             Next
         End Sub
 
@@ -423,15 +308,15 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         ' quartiles, mean and median of each named series.
         Private Function BoxPoints(s As Series) As List(Of DataPoint)
             Dim r As New List(Of DataPoint)
-            For Each nm In s.GetCustomProperty("BoxPlotSeries").Split(";"c)
-                Dim src = Series.FindByName(nm.Trim())
+            For Each nm In s("BoxPlotSeries").Split(";"c)
+                Dim src = Series(nm.Trim())
                 Dim v = If(src Is Nothing, New List(Of Double), src.Points.Where(Function(q) Not q.IsEmpty).Select(Function(q) q.YValues(0)).Where(Function(d) Not Double.IsNaN(d)).OrderBy(Function(d) d).ToList())
                 If v.Count = 0 Then Continue For
                 Dim pc = Function(f As Double)
                              Dim h = f * (v.Count - 1), lo = CInt(Math.Floor(h))
                              Return v(lo) + (h - lo) * (v(Math.Min(lo + 1, v.Count - 1)) - v(lo))
                          End Function
-                r.Add(New DataPoint(r.Count + 1, {pc(0.1), pc(0.9), pc(0.25), pc(0.75), v.Average(), pc(0.5)}))
+                r.Add(New DataPoint With {.XValue = r.Count + 1, .YValues = {pc(0.1), pc(0.9), pc(0.25), pc(0.75), v.Average(), pc(0.5)}})
             Next
             Return r
         End Function
@@ -450,38 +335,37 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             If a.BackColor.A > 0 Then
                 Using b As New SolidBrush(a.BackColor) : g.FillRectangle(b, plot) : End Using
             End If
-            Dim sx = Function(v As Double) CSng(plot.Left + (If(a.AxisX.IsReversed, x1 - v, v - x0)) / (x1 - x0) * plot.Width)
+            Dim sx = Function(v As Double) CSng(plot.Left + (v - x0) / (x1 - x0) * plot.Width)
             Dim sy = Function(v As Double) CSng(plot.Bottom - (v - y0) / (y1 - y0) * plot.Height)
-            Dim f = a.AxisX.LabelStyle.Font
             Using gp As New Pen(a.AxisX.MajorGrid.LineColor, a.AxisX.MajorGrid.LineWidth), gq As New Pen(a.AxisY.MajorGrid.LineColor, a.AxisY.MajorGrid.LineWidth)
                 Dim st = Axis.NiceStep(x1 - x0), v = Math.Ceiling(x0 / st) * st
                 While v <= x1 + st / 1000
                     If a.AxisX.MajorGrid.Enabled Then g.DrawLine(gp, sx(v), plot.Top, sx(v), plot.Bottom)
-                    g.DrawString(v.ToString("G4"), f, Brushes.Black, sx(v) - 10, plot.Bottom + 2)
+                    g.DrawString(v.ToString("G4"), Font, Brushes.Black, sx(v) - 10, plot.Bottom + 2)
                     v += st
                 End While
                 st = Axis.NiceStep(y1 - y0) : v = Math.Ceiling(y0 / st) * st
                 While v <= y1 + st / 1000
                     If a.AxisY.MajorGrid.Enabled Then g.DrawLine(gq, plot.Left, sy(v), plot.Right, sy(v))
-                    g.DrawString(v.ToString("G4"), f, Brushes.Black, r.Left + 2, sy(v) - 6)
+                    g.DrawString(v.ToString("G4"), Font, Brushes.Black, r.Left + 2, sy(v) - 6)
                     v += st
                 End While
             End Using
             g.DrawRectangle(Pens.Black, plot)
-            If a.AxisX.Title <> "" Then g.DrawString(a.AxisX.Title, a.AxisX.TitleFont, Brushes.Black, plot.Left + plot.Width \ 2 - 20, plot.Bottom + 14)
-            If a.AxisY.Title <> "" Then g.DrawString(a.AxisY.Title, a.AxisY.TitleFont, Brushes.Black, r.Left + 2, r.Top)
+            If a.AxisX.Title <> "" Then g.DrawString(a.AxisX.Title, Font, Brushes.Black, plot.Left + plot.Width \ 2 - 20, plot.Bottom + 14)
+            If a.AxisY.Title <> "" Then g.DrawString(a.AxisY.Title, Font, Brushes.Black, r.Left + 2, r.Top)
             Dim k = 0
             For Each s In ss
                 Dim c = If(s.Color.IsEmpty, Palette(Series.IndexOf(s) Mod Palette.Length), s.Color)
-                Dim p = If(s.ChartType = SeriesChartType.BoxPlot AndAlso s.IsCustomPropertySet("BoxPlotSeries"), BoxPoints(s), s.Points.Where(Function(q) Not q.IsEmpty).ToList())
+                Dim p = If(s.ChartType = SeriesChartType.BoxPlot AndAlso s.Custom.ContainsKey("BoxPlotSeries"), BoxPoints(s), s.Points.Where(Function(q) Not q.IsEmpty).ToList())
                 Select Case s.ChartType
-                    Case SeriesChartType.Column, SeriesChartType.Bar, SeriesChartType.StackedColumn, SeriesChartType.RangeColumn
+                    Case SeriesChartType.Column
                         Dim w = If(p.Count > 1, Math.Abs(sx(p(1).XValue) - sx(p(0).XValue)), plot.Width / 10.0F) * 0.9F
                         For Each q In p
                             Dim top = sy(Math.Max(q.YValues(0), Math.Max(y0, 0))), bot = sy(Math.Max(Math.Min(q.YValues(0), 0), y0))
                             Using b As New SolidBrush(If(q.Color.IsEmpty, c, q.Color)) : g.FillRectangle(b, sx(q.XValue) - w / 2, Math.Min(top, bot), w, Math.Abs(bot - top)) : End Using
                         Next
-                    Case SeriesChartType.BoxPlot, SeriesChartType.SplineRange, SeriesChartType.Range, SeriesChartType.Stock, SeriesChartType.Candlestick, SeriesChartType.ErrorBar
+                    Case SeriesChartType.BoxPlot, SeriesChartType.SplineRange
                         Using pen As New Pen(c, s.BorderWidth)
                             For Each q In p
                                 g.DrawLine(pen, sx(q.XValue), sy(q.YValues.Min()), sx(q.XValue), sy(q.YValues.Max()))
@@ -489,9 +373,9 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                             Next
                         End Using
                     Case Else
-                        Dim isLine = s.ChartType <> SeriesChartType.Point AndAlso s.ChartType <> SeriesChartType.FastPoint AndAlso s.ChartType <> SeriesChartType.Bubble
+                        Dim isLine = s.ChartType = SeriesChartType.Line
                         If isLine AndAlso p.Count > 1 Then
-                            Using pen As New Pen(c, s.BorderWidth) With {.DashStyle = If(s.BorderDashStyle = ChartDashStyle.Solid OrElse s.BorderDashStyle = ChartDashStyle.NotSet, DashStyle.Solid, DashStyle.Dash)}
+                            Using pen As New Pen(c, s.BorderWidth) With {.DashStyle = If(s.BorderDashStyle = ChartDashStyle.Dash, DashStyle.Dash, DashStyle.Solid)}
                                 g.DrawLines(pen, p.Select(Function(q) New PointF(sx(q.XValue), sy(q.YValues(0)))).ToArray())
                             End Using
                         End If
@@ -500,14 +384,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                             If ms = MarkerStyle.None Then Continue For
                             Dim mc = If(Not q.MarkerColor.IsEmpty, q.MarkerColor, If(Not q.Color.IsEmpty, q.Color, If(s.MarkerColor.IsEmpty, c, s.MarkerColor))), z = Math.Max(s.MarkerSize, 2)
                             Using b As New SolidBrush(mc)
-                                If ms = MarkerStyle.Circle Then g.FillEllipse(b, sx(q.XValue) - z / 2.0F, sy(q.YValues(0)) - z / 2.0F, z, z) Else g.FillRectangle(b, sx(q.XValue) - z / 2.0F, sy(q.YValues(0)) - z / 2.0F, z, z)
+                                g.FillEllipse(b, sx(q.XValue) - z / 2.0F, sy(q.YValues(0)) - z / 2.0F, z, z)
                             End Using
                         Next
                 End Select
                 If Legends.Count > 0 AndAlso s.IsVisibleInLegend Then
                     Using b As New SolidBrush(c)
                         g.FillRectangle(b, plot.Right - 90, plot.Top + 4 + k * 14, 10, 10)
-                        g.DrawString(If(s.LegendText <> "", s.LegendText, s.Name), Legends(0).Font, Brushes.Black, plot.Right - 76, plot.Top + 2 + k * 14)
+                        g.DrawString(s.Name, Legends(0).Font, Brushes.Black, plot.Right - 76, plot.Top + 2 + k * 14)
                     End Using
                     k += 1
                 End If

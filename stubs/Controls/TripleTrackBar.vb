@@ -6,24 +6,16 @@ Namespace WindowsControlLibrary
 
         Private _min As Integer = 0, _max As Integer = 100
         Private ReadOnly _v(2) As Integer
-        Private _drag As Integer = -1, _last As Integer = 1
-        Private _orientation As Orientation = Orientation.Horizontal
+        Private _drag As Integer = -1
 
         Public Sub New()
             SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.UserPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.Selectable, True)
             _v(1) = 50 : _v(2) = 100
         End Sub
 
+        ' Set by the designer (horizontal, step 1); the bar is drawn horizontally and moved with the mouse.
         Public Property SmallChange As Integer = 1
-
-        Public Property Orientation As Orientation
-            Get
-                Return _orientation
-            End Get
-            Set(value As Orientation)
-                _orientation = value : Invalidate()
-            End Set
-        End Property
+        Public Property Orientation As Orientation = Orientation.Horizontal
 
         Public Property Minimum As Integer
             Get
@@ -80,7 +72,7 @@ Namespace WindowsControlLibrary
 
         Private ReadOnly Property Length As Integer
             Get
-                Return Math.Max(1, If(_orientation = Orientation.Horizontal, Width, Height) - 10)
+                Return Math.Max(1, Width - 10)
             End Get
         End Property
 
@@ -89,8 +81,7 @@ Namespace WindowsControlLibrary
         End Function
 
         Private Function ToValue(p As Point) As Integer
-            Dim x = If(_orientation = Orientation.Horizontal, p.X, p.Y) - 5
-            Return _min + CInt(Math.Round(Math.Max(0, Math.Min(Length, x)) / CDbl(Length) * (_max - _min)))
+            Return _min + CInt(Math.Round(Math.Max(0, Math.Min(Length, p.X - 5)) / CDbl(Length) * (_max - _min)))
         End Function
 
         ''' <summary>Moves thumb i to value, kept between its neighbours.</summary>
@@ -106,7 +97,7 @@ Namespace WindowsControlLibrary
             For i = 1 To 2
                 If Math.Abs(_v(i) - v) < Math.Abs(_v(best) - v) OrElse (_v(i) = _v(best) AndAlso v > _v(i)) Then best = i
             Next
-            _drag = best : _last = best
+            _drag = best
             MoveThumb(best, v)
             MyBase.OnMouseDown(e)
         End Sub
@@ -121,27 +112,16 @@ Namespace WindowsControlLibrary
             MyBase.OnMouseUp(e)
         End Sub
 
-        Protected Overrides Function IsInputKey(keyData As Keys) As Boolean
-            Return keyData = Keys.Left OrElse keyData = Keys.Right OrElse keyData = Keys.Up OrElse keyData = Keys.Down OrElse MyBase.IsInputKey(keyData)
-        End Function
-
-        Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
-            If e.KeyCode = Keys.Right OrElse e.KeyCode = Keys.Down Then MoveThumb(_last, _v(_last) + SmallChange)
-            If e.KeyCode = Keys.Left OrElse e.KeyCode = Keys.Up Then MoveThumb(_last, _v(_last) - SmallChange)
-            MyBase.OnKeyDown(e)
-        End Sub
-
         Protected Overrides Sub OnPaint(e As PaintEventArgs)
-            Dim g = e.Graphics, hor = _orientation = Orientation.Horizontal
-            Dim c = If(hor, Height, Width) \ 2
+            Dim g = e.Graphics, c = Height \ 2
             Using p As New Pen(Color.Gray, 2)
-                If hor Then g.DrawLine(p, 5, c, 5 + Length, c) Else g.DrawLine(p, c, 5, c, 5 + Length)
+                g.DrawLine(p, 5, c, 5 + Length, c)
             End Using
             Dim colours = {Color.SteelBlue, Color.SeaGreen, Color.IndianRed}
             For i = 0 To 2
                 Dim q = ToPixel(_v(i))
                 Using b As New SolidBrush(colours(i))
-                    If hor Then g.FillRectangle(b, q - 3, c - 7, 7, 14) Else g.FillRectangle(b, c - 7, q - 3, 14, 7)
+                    g.FillRectangle(b, q - 3, c - 7, 7, 14)
                 End Using
             Next
             MyBase.OnPaint(e)

@@ -7,15 +7,12 @@ Namespace gCursorLib
             HeightWidth
         End Enum
         Public Enum eType
-            Text
             Block
         End Enum
         Public Enum eTextFade
             Solid
-            Linear
         End Enum
         Public Enum eEffect
-            eNone
             eCopy
             eMove
         End Enum

@@ -5,10 +5,9 @@ Imports AddinExpress.XL
 
 Public Class Host
     Public ReadOnly App As Microsoft.Office.Interop.Excel.Application
-    Public ReadOnly Xll As ADXXLLModule
     Public ReadOnly Addin As ADXAddinModule
     Public ReadOnly StartMessage As String
-    Public Quit As Boolean
+    Private Quit As Boolean
     Const Help = "Commands: A1 = 5 | B1 = =sPDF_Normal(A1,0,1) | C1:D2 {=sMxInv(A1:B2)} | print A1:B2 | select A1:B2 | click <caption> | pane show | pane tab <name|index> | pane click <ButtonName> | quit"
 
     Public Shared Function Start() As Host
@@ -19,7 +18,7 @@ Public Class Host
         StartServices()
         App = New Microsoft.Office.Interop.Excel.Application()
         Dim sb As New StringBuilder()
-        Xll = New SAFE.XLLModule1()
+        Dim Xll As ADXXLLModule = New SAFE.XLLModule1()
         Dim n = Xll.OnXLLAutoOpen(App)
         sb.AppendLine($"{Xll.AddinName}: {n} worksheet functions registered." & If(Xll.UnboundFunctions.Count > 0, $" {Xll.UnboundFunctions.Count} descriptors name no function: {String.Join(", ", Xll.UnboundFunctions)}.", ""))
         Addin = New SAFE.AddinModule()
@@ -194,22 +193,13 @@ Public Class Host
                 If u Is Nothing Then Continue For
                 For i = 0 To CInt(u.Rows.Count) - 1
                     For j = 0 To CInt(u.Columns.Count) - 1
-                        Dim v = Show(ws.Cells(u.Row + i, u.Column + j).Value2)
-                        If v <> "" Then d($"{ws.Name}!{ColumnName(u.Column + j)}{u.Row + i}") = v
+                        Dim c As Object = ws.Cells(u.Row + i, u.Column + j), v = Show(c.Value2)
+                        If v <> "" Then d($"{ws.Name}!{c.Address(False, False)}") = v
                     Next
                 Next
             Next
         Next
         Return d
-    End Function
-
-    Private Shared Function ColumnName(c As Integer) As String
-        Dim s = ""
-        While c > 0
-            s = ChrW(65 + (c - 1) Mod 26) & s
-            c = (c - 1) \ 26
-        End While
-        Return s
     End Function
 
     Public Shared Function Show(v As Object) As String

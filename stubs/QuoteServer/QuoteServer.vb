@@ -1,47 +1,35 @@
 ' Stands in for the Yahoo quote services: an HTTP server on 127.0.0.1 that answers the current-quote (YQL, JSON) and
 ' historical-price (table.csv) requests from the daily prices in quotes.csv and the symbol data in symbols.csv.
-' Usage: mono QuoteServer.exe [port=18080] [data folder=beside the exe]
 '   GET /table.csv?s=SYM[&a=month-1&b=day&c=year&d=month-1&e=day&f=year][&g=d|w|m]  -> Date,Open,High,Low,Close,Volume,Adj Close
 '   GET /v1/public/yql?q=select * from yahoo.finance.quotes where symbol in ("A","B")&format=json -> query.results.quote[...]
 ' An unknown symbol, or no prices between the dates, is answered with 404 and {"error":{"description":...}}.
 Public Module QuoteServer
-    Private Listener As HttpListener
     Private Rows As List(Of String())
     Private Info As Dictionary(Of String, String())
     Private ReadOnly Inv As CultureInfo = CultureInfo.InvariantCulture
 
-    Sub Main(args As String())
-        Dim port = If(args.Length > 0, CInt(args(0)), 18080)
-        Start(port, If(args.Length > 1, args(1), Nothing))
-        Console.WriteLine("Quote service stand-in listening on http://127.0.0.1:" & port & "/")
+    ' Run on its own: mono QuoteServer.exe
+    Sub Main()
+        Start()
+        Console.WriteLine("Quote service stand-in listening on http://127.0.0.1:18080/")
         Thread.Sleep(Timeout.Infinite)
     End Sub
 
-    ' Loads the data files and serves them on a background thread until Stop.
-    Public Sub Start(Optional port As Integer = 18080, Optional folder As String = Nothing)
-        If folder Is Nothing Then folder = {AppDomain.CurrentDomain.BaseDirectory, Path.GetDirectoryName(GetType(QuoteServer).Assembly.Location)}.
+    ' Loads the data files (beside the assembly) and serves them on 127.0.0.1:18080 from a background thread.
+    Public Sub Start()
+        Dim folder = {AppDomain.CurrentDomain.BaseDirectory, Path.GetDirectoryName(GetType(QuoteServer).Assembly.Location)}.
             First(Function(d) File.Exists(Path.Combine(d, "quotes.csv")))
         Rows = Load(Path.Combine(folder, "quotes.csv")).OrderBy(Function(r) r(1), StringComparer.Ordinal).ToList()
         Info = Load(Path.Combine(folder, "symbols.csv")).ToDictionary(Function(r) r(0), StringComparer.OrdinalIgnoreCase)
         Dim l As New HttpListener
-        l.Prefixes.Add("http://127.0.0.1:" & port & "/")
+        l.Prefixes.Add("http://127.0.0.1:18080/")
         l.Start()
-        Listener = l
         Call New Thread(Sub()
-                            Try
-                                Do
-                                    Dim c = l.GetContext()
-                                    ThreadPool.QueueUserWorkItem(Sub() Serve(c))
-                                Loop
-                            Catch ' closed by Stop
-                            End Try
+                            Do
+                                Dim c = l.GetContext()
+                                ThreadPool.QueueUserWorkItem(Sub() Serve(c))
+                            Loop
                         End Sub) With {.IsBackground = True}.Start()
-    End Sub
-
-    Public Sub [Stop]()
-        Dim l = Listener
-        Listener = Nothing
-        If l IsNot Nothing Then l.Close()
     End Sub
 
     Private Function Load(file As String) As IEnumerable(Of String())

@@ -1,25 +1,25 @@
 ' Stands in for SQL Server: a TDS server on 127.0.0.1 that runs each SQL batch or sp_executesql call on SQLite.
-' Usage: mono SqlServer.exe [port=14330] [schema and seed file=SAFEdb.sql beside the exe]
 Public Module SqlServer
     Private Db As SqliteConnection
     Private ReadOnly Collation As Byte() = {&H9, &H4, &HD0, &H0, &H34}
 
-    Sub Main(args As String())
-        Start(If(args.Length > 0, CInt(args(0)), 14330), If(args.Length > 1, args(1), Nothing))
-        Console.WriteLine("SQL Server stand-in listening on 127.0.0.1:" & If(args.Length > 0, args(0), "14330"))
+    ' Run on its own: mono SqlServer.exe
+    Sub Main()
+        Start()
+        Console.WriteLine("SQL Server stand-in listening on 127.0.0.1:14330")
         Thread.Sleep(Timeout.Infinite)
     End Sub
 
-    ' Loads the schema and seed file into a new in-memory database and serves it on a background thread.
-    Public Sub Start(Optional port As Integer = 14330, Optional file As String = Nothing)
-        If file Is Nothing Then file = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SAFEdb.sql")
+    ' Loads the schema and seed file (SAFEdb.sql beside the program) into a new in-memory database and serves it on
+    ' 127.0.0.1:14330 from a background thread.
+    Public Sub Start()
         Db = New SqliteConnection("Data Source=:memory:")
         Db.Open()
         Using c = Db.CreateCommand()
-            c.CommandText = IO.File.ReadAllText(file)
+            c.CommandText = IO.File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SAFEdb.sql"))
             c.ExecuteNonQuery()
         End Using
-        Dim listener As New TcpListener(IPAddress.Loopback, port)
+        Dim listener As New TcpListener(IPAddress.Loopback, 14330)
         listener.Start()
         Call New Thread(Sub()
                             Do
@@ -156,25 +156,20 @@ Public Module SqlServer
         Return Execute(CStr(values(0)), p, True)
     End Function
 
+    ' The parameter types the add-in's values arrive in: integers and (n)varchar text.
     Private Function ReadValue(r As BinaryReader) As Object
         Dim t = r.ReadByte(), n As Integer
         Select Case t
-            Case &H30, &H32 : n = 1
+            Case &H30 : n = 1
             Case &H34 : n = 2
-            Case &H38, &H3B, &H3A, &H7A : n = 4
-            Case &H7F, &H3E, &H3D, &H3C : n = 8
-            Case &H26, &H68, &H6D, &H6E, &H6F, &H24
+            Case &H38 : n = 4
+            Case &H7F : n = 8
+            Case &H26
                 r.ReadByte() : n = r.ReadByte()
                 If n = 0 Then Return DBNull.Value
-            Case &H6A, &H6C
-                r.ReadBytes(2) : Dim scale = r.ReadByte() : n = r.ReadByte()
-                If n = 0 Then Return DBNull.Value
-                Dim sign = r.ReadByte(), m(15) As Byte
-                Array.Copy(r.ReadBytes(n - 1), m, n - 1)
-                Return New Decimal(BitConverter.ToInt32(m, 0), BitConverter.ToInt32(m, 4), BitConverter.ToInt32(m, 8), sign = 0, scale)
-            Case &HE7, &HEF, &HA7, &HAF, &HA5, &HAD
+            Case &HE7, &HEF, &HA7, &HAF
                 Dim max = r.ReadUInt16()
-                If t <> &HA5 AndAlso t <> &HAD Then r.ReadBytes(5)
+                r.ReadBytes(5)
                 Dim b As Byte()
                 If max = &HFFFF Then
                     If r.ReadUInt64() = UInt64.MaxValue Then Return DBNull.Value
@@ -186,21 +181,10 @@ Public Module SqlServer
                     If n = &HFFFF Then Return DBNull.Value
                     b = r.ReadBytes(n)
                 End If
-                If t = &HE7 OrElse t = &HEF Then Return Encoding.Unicode.GetString(b)
-                If t = &HA7 OrElse t = &HAF Then Return Encoding.GetEncoding(1252).GetString(b)
-                Return b
+                Return If(t = &HE7 OrElse t = &HEF, Encoding.Unicode.GetString(b), Encoding.GetEncoding(1252).GetString(b))
             Case Else : Throw New NotSupportedException("Unsupported parameter type " & t)
         End Select
         Dim v = r.ReadBytes(n)
-        Select Case t
-            Case &H32, &H68 : Return v(0) <> 0
-            Case &H3B, &H3E, &H6D : Return If(n = 4, BitConverter.ToSingle(v, 0), BitConverter.ToDouble(v, 0))
-            Case &H3C, &H7A, &H6E : Return If(n = 4, BitConverter.ToInt32(v, 0), (CLng(BitConverter.ToInt32(v, 0)) << 32) + BitConverter.ToUInt32(v, 4)) / 10000D
-            Case &H3A, &H3D, &H6F
-                If n = 4 Then Return #1/1/1900#.AddDays(BitConverter.ToUInt16(v, 0)).AddMinutes(BitConverter.ToUInt16(v, 2))
-                Return #1/1/1900#.AddDays(BitConverter.ToInt32(v, 0)).AddMilliseconds(Math.Round(BitConverter.ToUInt32(v, 4) / 0.3))
-            Case &H24 : Return New Guid(v)
-        End Select
         Select Case n
             Case 1 : Return v(0)
             Case 2 : Return BitConverter.ToInt16(v, 0)
@@ -209,26 +193,13 @@ Public Module SqlServer
         End Select
     End Function
 
-    ' The T-SQL the code sends, in the forms SQLite reads.
-    Private Function Translate(sql As String) As String
-        Dim o = RegexOptions.IgnoreCase
-        sql = Regex.Replace(sql, "\bGETDATE\s*\(\s*\)", "datetime('now','localtime')", o)
-        sql = Regex.Replace(sql, "\bSCOPE_IDENTITY\s*\(\s*\)|@@IDENTITY", "last_insert_rowid()", o)
-        sql = Regex.Replace(sql, "\bISNULL\s*\(", "IFNULL(", o)
-        sql = Regex.Replace(sql, "\bLEN\s*\(", "LENGTH(", o)
-        sql = Regex.Replace(sql, "(?<![\w'])N'", "'")
-        Dim m = Regex.Match(sql, "\bSELECT\s+TOP\s*\(?\s*(\d+)\s*\)?", o)
-        If m.Success Then sql = sql.Remove(m.Index, m.Length).Insert(m.Index, "SELECT ").TrimEnd(" "c, ";"c, vbCr, vbLf) & " LIMIT " & m.Groups(1).Value
-        Return sql
-    End Function
-
     Private Function Execute(sql As String, p As Dictionary(Of String, Object), rpc As Boolean) As Byte()
         Dim token As Byte = If(rpc, &HFF, &HFD)
         SyncLock Db
             Try
                 Return Tokens(Sub(w)
                                   Using c = Db.CreateCommand()
-                                      c.CommandText = Translate(sql)
+                                      c.CommandText = sql
                                       For Each kv In p : c.Parameters.AddWithValue(kv.Key, kv.Value) : Next
                                       Using rd = c.ExecuteReader()
                                           Dim sets = 0
@@ -251,7 +222,7 @@ Public Module SqlServer
         End SyncLock
     End Function
 
-    ' COLMETADATA, ROWs and DONE: integers, floats, bits, datetimes, binaries and nvarchar text.
+    ' COLMETADATA, ROWs and DONE: integers, floats and nvarchar text (the column types of SAFEdb.sql).
     Private Sub WriteResult(w As BinaryWriter, rd As SqliteDataReader, token As Byte)
         Dim n = rd.FieldCount, types(n - 1) As Type, rows As New List(Of Object())
         For i = 0 To n - 1
@@ -273,17 +244,10 @@ Public Module SqlServer
             If t Is GetType(Object) Then t = If(rows.Select(Function(v) v(i)).FirstOrDefault(Function(x) Not IsDBNull(x))?.GetType(), GetType(String))
             w.Write(0) : w.Write(CUShort(1))
             Select Case Type.GetTypeCode(t)
-                Case TypeCode.Boolean : kinds(i) = "b"c : w.Write(New Byte() {&H68, 1})
                 Case TypeCode.Byte, TypeCode.SByte, TypeCode.Int16, TypeCode.UInt16, TypeCode.Int32 : kinds(i) = "i"c : w.Write(New Byte() {&H26, 4})
                 Case TypeCode.Int64, TypeCode.UInt32, TypeCode.UInt64 : kinds(i) = "l"c : w.Write(New Byte() {&H26, 8})
                 Case TypeCode.Single, TypeCode.Double, TypeCode.Decimal : kinds(i) = "f"c : w.Write(New Byte() {&H6D, 8})
-                Case TypeCode.DateTime : kinds(i) = "d"c : w.Write(New Byte() {&H6F, 8})
-                Case Else
-                    If t Is GetType(Byte()) Then
-                        kinds(i) = "x"c : w.Write(CByte(&HA5)) : w.Write(CUShort(&HFFFF))
-                    Else
-                        kinds(i) = "s"c : w.Write(CByte(&HE7)) : w.Write(CUShort(&HFFFF)) : w.Write(Collation)
-                    End If
+                Case Else : kinds(i) = "s"c : w.Write(CByte(&HE7)) : w.Write(CUShort(&HFFFF)) : w.Write(Collation)
             End Select
             BVarChar(w, rd.GetName(i))
         Next
@@ -292,19 +256,15 @@ Public Module SqlServer
             For i = 0 To n - 1
                 Dim x = v(i)
                 If IsDBNull(x) OrElse x Is Nothing Then
-                    If kinds(i) = "s"c OrElse kinds(i) = "x"c Then w.Write(UInt64.MaxValue) Else w.Write(CByte(0))
+                    If kinds(i) = "s"c Then w.Write(UInt64.MaxValue) Else w.Write(CByte(0))
                     Continue For
                 End If
                 Select Case kinds(i)
-                    Case "b"c : w.Write(CByte(1)) : w.Write(CByte(If(CBool(x), 1, 0)))
                     Case "i"c : w.Write(CByte(4)) : w.Write(CInt(x))
                     Case "l"c : w.Write(CByte(8)) : w.Write(CLng(x))
                     Case "f"c : w.Write(CByte(8)) : w.Write(Val2(x))
-                    Case "d"c
-                        Dim d = CDate(x)
-                        w.Write(CByte(8)) : w.Write((d.Date - #1/1/1900#).Days) : w.Write(CUInt(Math.Min(25919999, Math.Round(d.TimeOfDay.TotalMilliseconds * 0.3))))
                     Case Else
-                        Dim b = If(kinds(i) = "x"c, CType(x, Byte()), Encoding.Unicode.GetBytes(CStr(x)))
+                        Dim b = Encoding.Unicode.GetBytes(CStr(x))
                         w.Write(CULng(b.Length))
                         If b.Length > 0 Then w.Write(b.Length) : w.Write(b)
                         w.Write(0)

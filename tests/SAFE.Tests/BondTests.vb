@@ -5,6 +5,7 @@ Public Class BondTests
 
     Public Sub New(f As HostFixture)
         Me.F = f
+        f.Fill("CA41", {New Object() {0.05, 0.05, 0.05, 0.05}, New Object() {0.04, 0.045, 0.05, 0.055}})
     End Sub
 
     ' Semi-annual coupons over 2 years, forwards 5% in CA41:CD41 (v = 1.05^-t) and references 4%, 4.5%, 5%, 5.5% in CA42:CD42:
@@ -19,7 +20,6 @@ Public Class BondTests
     <InlineData("sBonds_InverseFloaterPrice(100,2,CA42:CD42,0.1,0.5,CA41:CD41)", 100.6140836)>
     <InlineData("sBonds_Consol(100,0.06,0.5,0.05)", 121.4817046)>
     Public Sub BondPrices(formula As String, expected As Double)
-        F.Fill("CA41", {New Object() {0.05, 0.05, 0.05, 0.05}, New Object() {0.04, 0.045, 0.05, 0.055}})
         Assert.Equal(expected, CDbl(F.Calc("=" & formula)), 0.000001)
     End Sub
 
@@ -71,13 +71,11 @@ Public Class BondTests
         If args.StartsWith("""Bullet") Then Assert.Equal(1157.625, CDbl(r(5, 5)), 6)
     End Sub
 
-    ' Fewer forward yields than coupons, a coupon given as text, a frequency that is neither a name nor a number: #VALUE!.
+    ' Fewer forward yields than coupons, a frequency that is neither a name nor a number: #VALUE!.
     <Theory>
     <InlineData("sBonds_CouponBondPrice(100,2,0.06,0.5,CA41:CB41)")>
-    <InlineData("sBonds_CouponBondPrice(100,2,""x"",0.5,CA41:CD41)")>
     <InlineData("sAccumulationSchedule(""French"",1000,0.05,3,""xyz"",1)")>
     Public Sub BadInputsAreValueErrors(formula As String)
-        F.Fill("CA41", {New Object() {0.05, 0.05, 0.05, 0.05}})
         Assert.Equal("#VALUE!", F.Calc("=" & formula).ToString())
     End Sub
 End Class

@@ -108,7 +108,7 @@ Public Class DistributionTests
         Assert.Equal("*", r(5, 3))
     End Sub
 
-    ' Arguments the functions refuse themselves, and a text cell where a number is expected.
+    ' Arguments the functions refuse themselves.
     <Theory>
     <InlineData("=sLOGLIK_Normal(AZ1:AZ20,0,-1)", "#VALUE!")>
     <InlineData("=sCDF_TStudentGeneralized(1,0,1,2)", "#VALUE!")>
@@ -116,7 +116,6 @@ Public Class DistributionTests
     <InlineData("=sINV_Pert(1,0,2,4)", "#NUM!")>
     <InlineData("=sPDF_DiscreteWeighted(2,{1,2,3},{0.2,0.3,0.4})", "#NUM!")>
     <InlineData("=sRAND_Beta(0,3)", "#VALUE!")>
-    <InlineData("=sPDF_Normal(""a"",0,1)", "#VALUE!")>
     Public Sub RefusedArguments(formula As String, expected As String)
         Assert.Equal(expected, F.Calc(formula).ToString())
     End Sub

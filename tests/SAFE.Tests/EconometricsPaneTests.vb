@@ -3,57 +3,52 @@
 
 <Collection("host")>
 Public Class EconometricsPaneTests
-    Implements IDisposable
-    Private ReadOnly D As PaneDriver
+    Inherits PaneDriver
     ' OLS by hand: Sxx = 30(30^2-1)/12 = 2247.5; Sxe = 15 pairs x 0.5 = 7.5; slope = 3 + 7.5/Sxx; intercept = 48.5 - 15.5 slope.
     Private Shared ReadOnly Slope As Double = 3 + 7.5 / 2247.5, Intercept As Double = 48.5 - 15.5 * Slope
 
     Public Sub New(f As HostFixture)
-        D = New PaneDriver(f, "EconometricsPaneTests")
+        MyBase.New(f)
         f.Fill("A1", {New Object() {"y", "x"}}.Concat(Enumerable.Range(1, 30).Select(Function(i) New Object() {Y(i), i})).ToArray())
-        D.Sheet.Range("A1,B1").Select()
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        D.Dispose()
+        Sheet.Range("A1,B1").Select()
     End Sub
 
     Private Shared Function Y(i As Integer) As Double
         Return 2 + 3 * i + If(i Mod 2 = 0, 0.5, -0.5)
     End Function
 
-    Private Sub Run(command As String)
-        D.Ctl(Of RichTextBox)("RichTextBoxEconometrics").Text = command
-        D.Click("btnEconometricRunQuick")
+    Private Overloads Sub Run(command As String)
+        Ctl(Of RichTextBox)("RichTextBoxEconometrics").Text = command
+        Click("btnEconometricRunQuick")
     End Sub
 
     Private Function Values(chart As String, series As String) As Double()
-        Return D.Ctl(Of Chart)(chart).Series(series).Points.Select(Function(p) p.YValues(0)).ToArray()
+        Return Ctl(Of Chart)(chart).Series(series).Points.Select(Function(p) p.YValues(0)).ToArray()
     End Function
 
     Private Function Cell(grid As String, row As Integer, col As Integer) As String
-        Return CStr(D.Ctl(Of DataGridView)(grid).Rows(row).Cells(col).Value)
+        Return CStr(Ctl(Of DataGridView)(grid).Rows(row).Cells(col).Value)
     End Function
 
     <Fact>
     Public Sub CommandBuilderWritesTemplatesAndHistoryGoesBackAndForth()
-        Dim category = D.Ctl(Of ComboBox)("ComboBoxEconometricsCategory"), item = D.Ctl(Of ComboBox)("ComboBoxEconometricsItems"), text = D.Ctl(Of RichTextBox)("RichTextBoxEconometrics")
+        Dim category = Ctl(Of ComboBox)("ComboBoxEconometricsCategory"), item = Ctl(Of ComboBox)("ComboBoxEconometricsItems"), text = Ctl(Of RichTextBox)("RichTextBoxEconometrics")
         category.SelectedItem = "Regression models" : item.SelectedItem = "Logistic"
-        D.Click("BtnEconometricsConfirmItem")
+        Click("BtnEconometricsConfirmItem")
         Assert.Equal("Logistic: Y[ ] = X1[ ] ", text.Text)
         category.SelectedItem = "Forecast models" : item.SelectedItem = "Holt-Winters_Multiplicative"
-        D.Click("BtnEconometricsConfirmItem")
+        Click("BtnEconometricsConfirmItem")
         Assert.Equal("Holt-Winters_Multiplicative(alpha, beta, gamma, seasonalcycle)", text.Text)
         ' A regression needs one selected area per variable: with a single area the template is empty.
-        D.Sheet.Range("A1").Select()
+        Sheet.Range("A1").Select()
         category.SelectedItem = "Regression models" : item.SelectedItem = "Linear"
-        D.Click("BtnEconometricsConfirmItem")
+        Click("BtnEconometricsConfirmItem")
         Assert.Equal("", text.Text)
         Run("Log")
         Run("ForecastLastValue()")
-        D.Click("btnRichTextBoxEconometricsBack")
+        Click("btnRichTextBoxEconometricsBack")
         Assert.Equal("Log", text.Text)
-        D.Click("btnRichTextBoxEconometricsForward")
+        Click("btnRichTextBoxEconometricsForward")
         Assert.Equal("ForecastLastValue()", text.Text)
     End Sub
 
@@ -67,7 +62,7 @@ Public Class EconometricsPaneTests
         Assert.Equal("30", Cell("DataGridViewEconometricsSummary", 0, 1))
         Assert.Equal(Enumerable.Range(1, 30).Select(AddressOf Y), Values("ChartEconometricsLine", "Actual"))
         Assert.Equal(Intercept + Slope, Values("ChartEconometricsLine", "Predicted")(0), 9)
-        Dim comparison = D.Ctl(Of DataGridView)("DataGridViewEconometricModelComparison")
+        Dim comparison = Ctl(Of DataGridView)("DataGridViewEconometricModelComparison")
         Assert.Equal("Y=C+X1", Cell("DataGridViewEconometricModelComparison", comparison.Rows.Count - 1, 0))
         Assert.InRange(CDbl(Cell("DataGridViewEconometricModelComparison", comparison.Rows.Count - 1, 6)), 0.9999, 1)
     End Sub
@@ -84,21 +79,19 @@ Public Class EconometricsPaneTests
     Public Sub ChartMenusReplotResidualsHistogramCorrelogramAndSeasonalBoxPlot()
         Run("Y = C + X1")
         Dim e = Enumerable.Range(1, 30).Select(Function(i) Y(i) - Intercept - Slope * i).ToArray()
-        PaneDriver.MenuItem(D.Ctl(Of Chart)("ChartEconometricsLine"), "ToolStripEconometricslineei").PerformClick()
+        MenuItem(Ctl(Of Chart)("ChartEconometricsLine"), "ToolStripEconometricslineei").PerformClick()
         Assert.Equal(e(29), Values("ChartEconometricsLine", "Residual")(29), 9)
         ' Lag-1 autocorrelation of the residuals.
         Dim acf1 = Enumerable.Range(0, 29).Sum(Function(t) e(t) * e(t + 1)) / e.Sum(Function(v) v * v)
-        PaneDriver.MenuItem(D.Ctl(Of Chart)("ChartEconometricsCorrelogram"), "ToolStripEconometricsCorrelogramei").PerformClick()
-        Assert.Equal(acf1, D.Ctl(Of Chart)("ChartEconometricsCorrelogram").Series(0).Points(0).YValues(0), 9)
-        Dim hist = D.Ctl(Of Chart)("ChartEconometricsHistogram")
-        PaneDriver.MenuItem(hist, "ToolStripEconometricsHistogramei").PerformClick()
-        CType(PaneDriver.MenuItem(hist, "ToolStripEconometricsDistributionsComboBox"), ToolStripComboBox).SelectedItem = "Normal"
+        MenuItem(Ctl(Of Chart)("ChartEconometricsCorrelogram"), "ToolStripEconometricsCorrelogramei").PerformClick()
+        Assert.Equal(acf1, Ctl(Of Chart)("ChartEconometricsCorrelogram").Series(0).Points(0).YValues(0), 9)
+        Dim hist = Ctl(Of Chart)("ChartEconometricsHistogram")
+        MenuItem(hist, "ToolStripEconometricsHistogramei").PerformClick()
+        CType(MenuItem(hist, "ToolStripEconometricsDistributionsComboBox"), ToolStripComboBox).SelectedItem = "Normal"
         Assert.Equal(2, hist.Series.Count)
-        Dim box = D.Ctl(Of Chart)("ChartEconometricsBoxPlot")
-        PaneDriver.MenuItem(box, "ToolStripEconometricsBoxPlotEi").PerformClick()
-        Dim f = D.Opens(Of SAFE.FormEconometricsBoxPlot)(Sub() PaneDriver.MenuItem(box, "ToolStripMenuItemEconometricsSeasonality").PerformClick())
-        PaneDriver.Field(Of TextBox)(f, "TextBoxEconometricsSeasonLenght").Text = "5"
-        PaneDriver.Press(f, "OK")
+        Dim box = Ctl(Of Chart)("ChartEconometricsBoxPlot")
+        MenuItem(box, "ToolStripEconometricsBoxPlotEi").PerformClick()
+        Run(Opens(Of SAFE.FormEconometricsBoxPlot)(Sub() MenuItem(box, "ToolStripMenuItemEconometricsSeasonality").PerformClick()), "OK", "TextBoxEconometricsSeasonLenght", "5")
         ' Season 1 of 5 holds residuals 1, 6, 11, ...
         Assert.Equal({0, 5, 10, 15, 20, 25}.Select(Function(i) Math.Round(e(i), 9)), box.Series("DataSeries1").Points.Select(Function(p) Math.Round(p.YValues(0), 9)))
         Assert.Equal("DataSeries1;DataSeries2;DataSeries3;DataSeries4;DataSeries5", box.Series("BoxPlotSeries")("BoxPlotSeries"))
@@ -106,10 +99,10 @@ Public Class EconometricsPaneTests
 
     <Fact>
     Public Sub PreviewListsTheSeriesAndSampleSizes()
-        Dim f = D.Opens(Of SAFE.FormEconometricsPreviewSeries)(Sub() D.Click("BtnEconometricsRunSeriesPreview"))
-        Assert.Equal("30", PaneDriver.Field(Of TextBox)(f, "TextBoxSampleObservations").Text)
-        Assert.Equal("3", PaneDriver.Field(Of TextBox)(f, "TextBoxForecastObservations").Text)
-        Dim row = PaneDriver.Field(Of DataGridView)(f, "DataGridViewEconometricsPreview").Rows(1).Cells
+        Dim form = Opens(Of SAFE.FormEconometricsPreviewSeries)(Sub() Click("BtnEconometricsRunSeriesPreview"))
+        Assert.Equal("30", Field(Of TextBox)(form, "TextBoxSampleObservations").Text)
+        Assert.Equal("3", Field(Of TextBox)(form, "TextBoxForecastObservations").Text)
+        Dim row = Field(Of DataGridView)(form, "DataGridViewEconometricsPreview").Rows(1).Cells
         Assert.Equal({"X1", "x", "$B$2:$B$31"}, {row(0).Value, row(1).Value, row(2).Value}.Select(Function(v) CStr(v)))
     End Sub
 End Class

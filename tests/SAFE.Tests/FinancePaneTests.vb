@@ -2,7 +2,7 @@
 
 <Collection("host")>
 Public Class FinancePaneTests
-    Inherits PaneTest
+    Inherits PaneDriver
 
     Public Sub New(f As HostFixture)
         MyBase.New(f)
@@ -14,8 +14,8 @@ Public Class FinancePaneTests
     <InlineData("Amortization", "Principal")>
     <InlineData("Accumulation", "Payment")>
     Public Sub ScheduleAndChart(kind As String, paid As String)
-        Dim ws = Pane.OnNewSheet(F, "Fin" & kind, Sub(a) Pane.Run(New SAFE.FormAmortizationScheme(), "Run", "ComboBoxKind", kind, "ComboBoxScheme", "French (equal payments)"))
-        Dim s = Pane.ChartSeries(ws), i = 1.05 ^ (1 / 12) - 1, b = s("Balance")
+        Dim ws = OnNewSheet("Fin" & kind, Sub(a) Run(New SAFE.FormAmortizationScheme(), "Run", "ComboBoxKind", kind, "ComboBoxScheme", "French (equal payments)"))
+        Dim s = ChartSeries(ws), i = 1.05 ^ (1 / 12) - 1, b = s("Balance")
         If kind = "Amortization" Then
             Assert.Equal({1000.0, 0.0}, {b.First(), Math.Round(b.Last(), 9)})
             Assert.All(Enumerable.Range(1, 12), Sub(k) Assert.Equal(1000 * i / (1 - (1 + i) ^ -12), s("Interest")(k) + s(paid)(k), 9))
@@ -31,10 +31,10 @@ Public Class FinancePaneTests
     <InlineData("'FinRates'!B5:B7", 3)>
     <InlineData("no range", 0)>
     Public Sub RateConversion(rates As String, written As Integer)
-        Dim ws = Pane.OnNewSheet(F, If(written = 0, "FinNoRates", "FinRates"), Sub(a)
-                                                                                 F.Fill("B5", {New Object() {0.03, 1}, New Object() {0.04, 2}, New Object() {0.05, 3}})
-                                                                                 Pane.Run(New SAFE.FormConversion(), "Run", "TextBoxParameters", rates, "TextBoxTenor", "C5:C7", "TextBoxDestination", a)
-                                                                             End Sub)
+        Dim ws = OnNewSheet(If(written = 0, "FinNoRates", "FinRates"), Sub(a)
+                                                                         F.Fill("B5", {New Object() {0.03, 1}, New Object() {0.04, 2}, New Object() {0.05, 3}})
+                                                                         Run(New SAFE.FormConversion(), "Run", "TextBoxParameters", rates, "TextBoxTenor", "C5:C7", "TextBoxDestination", a)
+                                                                     End Sub)
         Dim spot = {0.03, Math.Sqrt(1.03 * 1.04) - 1, (1.03 * 1.04 * 1.05) ^ (1 / 3) - 1}
         Assert.Equal(written, Enumerable.Range(2, 3).Count(Function(r) ws.Range("B" & r).Value2 IsNot Nothing))
         For k = 0 To written - 1
@@ -47,10 +47,10 @@ Public Class FinancePaneTests
     <Fact>
     Public Sub VasicekReport()
         Dim rates = Enumerable.Range(0, 24).Select(Function(k) New Object() {0.06 - 0.04 * Math.Exp(-0.5 * k / 12)}).ToArray()
-        Dim ws = Pane.OnNewSheet(F, "FinShort", Sub(a)
-                                                    F.Fill("B2", rates)
-                                                    Pane.Run(New SAFE.FormInterestRates(), "Run", "ComboBoxModel", "Vasicek", "TextBoxP1", "'FinShort'!B2:B25")
-                                                End Sub)
+        Dim ws = OnNewSheet("FinShort", Sub(a)
+                                            F.Fill("B2", rates)
+                                            Run(New SAFE.FormInterestRates(), "Run", "ComboBoxModel", "Vasicek", "TextBoxP1", "'FinShort'!B2:B25")
+                                        End Sub)
         Assert.Equal({0.5, 0.06}, {Math.Round(CDbl(ws.Range("D17").Value2), 9), Math.Round(CDbl(ws.Range("E17").Value2), 9)})
         Dim B = (1 - Math.Exp(-0.25)) / 0.5
         Assert.Equal(Math.Exp(0.06 * (B - 0.5) - B * 0.05), CDbl(ws.Range("D21").Value2), 9)
@@ -62,11 +62,11 @@ Public Class FinancePaneTests
     <InlineData("B2:C2", "0.5")>
     <InlineData("B2:B2", "#VALUE!")>
     Public Sub CapmReport(names As String, beta As String)
-        Dim ws = Pane.OnNewSheet(F, "FinCapm" & beta.Length, Sub(a)
-                                                                  F.Fill("B2", {New Object() {"Low", "High", "Market"}})
-                                                                  F.Fill("B3", Enumerable.Range(0, 12).Select(Function(k) Math.Sin(k) / 20).Select(Function(m) New Object() {0.001 + 0.5 * (m - 0.001), 0.001 + 2 * (m - 0.001), m}).ToArray())
-                                                                  Pane.Run(New SAFE.FormCAPM(), "Run", "TextBoxAssetNames", names, "TextBoxAssetReturns", "B3:C14", "TextBoxMarketReturns", "D3:D14", "TextBoxRiskFreeRate", "0.001")
-                                                              End Sub)
+        Dim ws = OnNewSheet("FinCapm" & beta.Length, Sub(a)
+                                                          F.Fill("B2", {New Object() {"Low", "High", "Market"}})
+                                                          F.Fill("B3", Enumerable.Range(0, 12).Select(Function(k) Math.Sin(k) / 20).Select(Function(m) New Object() {0.001 + 0.5 * (m - 0.001), 0.001 + 2 * (m - 0.001), m}).ToArray())
+                                                          Run(New SAFE.FormCAPM(), "Run", "TextBoxAssetNames", names, "TextBoxAssetReturns", "B3:C14", "TextBoxMarketReturns", "D3:D14", "TextBoxRiskFreeRate", "0.001")
+                                                      End Sub)
         Assert.Equal(beta, Host.Show(ws.Range("D17").Value2))
         If beta = "#VALUE!" Then Return
         Assert.Equal({"Low", "High"}, {ws.Range("C17").Value2, ws.Range("C18").Value2})
@@ -77,11 +77,11 @@ Public Class FinancePaneTests
     ' Returns made exactly as 0.3 I1 - 0.2 I2 and 1.5 I1 + 0.4 I2 from two uncorrelated indices: the APT betas are those weights.
     <Fact>
     Public Sub AptReport()
-        Dim ws = Pane.OnNewSheet(F, "FinApt", Sub(a)
-                                                  F.Fill("B2", {New Object() {"X", "Y", "I1", "I2"}})
-                                                  F.Fill("B3", Enumerable.Range(0, 12).Select(Function(k) New Object() {0.3 * Math.Sin(k) - 0.2 * Math.Cos(k), 1.5 * Math.Sin(k) + 0.4 * Math.Cos(k), Math.Sin(k), Math.Cos(k)}).ToArray())
-                                                  Pane.Run(New SAFE.FormAPT(), "Run", "TextBoxAssetNames", "B2:C2", "TextBoxAssetReturns", "B3:C14", "TextBoxIndexNames", "D2:E2", "TextBoxIndexReturns", "D3:E14", "TextBoxPercentualExplained", "1")
-                                              End Sub)
+        Dim ws = OnNewSheet("FinApt", Sub(a)
+                                          F.Fill("B2", {New Object() {"X", "Y", "I1", "I2"}})
+                                          F.Fill("B3", Enumerable.Range(0, 12).Select(Function(k) New Object() {0.3 * Math.Sin(k) - 0.2 * Math.Cos(k), 1.5 * Math.Sin(k) + 0.4 * Math.Cos(k), Math.Sin(k), Math.Cos(k)}).ToArray())
+                                          Run(New SAFE.FormAPT(), "Run", "TextBoxAssetNames", "B2:C2", "TextBoxAssetReturns", "B3:C14", "TextBoxIndexNames", "D2:E2", "TextBoxIndexReturns", "D3:E14", "TextBoxPercentualExplained", "1")
+                                      End Sub)
         Assert.Equal({0.3, -0.2, 1.5, 0.4}, {"D19", "E19", "D20", "E20"}.Select(Function(c) Math.Round(CDbl(ws.Range(c).Value2), 9)))
     End Sub
 
@@ -90,17 +90,17 @@ Public Class FinancePaneTests
     <InlineData("Stock options: Black and Scholes (1973)", 10.4505835722)>
     <InlineData("No such instrument", Nothing)>
     Public Sub InstrumentPricing(name As String, value As Object)
-        Dim ws = Pane.OnNewSheet(F, "FinInstr" & (value Is Nothing), Sub(a)
-                                                                         Pane.Addin(F).cInsertInstrument(name, a)
-                                                                         If value IsNot Nothing Then F.Fill("C2", {"c", 100, 100, 1, 0.05, 0.2}.Select(Function(x) New Object() {x}).ToArray())
-                                                                     End Sub)
+        Dim ws = OnNewSheet("FinInstr" & (value Is Nothing), Sub(a)
+                                                                 AddIn.cInsertInstrument(name, a)
+                                                                 If value IsNot Nothing Then F.Fill("C2", {"c", 100, 100, 1, 0.05, 0.2}.Select(Function(x) New Object() {x}).ToArray())
+                                                             End Sub)
         If value Is Nothing Then Assert.Null(ws.Range("B2").Value2) Else Assert.Equal(CDbl(value), CDbl(ws.Range("C8").Value2), 9)
     End Sub
 
     ' The futures margin account over 20 days: whatever path the price takes, the cumulative gain is (last - first) x contract size.
     <Fact>
     Public Sub FuturesBalanceSheet()
-        Dim ws = Pane.OnNewSheet(F, "FinFut", Sub(a) Pane.Addin(F).cInsertInstrument("Simulated future contract balance sheet", a))
+        Dim ws = OnNewSheet("FinFut", Sub(a) AddIn.cInsertInstrument("Simulated future contract balance sheet", a))
         Dim p0 = CDbl(ws.Range("C13").Value2), p20 = CDbl(ws.Range("C33").Value2)
         Assert.Equal(100.0, p0)
         Assert.Equal((p20 - p0) * 100, CDbl(ws.Range("E33").Value2), 6)
@@ -110,15 +110,15 @@ Public Class FinancePaneTests
     ' An unknown calendar gives #VALUE!.
     <Fact>
     Public Sub CalendarFunctions()
-        Dim ws = Pane.OnNewSheet(F, "FinCal", Sub(a)
-                                                  Pane.Addin(F).cSetTargetCalendar("None")
-                                                  Pane.Addin(F).cInsertCalendarFunction("BusinessDaysBetween", a)
-                                                  Pane.Addin(F).cInsertCalendarFunction("CalendarWeekdayHolidays", "'FinCal'!B10")
-                                              End Sub)
+        Dim ws = OnNewSheet("FinCal", Sub(a)
+                                          AddIn.cSetTargetCalendar("None")
+                                          AddIn.cInsertCalendarFunction("BusinessDaysBetween", a)
+                                          AddIn.cInsertCalendarFunction("CalendarWeekdayHolidays", "'FinCal'!B10")
+                                      End Sub)
         ws.Range("C2").Value2 = 45646
         ws.Range("C3").Value2 = 45653
         Dim open = CDbl(ws.Range("C4").Value2)
-        Pane.Addin(F).cSetTargetCalendar("TARGET")
+        AddIn.cSetTargetCalendar("TARGET")
         Assert.Equal({5.0, 3.0}, {open, CDbl(ws.Range("C4").Value2)})
         ws.Range("C10").Value2 = "Nowhere"
         Assert.Equal("#VALUE!", Host.Show(ws.Range("C13").Value2))

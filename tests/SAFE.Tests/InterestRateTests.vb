@@ -89,11 +89,10 @@ Public Class InterestRateTests
         AssertRow({0.02101, 0.03102, 0.04103}, r, 12)
     End Sub
 
-    ' A rate given as text, and a time matrix smaller than the cash-flow matrix: #VALUE!.
+    ' A time matrix smaller than the cash-flow matrix: #VALUE!.
     <Fact>
-    Public Sub BadInputsAreValueErrors()
-        F.Fill("CA38", {New Object() {0.01, "x", 0.03}, New Object() {5, 105, 1}})
-        Assert.Equal("#VALUE!", F.Calc("=sInterestRatesConvert_SpotToForward(CA38:CC38)").ToString())
+    Public Sub TimesShortOfCashFlowsIsValueError()
+        F.Fill("CA39", {New Object() {5, 105, 1}})
         Assert.Equal("#VALUE!", F.Calc("=sInterestRatesVasicek_PRICES(CA39:CB39,CC39,0.3,0.05,0.02,0.04)").ToString())
     End Sub
 

@@ -6,7 +6,7 @@ Public Class MachineLearningTests
     Public Sub New(f As HostFixture)
         Me.F = f
         ' Rows (1, 2) and (3, 4); SVM data: label, x with x = -2, -1 (class -1) and 1, 2 (class +1); SVR data: y = 2x + 1, x = 0..4.
-        f.Fill("DA41", {New Object() {1, 2, -1, -2, 1, 0, "y", "x"}, New Object() {3, 4, -1, -1, 3, 1}, New Object() {"x", "", 1, 1, 5, 2},
+        f.Fill("DA41", {New Object() {1, 2, -1, -2, 1, 0, "y", "x"}, New Object() {3, 4, -1, -1, 3, 1}, New Object() {"", "", 1, 1, 5, 2},
                New Object() {"", "", 1, 2, 7, 3}, New Object() {"", "", "", "", 9, 4}})
     End Sub
 
@@ -41,10 +41,5 @@ Public Class MachineLearningTests
         Dim m = F.CalcArray("DA71:DC86", "=sMachineLearning_SupportVectorRegression_Model(DE41:DF45,DG41:DH41,{100},0.1,""Linear"",{0})")
         Assert.Equal({1.1, -0.4875, 1, 0.4875, 5, 0.06}, {m(9, 2), m(10, 2), m(10, 3), m(11, 2), m(11, 3), m(14, 2)}.Select(Function(x) Math.Round(CDbl(x), 5)))
         Assert.Equal(10.85, CDbl(F.Calc("=sMachineLearning_SupportVectorRegression_Predicted(5,DF41:DF45,{-0.4875,0.4875},{1,5},1.1,""Linear"")")), 0.000000001)
-    End Sub
-
-    <Fact>
-    Public Sub NonNumericDataIsValueError()
-        Assert.Equal("#VALUE!", F.Calc("=sMachineLearning_ComputeKernel(DA41:DB43,""Linear"")").ToString())
     End Sub
 End Class

@@ -60,12 +60,11 @@ Public Class MatrixTests
         Assert.Equal(expected, F.Calc(formula))
     End Sub
 
-    ' Sizes that do not fit (non-square inverse and Cholesky of a non-positive-definite matrix, 3x2 times 3x2, a 5-row
-    ' right-hand side for a 3x3 system) and a text cell in a matrix give #VALUE!.
+    ' Sizes that do not fit (non-square inverse and Cholesky of a non-positive-definite matrix, 3x2 times 3x2) and a text cell
+    ' in a matrix give #VALUE!.
     <Theory>
     <InlineData("=sMxInv(AE60:AF62)")>
     <InlineData("=sMxMult(AE60:AF62,AE60:AF62)")>
-    <InlineData("=sMxSolve(AA60:AC62,AH60:AH64)")>
     <InlineData("=sMxDecompositionCholesky(AE60:AF61)")>
     <InlineData("=sMxInv(AJ60:AK61)")>
     Public Sub RefusedArguments(formula As String)

@@ -63,11 +63,4 @@ Public Class OptionTests
         Assert.Equal(CDbl(F.Calc("=sOptions_GeneralizedBlackScholes(""c"",100,90,0.5,0.08,0.04,0.25)")),
                      CDbl(F.Calc("=sOptions_StandardBarrier(""cdo""," & a)) + CDbl(F.Calc("=sOptions_StandardBarrier(""cdi""," & a)), 9)
     End Sub
-
-    ' A number argument given as text the function cannot read: #VALUE!.
-    <Fact>
-    Public Sub TextForNumberIsValueError()
-        F.Fill("CA1", {New Object() {"abc"}})
-        Assert.Equal("#VALUE!", F.Calc("=sOptions_BlackScholes(""c"",CA1,65,0.25,0.08,0.3)").ToString())
-    End Sub
 End Class

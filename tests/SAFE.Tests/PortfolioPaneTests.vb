@@ -2,7 +2,7 @@
 ' efficient-frontier chart.
 <Collection("host")>
 Public Class PortfolioPaneTests
-    Inherits PaneTest
+    Inherits PaneDriver
 
     Public Sub New(f As HostFixture)
         MyBase.New(f)
@@ -19,16 +19,16 @@ Public Class PortfolioPaneTests
     ' (minimum-variance) portfolio on, the special portfolios and the assets.
     <Fact>
     Public Sub MarkowitzReportAndFrontier()
-        Dim ws = Pane.OnNewSheet(F, "PfMv", Sub(a)
-                                                Assets()
-                                                Pane.Run(New SAFE.FormMarkowitzFrontier(), "Run", "TextBoxAssetNames", "B2:D2", "TextBoxMeans", "B3:D3", "TextBoxCovariance", "B4:D6", "TextBoxRiskFree", "0.03")
-                                            End Sub)
+        Dim ws = OnNewSheet("PfMv", Sub(a)
+                                        Assets()
+                                        Run(New SAFE.FormMarkowitzFrontier(), "Run", "TextBoxAssetNames", "B2:D2", "TextBoxMeans", "B3:D3", "TextBoxCovariance", "B4:D6", "TextBoxRiskFree", "0.03")
+                                    End Sub)
         Dim mv = {225 / 1225.0, 100 / 1225.0, 900 / 1225.0}, tg = {1.25 / 5.25, 1 / 5.25, 3 / 5.25}
         For k = 0 To 2
             Assert.Equal(mv(k), CDbl(ws.Cells(44, 4 + k).Value2), 6)
             Assert.Equal(tg(k), CDbl(ws.Cells(45, 4 + k).Value2), 6)
         Next
-        Dim s = Pane.ChartSeries(ws), mvMean = 0.08 * mv(0) + 0.12 * mv(1) + 0.06 * mv(2)
+        Dim s = ChartSeries(ws), mvMean = 0.08 * mv(0) + 0.12 * mv(1) + 0.06 * mv(2)
         Assert.Equal({0.08, 0.12, 0.06}, s("Assets"))
         Assert.Equal(mvMean, s("Efficient Frontier")(0), 6)
         Assert.Equal(mvMean, s("Special Portfolios")(1), 6)
@@ -38,13 +38,13 @@ Public Class PortfolioPaneTests
     ' A riskless asset (1% every period) and a risky one of the same mean: the least-CVaR portfolio holds only the riskless one.
     <Fact>
     Public Sub MeanCVaRReportAndFrontier()
-        Dim ws = Pane.OnNewSheet(F, "PfCvar", Sub(a)
-                                                  F.Fill("B2", {New Object() {"Safe", "Risky"}})
-                                                  F.Fill("B3", Enumerable.Range(0, 20).Select(Function(k) New Object() {0.01, 0.01 + 0.02 * Math.Sin(Math.PI * k / 10)}).ToArray())
-                                                  Pane.Run(New SAFE.FormCVaRFrontier(), "Run", "TextBoxAssetNames", "B2:C2", "TextBoxReturns", "B3:C22")
-                                              End Sub)
+        Dim ws = OnNewSheet("PfCvar", Sub(a)
+                                          F.Fill("B2", {New Object() {"Safe", "Risky"}})
+                                          F.Fill("B3", Enumerable.Range(0, 20).Select(Function(k) New Object() {0.01, 0.01 + 0.02 * Math.Sin(Math.PI * k / 10)}).ToArray())
+                                          Run(New SAFE.FormCVaRFrontier(), "Run", "TextBoxAssetNames", "B2:C2", "TextBoxReturns", "B3:C22")
+                                      End Sub)
         Assert.Equal({1.0, 0.0}, {"D41", "E41"}.Select(Function(c) Math.Round(CDbl(ws.Range(c).Value2), 6)))
-        Dim s = Pane.ChartSeries(ws)
+        Dim s = ChartSeries(ws)
         Assert.Equal(0.01, s("Assets")(0), 12)
         Assert.Equal(0.01, s("Efficient Frontier")(0), 6)
     End Sub
@@ -53,15 +53,15 @@ Public Class PortfolioPaneTests
     ' = (0.03, 0.1125, 0.005) and the posterior covariance is (1 + tau) x covariance.
     <Fact>
     Public Sub BlackLittermanReportAndFrontier()
-        Dim ws = Pane.OnNewSheet(F, "PfBl", Sub(a)
-                                                Assets()
-                                                F.Fill("B8", {New Object() {0.3, 0.5, 0.2}})
-                                                Pane.Run(New SAFE.FormBlackLittermanFrontier(), "Run", "TextBoxAssetNames", "B2:D2", "TextBoxCovariance", "B4:D6", "TextBoxMarketWeights", "B8:D8",
-                                                         "TextBoxTau", "0.05", "TextBoxRiskAversion", "2.5", "TextBoxYearFraction", "1")
-                                            End Sub)
+        Dim ws = OnNewSheet("PfBl", Sub(a)
+                                        Assets()
+                                        F.Fill("B8", {New Object() {0.3, 0.5, 0.2}})
+                                        Run(New SAFE.FormBlackLittermanFrontier(), "Run", "TextBoxAssetNames", "B2:D2", "TextBoxCovariance", "B4:D6", "TextBoxMarketWeights", "B8:D8",
+                                            "TextBoxTau", "0.05", "TextBoxRiskAversion", "2.5", "TextBoxYearFraction", "1")
+                                    End Sub)
         Dim means = {"D43", "E43", "F43"}.Select(Function(c) CDbl(ws.Range(c).Value2)).ToArray()
         Assert.Equal({0.03, 0.1125, 0.005}, means.Select(Function(x) Math.Round(x, 12)))
         Assert.Equal({0.042, 0.0, 0.0945}, {"D45", "E45", "E46"}.Select(Function(c) Math.Round(CDbl(ws.Range(c).Value2), 12)))
-        Assert.Equal(means, Pane.ChartSeries(ws)("Assets"))
+        Assert.Equal(means, ChartSeries(ws)("Assets"))
     End Sub
 End Class

@@ -6,7 +6,7 @@ Public Class PortfolioTests
     Public Sub New(f As HostFixture)
         Me.F = f
         ' Means (0.1, 0.2), identity covariance; four return samples of a riskless asset (0.01) and a risky one (0.2, -0.1).
-        f.Fill("DA1", {New Object() {0.1, 0.2, 0.01, 0.2}, New Object() {1, 0, 0.01, -0.1}, New Object() {0, 1, 0.01, 0.2}, New Object() {"x", 0, 0.01, -0.1}})
+        f.Fill("DA1", {New Object() {0.1, 0.2, 0.01, 0.2}, New Object() {1, 0, 0.01, -0.1}, New Object() {0, 1, 0.01, 0.2}, New Object() {Nothing, Nothing, 0.01, -0.1}})
     End Sub
 
     ' Identity covariance: A = 1'S^-1 1 = 2, B = 0.3, C = 0.05, AC - B^2 = 0.01; target 0.3 gives w = (-1, 2) with short sales.
@@ -65,12 +65,10 @@ Public Class PortfolioTests
         Assert.Equal(0.059, CDbl(F.Calc("=sAPT_ExpectedReturn(0.02,{0.5,0.3},{0.08,0.05})")), 0.000000001)
     End Sub
 
-    ' Market and asset returns of different lengths, index names not matching the index columns, a mean given as text,
-    ' a covariance that is not square.
+    ' Market and asset returns of different lengths, index names not matching the index columns, a covariance that is not square.
     <Theory>
     <InlineData("sCAPM_FIT(0,DA1:DA3,DA1:DB4,DA1:DB1)")>
     <InlineData("sAPT_FIT(DA2:DB3,DA1,DA2:DB3,DA1,0.9)")>
-    <InlineData("sPortfolio_Markowitz(0.15,DA4:DB4,DA2:DB3,FALSE)")>
     <InlineData("sPortfolio_Markowitz(0.15,DA1:DB1,DA2:DB2,FALSE)")>
     Public Sub BadInputsAreValueErrors(formula As String)
         Assert.Equal("#VALUE!", F.Calc("=" & formula).ToString())

@@ -14,9 +14,9 @@ Public Class RandomTests
         F.Sheet.Range("Z100").ClearContents()
     End Sub
 
-    Private Function Recalc(cell As String) As Object
+    Private Function Recalc(address As String) As Object
         F.App.Calculate()
-        Return F.Sheet.Range(cell).Value2
+        Return F.Sheet.Range(address).Value2
     End Function
 
     ' MT19937 seeded with 5489 starts 3499211612, 581869302 (the reference outputs), read as fractions of 2^32;
@@ -36,8 +36,7 @@ Public Class RandomTests
     Public Sub QuasiRandomSequenceAdvances(fn As String, a1 As Double, a2 As Double, b1 As Double, b2 As Double)
         Dim r = F.CalcArray("AA41:AB41", $"={fn}(2,10,50)")
         Assert.Equal({a1, a2}, {CDbl(r(1, 1)), CDbl(r(1, 2))})
-        F.App.Calculate()
-        r = CType(F.Sheet.Range("AA41:AB41").Value2, Object(,))
+        r = CType(Recalc("AA41:AB41"), Object(,))
         Assert.Equal(b1, CDbl(r(1, 1)), 12)
         Assert.Equal(b2, CDbl(r(1, 2)), 12)
     End Sub
@@ -83,8 +82,7 @@ Public Class RandomTests
     Public Sub AntitheticPairs()
         Dim r = F.CalcArray("AA43:AB43", "=sRAND_Uniform_Antithetic(2,5,53)")
         Dim u = {CDbl(r(1, 1)), CDbl(r(1, 2))}
-        F.App.Calculate()
-        r = CType(F.Sheet.Range("AA43:AB43").Value2, Object(,))
+        r = CType(Recalc("AA43:AB43"), Object(,))
         Assert.Equal(1 - u(0), CDbl(r(1, 1)), 12)
         Assert.Equal(1 - u(1), CDbl(r(1, 2)), 12)
     End Sub

@@ -4,40 +4,35 @@ Imports SAFE.SAFESimulationsGlobals
 
 <Collection("host")>
 Public Class SimulationTests
-    Implements IDisposable
-    Private ReadOnly D As PaneDriver
+    Inherits PaneDriver
 
     Public Sub New(f As HostFixture)
-        D = New PaneDriver(f, "SimulationTests")
+        MyBase.New(f)
         Array.Clear(SimLoaded, 0, SimLoaded.Length)
         Array.Clear(SimFreezed, 0, SimFreezed.Length)
         Array.Clear(SimDatatmp, 0, SimDatatmp.Length)
-        D.Sheet.Range("A1").Formula = "=sRAND_Uniform()"
-        D.Sheet.Range("B1").Formula = "=A1*2"
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        D.Dispose()
+        Sheet.Range("A1").Formula = "=sRAND_Uniform()"
+        Sheet.Range("B1").Formula = "=A1*2"
     End Sub
 
     ''' <summary>Adds the range as a simulation and runs it n times; gives its slot.</summary>
     Private Function AddAndRun(range As String, runs As Integer) As Integer
-        D.Sheet.Range(range).Select()
-        D.Click("BtnNewSimulation")
-        Dim slot = Array.IndexOf(SimRangeSource, D.Sheet.Range(range).Address)
-        D.AnswerNextDialog(CStr(runs))
-        D.Click("BtnStartSimulation")
+        Sheet.Range(range).Select()
+        Click("BtnNewSimulation")
+        Dim slot = Array.IndexOf(SimRangeSource, Sheet.Range(range).Address)
+        AnswerNextDialog(CStr(runs))
+        Click("BtnStartSimulation")
         Return slot
     End Function
 
     Private Function Points(chart As String) As List(Of DataPoint)
-        Return D.Ctl(Of Chart)(chart).Series(0).Points.ToList()
+        Return Ctl(Of Chart)(chart).Series(0).Points.ToList()
     End Function
 
     <Fact>
     Public Sub RunRecordsEveryRunAndDrawsPlotsAndSummary()
         Dim s = AddAndRun("A1:B1", 40)
-        Assert.Equal("Success!", D.Ctl(Of Label)("LabelSimulations1").Text)
+        Assert.Equal("Success!", Ctl(Of Label)("LabelSimulations1").Text)
         Assert.Equal(40, SimSampleSize(s))
         Dim a = Enumerable.Range(0, 40).Select(Function(k) SimData(s)(0, 0, k)).ToList()
         Assert.All(a, Sub(x) Assert.InRange(x, 0, 1))
@@ -45,27 +40,27 @@ Public Class SimulationTests
         Assert.Equal(40.0, Points("ChartSimulations1").Sum(Function(p) p.YValues(0)))
         Assert.Equal(a, Points("ChartSimulations2").Select(Function(p) p.YValues(0)))
         Assert.Equal(a.Average(), Points("ChartSimulations3").Last().YValues(0), 9)
-        Dim grid = D.Ctl(Of DataGridView)("DataGridViewSimulationsSummary")
+        Dim grid = Ctl(Of DataGridView)("DataGridViewSimulationsSummary")
         Assert.Equal("40", CStr(grid.Rows(0).Cells(1).Value))
         Assert.Equal(a.Average(), CDbl(grid.Rows(1).Cells(1).Value), 9)
         ' Column 2 (=A1*2) on the sample tab, through the browse combos and Refresh.
-        Dim sim = D.Ctl(Of ComboBox)("ComboBoxSimulations1")
+        Dim sim = Ctl(Of ComboBox)("ComboBoxSimulations1")
         sim.Items.Add(s + 1) : sim.SelectedItem = s + 1
-        D.Ctl(Of ComboBox)("ComboBoxSimulations3").SelectedItem = 2
-        D.Ctl(Of TabControl)("TabControlSimulationsGraphs").SelectedIndex = 1
-        D.Click("ButtonSimulationsRefresh")
+        Ctl(Of ComboBox)("ComboBoxSimulations3").SelectedItem = 2
+        Ctl(Of TabControl)("TabControlSimulationsGraphs").SelectedIndex = 1
+        Click("ButtonSimulationsRefresh")
         Assert.Equal(a.Select(Function(x) 2 * x), Points("ChartSimulations2").Select(Function(p) p.YValues(0)))
     End Sub
 
     <Fact>
     Public Sub CancelOrStopAbortsTheRun()
-        D.Click("BtnNewSimulation")
-        D.AnswerNextDialog("")
-        D.Click("BtnStartSimulation")
-        Assert.Equal("Aborted!", D.Ctl(Of Label)("LabelSimulations1").Text)
-        D.AnswerNextDialog("100000", "BtnStopSimulation")
-        D.Click("BtnStartSimulation")
-        Assert.Equal("Aborted!", D.Ctl(Of Label)("LabelSimulations1").Text)
+        Click("BtnNewSimulation")
+        AnswerNextDialog("")
+        Click("BtnStartSimulation")
+        Assert.Equal("Aborted!", Ctl(Of Label)("LabelSimulations1").Text)
+        AnswerNextDialog("100000", "BtnStopSimulation")
+        Click("BtnStartSimulation")
+        Assert.Equal("Aborted!", Ctl(Of Label)("LabelSimulations1").Text)
         Assert.Equal(0, SimSampleSize(0))
     End Sub
 
@@ -73,21 +68,21 @@ Public Class SimulationTests
     Public Sub FrozenSimulationKeepsItsDataAndClearRemovesIt()
         Dim s1 = AddAndRun("A1", 20)
         Dim kept = SimData(s1)(0, 0, 19)
-        Dim tree = D.Ctl(Of TreeView)("TreeViewSimulations")
+        Dim tree = Ctl(Of TreeView)("TreeViewSimulations")
         tree.SelectedNode = tree.Nodes("Simulations").Nodes(0)
-        D.Click("BtnFreezeSimulation")
+        Click("BtnFreezeSimulation")
         Assert.Equal(1, SimFreezed(s1))
-        D.Sheet.Range("B1").Select()
-        D.Click("BtnNewSimulation")
-        Dim sim = D.Ctl(Of ComboBox)("ComboBoxSimulations1")
+        Sheet.Range("B1").Select()
+        Click("BtnNewSimulation")
+        Dim sim = Ctl(Of ComboBox)("ComboBoxSimulations1")
         sim.Items.Add(s1 + 2) : sim.SelectedItem = s1 + 2
-        D.AnswerNextDialog("14")
-        D.Click("BtnStartSimulation")
+        AnswerNextDialog("14")
+        Click("BtnStartSimulation")
         Assert.Equal(14, SimSampleSize(s1 + 1))
         Assert.Equal(20, SimSampleSize(s1))
         Assert.Equal(kept, SimData(s1)(0, 0, 19))
         tree.SelectedNode = tree.Nodes("Simulations").Nodes(0)
-        D.Click("BtnExcludeSimulation")
+        Click("BtnExcludeSimulation")
         Assert.Equal(0, SimLoaded(s1))
         Assert.Equal(1, tree.Nodes("Simulations").Nodes.Count)
     End Sub
@@ -95,56 +90,50 @@ Public Class SimulationTests
     <Fact>
     Public Sub ResultNodeDroppedUnderTheMouseWritesItsFormula()
         Dim s = AddAndRun("A1:B1", 20)
-        Dim sim = D.Ctl(Of TreeView)("TreeViewSimulations").Nodes("Simulations").Nodes(0)
-        Dim win = D.F.App.ActiveWindow
+        Dim sim = Ctl(Of TreeView)("TreeViewSimulations").Nodes("Simulations").Nodes(0)
+        Dim win = F.App.ActiveWindow
         win.ScrollRow = 10 : win.ScrollColumn = 4
         ' The mouse over the window's top-left cell (D10): 40 px of row headers, 120 px of ribbon above the grid.
         Cursor.Position = New Drawing.Point(45, 125)
-        D.AddIn.cDropTreeViewSimulations(sim.Nodes("Properties").Nodes(0).FullPath)
-        Assert.Equal("=sGetSimulationRange(" & (s + 1) & ")", D.Sheet.Range("D10").Formula)
-        Assert.Equal("$A$1:$B$1", D.Sheet.Range("D10").Value2)
-        D.AddIn.cDropTreeViewSimulations(sim.Nodes("Statistics").Nodes(2).FullPath)
+        AddIn.cDropTreeViewSimulations(sim.Nodes("Properties").Nodes(0).FullPath)
+        Assert.Equal("=sGetSimulationRange(" & (s + 1) & ")", Sheet.Range("D10").Formula)
+        Assert.Equal("$A$1:$B$1", Sheet.Range("D10").Value2)
+        AddIn.cDropTreeViewSimulations(sim.Nodes("Statistics").Nodes(2).FullPath)
         ' Mean of column 1: below the captions, after the row and column inputs (1, 1).
-        Assert.Equal(Enumerable.Range(0, 20).Average(Function(k) SimData(s)(0, 0, k)), CDbl(D.Sheet.Range("F11").Value2), 9)
+        Assert.Equal(Enumerable.Range(0, 20).Average(Function(k) SimData(s)(0, 0, k)), CDbl(Sheet.Range("F11").Value2), 9)
         win.ScrollRow = 1 : win.ScrollColumn = 1
     End Sub
 
     <Fact>
     Public Sub InsertWritesRandomVariableTimeSeriesAndActuarialTemplates()
-        D.Sheet.Range("D1").Select()
-        Dim f = D.Opens(Of SAFE.FormSimulationsInsert)(Sub() D.Click("BtnInsertSimulation"))
-        Dim cat = PaneDriver.Field(Of ComboBox)(f, "ComboBoxCategory"), item = PaneDriver.Field(Of ComboBox)(f, "ComboBoxItem")
-        cat.SelectedItem = "Random variable" : item.SelectedItem = "Normal"
-        PaneDriver.Press(f, "Insert")
-        Assert.Equal("Normal random:", D.Sheet.Range("D1").Value2)
-        Assert.Equal("=sRAND_Normal($E$2,$E$3)", D.Sheet.Range("E1").Formula)
-        cat.SelectedItem = "Time series" : item.SelectedItem = "Geometric Brownian motion"
-        PaneDriver.Field(Of TextBox)(f, "TextBoxDestination").Text = "$D$10"
-        PaneDriver.Press(f, "Insert")
-        Assert.Equal("=sRAND_GeometricBrownianMotionProcess(E17,$E$12,$E$13,$E$14)", D.Sheet.Range("E18").Formula)
+        Sheet.Range("D1").Select()
+        Dim form = Opens(Of SAFE.FormSimulationsInsert)(Sub() Click("BtnInsertSimulation"))
+        Run(form, "Insert", "ComboBoxCategory", "Random variable", "ComboBoxItem", "Normal")
+        Assert.Equal("Normal random:", Sheet.Range("D1").Value2)
+        Assert.Equal("=sRAND_Normal($E$2,$E$3)", Sheet.Range("E1").Formula)
+        Run(form, "Insert", "ComboBoxCategory", "Time series", "ComboBoxItem", "Geometric Brownian motion", "TextBoxDestination", "$D$10")
+        Assert.Equal("=sRAND_GeometricBrownianMotionProcess(E17,$E$12,$E$13,$E$14)", Sheet.Range("E18").Formula)
         ' Actuarial tab: the destination is asked through Excel's InputBox.
-        D.Ctl(Of ComboBox)("ComboBoxActuarialSimulation").SelectedItem = "Death age"
-        D.F.App.InputBoxAnswers.Enqueue("$H$1")
-        D.Click("ButtonActuarialSimulation")
-        Assert.Equal("=sActuarialRANDqxValue($I$2,$I$3)", D.Sheet.Range("I1").Formula)
+        F.App.InputBoxAnswers.Enqueue("$H$1")
+        Choose("ComboBoxActuarialSimulation", "Death age", "ButtonActuarialSimulation")
+        Assert.Equal("=sActuarialRANDqxValue($I$2,$I$3)", Sheet.Range("I1").Formula)
     End Sub
 
     <Fact>
     Public Sub FitRanksTheCheckedDistributions()
-        D.F.Fill("A3", Enumerable.Range(1, 30).Select(Function(i) New Object() {i}).ToArray())
-        D.Sheet.Range("A3:A32").Select()
-        Dim f = D.Opens(Of SAFE.FormDistributionFit)(Sub() D.Click("BtnFitDistribution"))
-        Dim list = PaneDriver.Field(Of CheckedListBox)(f, "CheckedListBoxDistributions")
+        F.Fill("A3", Enumerable.Range(1, 30).Select(Function(i) New Object() {i}).ToArray())
+        Sheet.Range("A3:A32").Select()
+        Dim form = Opens(Of SAFE.FormDistributionFit)(Sub() Click("BtnFitDistribution"))
+        Dim list = Field(Of CheckedListBox)(form, "CheckedListBoxDistributions")
         For i = 0 To list.Items.Count - 1
             list.SetItemChecked(i, {"Normal", "Exponential"}.Contains(CStr(list.Items(i))))
         Next
-        PaneDriver.Field(Of TextBox)(f, "TextBoxOutput").Text = "C3"
-        PaneDriver.Press(f, "Fit")
-        Assert.Equal("Normal", D.Sheet.Range("D4").Value2)
-        Assert.Equal("Exponential", D.Sheet.Range("D5").Value2)
+        Run(form, "Fit", "TextBoxOutput", "C3")
+        Assert.Equal("Normal", Sheet.Range("D4").Value2)
+        Assert.Equal("Exponential", Sheet.Range("D5").Value2)
         ' Normal MLE on 1..30: mean 15.5, variance (30^2-1)/12; AIC = 4 + 30 ln(2 pi 899/12) + 30.
-        Assert.Equal(15.5, CDbl(D.Sheet.Range("F4").Value2), 9)
-        Assert.Equal(Math.Sqrt(899 / 12.0), CDbl(D.Sheet.Range("G4").Value2), 9)
-        Assert.Equal(4 + 30 * Math.Log(2 * Math.PI * 899 / 12) + 30, CDbl(D.Sheet.Range("E4").Value2), 6)
+        Assert.Equal(15.5, CDbl(Sheet.Range("F4").Value2), 9)
+        Assert.Equal(Math.Sqrt(899 / 12.0), CDbl(Sheet.Range("G4").Value2), 9)
+        Assert.Equal(4 + 30 * Math.Log(2 * Math.PI * 899 / 12) + 30, CDbl(Sheet.Range("E4").Value2), 6)
     End Sub
 End Class

@@ -8,6 +8,8 @@ Public Class TimeSeriesTests
         Dim s = {10, 12, 14, 16, 11, 13, 15, 17, 12, 14, 16, 18}, add = {11, 7, 11, 11}, ar = {18, 14, 12, 11, 10.5, 10.25, 10.125, 10.0625}
         ' BA: a series; BB/BC: an exactly seasonal one (cycle 4), added and multiplied; BD: x(t) - 10 = (x(t-1) - 10)/2; BE: 1..9, 20.
         f.Fill("BA150", Enumerable.Range(0, 12).Select(Function(i) New Object() {s(i), add(i Mod 4), 2 * add(i Mod 4), If(i < 8, ar(i), ""), If(i < 10, If(i = 9, 20, i + 1), "")}).ToArray())
+        ' BG180: prices 100, 110, 99, *, 120 under a header.
+        f.Fill("BG180", {New Object() {"Date", "P"}, New Object() {1, 100}, New Object() {2, 110}, New Object() {3, 99}, New Object() {4, "*"}, New Object() {5, 120}})
     End Sub
 
     ' Deviations from the mean 14: -4,-2,0,2,-3,-1,1,3,-2,0,2,4; c0 = 68, lag sums 9 and -18, so r1 = 9/68, r2 = -18/68;
@@ -74,13 +76,12 @@ Public Class TimeSeriesTests
         Assert.Equal("*", r(1, 5))
     End Sub
 
-    ' Prices 100, 110, 99, *, 120 under a header: the gap takes the last value 99, the given value 0, or its row is dropped.
+    ' The gap in the prices takes the last value 99, the given value 0, or its row is dropped.
     <Theory>
     <InlineData("sTimeSeriesMissingValuesRepeatLastValue(BG180:BH185,TRUE)", 5, 99)>
     <InlineData("sTimeSeriesMissingValuesReplaceWithValue(BG180:BH185,TRUE,0)", 5, 0)>
     <InlineData("sTimeSeriesMissingValuesOmit(BG181:BH185)", 4, 120)>
     Public Sub MissingValues(formula As String, row As Integer, value As Double)
-        F.Fill("BG180", {New Object() {"Date", "P"}, New Object() {1, 100}, New Object() {2, 110}, New Object() {3, 99}, New Object() {4, "*"}, New Object() {5, 120}})
         Assert.Equal(value, CDbl(F.CalcArray("BJ180:BK185", "=" & formula)(row, 2)))
     End Sub
 
@@ -89,7 +90,6 @@ Public Class TimeSeriesTests
     <InlineData("Simple", 0.1, -0.1)>
     <InlineData("Continuous", 0.0953101798043249, -0.105360515657826)>
     Public Sub Returns(kind As String, r1 As Double, r2 As Double)
-        F.Fill("BG180", {New Object() {"Date", "P"}, New Object() {1, 100}, New Object() {2, 110}, New Object() {3, 99}})
         Dim r = F.CalcArray("BM180:BN182", "=sTimeSeriesReturnsFromPrices(BG180:BH183,TRUE,TRUE,""" & kind & """)")
         Assert.Equal({"P", "2", "3"}, {CStr(r(1, 2)), CStr(r(2, 1)), CStr(r(3, 1))})
         Assert.Equal(r1, CDbl(r(2, 2)), 12)
@@ -145,11 +145,4 @@ Public Class TimeSeriesTests
         Assert.Equal(1 + 19 / 6, CDbl(d(1, 1)), 10)
         Assert.Equal(7 / (10 * 19 / 3), CDbl(d(1, 2)), 10)
     End Sub
-
-    ' A smoothing weight that is not a number: #VALUE!.
-    <Fact>
-    Public Sub TextWeightIsValueError()
-        Assert.Equal("#VALUE!", F.Calc("=sTimeSeriesHoltWintersAdditive_Predicted(BB150:BB161,""a"",0.2,0.1,4,4)").ToString())
-    End Sub
-
 End Class

@@ -18,26 +18,14 @@ Namespace Extreme.Mathematics.LinearAlgebra
 
     <Flags>
     Public Enum SingularValueDecompositionFactors
-        None = 0
-        SingularValues = 1
-        LeftSingularVectors = 2
-        RightSingularVectors = 4
         All = -1
     End Enum
 
-    Public MustInherit Class Decomposition
-        Protected ReadOnly A As MM
-        Protected Sub New(a As MM)
-            Me.A = a
-        End Sub
-    End Class
-
     ''' <summary>P·A = L·U with partial pivoting.</summary>
     Public Class LUDecomposition
-        Inherits Decomposition
         Private ReadOnly lu As Factorization.LU(Of Double)
         Friend Sub New(a As MM)
-            MyBase.New(a) : lu = a.LU()
+            lu = a.LU()
         End Sub
         Public ReadOnly Property LowerTriangularFactor As Matrix
             Get
@@ -49,22 +37,12 @@ Namespace Extreme.Mathematics.LinearAlgebra
                 Return Matrix.FromMathNet(lu.U)
             End Get
         End Property
-        Public Function GetDeterminant() As Double
-            Return lu.Determinant
-        End Function
-        Public Function Solve(b As Vector) As Vector
-            Return Vector.FromMathNet(lu.Solve(b.V))
-        End Function
-        Public Function GetInverse() As Matrix
-            Return Matrix.FromMathNet(lu.Inverse())
-        End Function
     End Class
 
     Public Class QRDecomposition
-        Inherits Decomposition
         Private ReadOnly qr As Factorization.QR(Of Double)
         Friend Sub New(a As MM)
-            MyBase.New(a) : qr = a.QR(Factorization.QRMethod.Full)
+            qr = a.QR(Factorization.QRMethod.Full)
         End Sub
         Public ReadOnly Property OrthogonalFactor As Matrix
             Get
@@ -76,38 +54,25 @@ Namespace Extreme.Mathematics.LinearAlgebra
                 Return Matrix.FromMathNet(qr.R)
             End Get
         End Property
-        Public Function Solve(b As Vector) As Vector
-            Return Vector.FromMathNet(qr.Solve(b.V))
-        End Function
     End Class
 
     Public Class CholeskyDecomposition
-        Inherits Decomposition
         Private ReadOnly ch As Factorization.Cholesky(Of Double)
         Friend Sub New(a As MM)
-            MyBase.New(a) : ch = a.Cholesky()
+            ch = a.Cholesky()
         End Sub
         Public ReadOnly Property LowerTriangularFactor As Matrix
             Get
                 Return Matrix.FromMathNet(ch.Factor)
             End Get
         End Property
-        Public ReadOnly Property UpperTriangularFactor As Matrix
-            Get
-                Return Matrix.FromMathNet(ch.Factor.Transpose())
-            End Get
-        End Property
-        Public Function Solve(b As Vector) As Vector
-            Return Vector.FromMathNet(ch.Solve(b.V))
-        End Function
     End Class
 
     ''' <summary>A = U·D·Vᵀ (full factors: U m×m, D m×n, V n×n).</summary>
     Public Class SingularValueDecomposition
-        Inherits Decomposition
         Private ReadOnly svd As Factorization.Svd(Of Double)
         Friend Sub New(a As MM)
-            MyBase.New(a) : svd = a.Svd(True)
+            svd = a.Svd(True)
         End Sub
         Public ReadOnly Property LeftSingularVectors As Matrix
             Get
@@ -124,20 +89,10 @@ Namespace Extreme.Mathematics.LinearAlgebra
                 Return Matrix.FromMathNet(svd.W)
             End Get
         End Property
-        Public ReadOnly Property SingularValues As Vector
-            Get
-                Return Vector.FromMathNet(svd.S)
-            End Get
-        End Property
-        Public ReadOnly Property Rank As Integer
-            Get
-                Return svd.Rank
-            End Get
-        End Property
         Public Function GetPseudoInverse() As Matrix
-            Dim s = svd.S
-            Dim tol = Math.Max(A.RowCount, A.ColumnCount) * If(s.Count > 0, s(0), 0) * MathNet.Numerics.Precision.DoublePrecision
-            Dim w As MM = MM.Build.Dense(A.ColumnCount, A.RowCount)
+            Dim s = svd.S, m = svd.U.RowCount, n = svd.VT.RowCount
+            Dim tol = Math.Max(m, n) * If(s.Count > 0, s(0), 0) * MathNet.Numerics.Precision.DoublePrecision
+            Dim w As MM = MM.Build.Dense(n, m)
             For i = 0 To s.Count - 1
                 If s(i) > tol Then w(i, i) = 1 / s(i)
             Next
@@ -147,10 +102,8 @@ Namespace Extreme.Mathematics.LinearAlgebra
 
     ''' <summary>Eigenvalues sorted by decreasing real part (when all are real), eigenvectors as matching columns.</summary>
     Public Class EigenvalueDecomposition
-        Inherits Decomposition
         Private ReadOnly vals As Numerics.Complex(), vecs As MM
         Friend Sub New(a As MM)
-            MyBase.New(a)
             Dim evd = a.Evd()
             vals = evd.EigenValues.ToArray() : vecs = evd.EigenVectors
             If vals.All(Function(c) c.Imaginary = 0) Then
@@ -164,17 +117,7 @@ Namespace Extreme.Mathematics.LinearAlgebra
                 Return Vector.Create(vals.Select(Function(c) c.Real).ToArray())
             End Get
         End Property
-        Public ReadOnly Property ImaginaryEigenvalues As Vector
-            Get
-                Return Vector.Create(vals.Select(Function(c) c.Imaginary).ToArray())
-            End Get
-        End Property
         Public ReadOnly Property RealEigenvectors As Matrix
-            Get
-                Return Matrix.FromMathNet(vecs)
-            End Get
-        End Property
-        Public ReadOnly Property Eigenvectors As Matrix
             Get
                 Return Matrix.FromMathNet(vecs)
             End Get

@@ -1,10 +1,7 @@
 ' Stand-in for the Extreme numerics library (enumerations of Extreme.Mathematics and Extreme.Mathematics.Algorithms).
 Namespace Extreme.Mathematics
     Public Enum ConvergenceCriterion
-        WithinAbsoluteTolerance
         WithinRelativeTolerance
-        WithinAnyTolerance
-        NumberOfIterations
     End Enum
 End Namespace
 

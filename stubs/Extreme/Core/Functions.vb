@@ -34,15 +34,9 @@ Namespace Extreme.Mathematics
         Public Shared Function IncompleteBeta(a As Double, b As Double, x As Double) As Double
             Return SpecialFunctions.BetaIncomplete(a, b, x)
         End Function
-        Public Shared Function RegularizedIncompleteBeta(a As Double, b As Double, x As Double) As Double
-            Return SpecialFunctions.BetaRegularized(a, b, x)
-        End Function
         ''' <summary>Lower incomplete gamma function γ(a,x) = ∫0..x t^(a-1) e^-t dt (not regularized).</summary>
         Public Shared Function IncompleteGamma(a As Double, x As Double) As Double
             Return SpecialFunctions.GammaLowerIncomplete(a, x)
-        End Function
-        Public Shared Function RegularizedIncompleteGamma(a As Double, x As Double) As Double
-            Return SpecialFunctions.GammaLowerRegularized(a, x)
         End Function
     End Class
 

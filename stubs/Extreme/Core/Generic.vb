@@ -17,11 +17,6 @@ Namespace Extreme.Mathematics.Generic
                 Data(i) = Convert.ToDouble(value)
             End Set
         End Property
-        Public ReadOnly Property Length As Integer
-            Get
-                Return Data.Length
-            End Get
-        End Property
         Public Sub SetValue(value As T)
             Dim d = Convert.ToDouble(value)
             For i = 0 To Data.Length - 1 : Data(i) = d : Next
@@ -34,9 +29,9 @@ Namespace Extreme.Mathematics.Generic
         End Function
         ''' <summary>y = factor·x; y is allocated when Nothing.</summary>
         Public Shared Function MultiplyInto(factor As T, x As Vector(Of T), y As Vector(Of T)) As Vector(Of T)
-            If y Is Nothing Then y = Create(x.Length)
+            If y Is Nothing Then y = Create(x.Data.Length)
             Dim f = Convert.ToDouble(factor)
-            For i = 0 To x.Length - 1 : y.Data(i) = f * x.Data(i) : Next
+            For i = 0 To x.Data.Length - 1 : y.Data(i) = f * x.Data(i) : Next
             Return y
         End Function
         Public Overridable Sub Dispose() Implements IDisposable.Dispose
@@ -60,16 +55,6 @@ Namespace Extreme.Mathematics.Generic
                 Data(i, j) = Convert.ToDouble(value)
             End Set
         End Property
-        Public ReadOnly Property RowCount As Integer
-            Get
-                Return Data.GetLength(0)
-            End Get
-        End Property
-        Public ReadOnly Property ColumnCount As Integer
-            Get
-                Return Data.GetLength(1)
-            End Get
-        End Property
         Public Function MakeDistributed() As Distributed.DistributedMatrix(Of T)
             Return New Distributed.DistributedMatrix(Of T)(CType(Data.Clone(), Double(,)))
         End Function
@@ -82,10 +67,10 @@ Namespace Extreme.Mathematics.Generic.LinearAlgebra
     Public Class LinearOperator(Of T)
         ''' <summary>y = A·b; y is allocated when Nothing.</summary>
         Public Shared Function MultiplyInto(a As Matrix(Of T), b As Vector(Of T), y As Vector(Of T)) As Vector(Of T)
-            If y Is Nothing Then y = Vector(Of T).Create(a.RowCount)
-            For i = 0 To a.RowCount - 1
+            If y Is Nothing Then y = Vector(Of T).Create(a.Data.GetLength(0))
+            For i = 0 To a.Data.GetLength(0) - 1
                 Dim s = 0.0
-                For j = 0 To a.ColumnCount - 1 : s += a.Data(i, j) * b.Data(j) : Next
+                For j = 0 To a.Data.GetLength(1) - 1 : s += a.Data(i, j) * b.Data(j) : Next
                 y.Data(i) = s
             Next
             Return y

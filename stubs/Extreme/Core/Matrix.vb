@@ -5,12 +5,10 @@ Imports Extreme.Mathematics.LinearAlgebra
 
 Namespace Extreme.Mathematics
     Public Enum MatrixElementOrder
-        RowMajor
         ColumnMajor
     End Enum
     Public Enum MatrixTriangle
         Upper
-        Lower
     End Enum
 
     Public Class Matrix
@@ -37,21 +35,15 @@ Namespace Extreme.Mathematics
         Public Shared Function Create(rows As Integer, columns As Integer, value As Double) As DenseMatrix
             Return New DenseMatrix(MDM.Create(rows, columns, value))
         End Function
-        Public Shared Function Create(rows As Integer, columns As Integer, f As Func(Of Integer, Integer, Double)) As DenseMatrix
-            Return New DenseMatrix(MDM.Create(rows, columns, f))
-        End Function
         Public Shared Function Create(rows As Integer, columns As Integer, values As Double(), Optional order As MatrixElementOrder = MatrixElementOrder.ColumnMajor, Optional reuseStorage As Boolean = False) As DenseMatrix
-            If order = MatrixElementOrder.RowMajor Then Return New DenseMatrix(MDM.OfColumnMajor(columns, rows, values).Transpose())
             Return New DenseMatrix(If(reuseStorage, New MDM(rows, columns, values), MDM.OfColumnMajor(rows, columns, values)))
         End Function
         Public Shared Function CreateSymmetric(size As Integer, values As Double(), triangle As MatrixTriangle) As SymmetricMatrix
-            ' values: column-major size x size; only the named triangle is read
+            ' values: column-major size x size; only the upper triangle is read
             Dim r As New MDM(size, size)
             For j = 0 To size - 1
                 For i = 0 To size - 1
-                    Dim up = (i <= j)
-                    Dim x = If(up = (triangle = MatrixTriangle.Upper), values(i + j * size), values(j + i * size))
-                    r(i, j) = x
+                    r(i, j) = If(i <= j, values(i + j * size), values(j + i * size))
                 Next
             Next
             Return New SymmetricMatrix(r)
@@ -61,9 +53,6 @@ Namespace Extreme.Mathematics
         End Function
         Public Shared Function Multiply(s As Double, a As Matrix) As Matrix
             Return FromMathNet(s * a.M)
-        End Function
-        Public Shared Function Multiply(a As Matrix, b As Matrix) As Matrix
-            Return FromMathNet(a.M * b.M)
         End Function
         Public Shared Function Multiply(a As Matrix, v As Vector) As Vector
             Return Vector.FromMathNet(a.M * v.V)
@@ -115,14 +104,8 @@ Namespace Extreme.Mathematics
         Public Function GetRow(row As Integer) As Vector
             Return Vector.FromMathNet(M.Row(row))
         End Function
-        Public Function GetColumn(column As Integer) As Vector
-            Return Vector.FromMathNet(M.Column(column))
-        End Function
         Public Function GetColumnSums() As Vector
             Return Vector.FromMathNet(M.ColumnSums())
-        End Function
-        Public Function GetRowSums() As Vector
-            Return Vector.FromMathNet(M.RowSums())
         End Function
         Default Public Property Item(rows As Range, columns As Range) As Matrix
             Get
@@ -147,14 +130,8 @@ Namespace Extreme.Mathematics
         Public Function GetSingularValueDecomposition(Optional factors As SingularValueDecompositionFactors = SingularValueDecompositionFactors.All) As SingularValueDecomposition
             Return New SingularValueDecomposition(M)
         End Function
-        Public Function GetDeterminant() As Double
-            Return M.Determinant()
-        End Function
         Public Function IsSingular() As Boolean
             Return M.RowCount <> M.ColumnCount OrElse M.Rank() < M.RowCount
-        End Function
-        Public Function Solve(b As Vector) As Vector
-            Return Vector.FromMathNet(M.Solve(b.V))
         End Function
         Public Overrides Function ToString() As String
             Return M.ToString()
@@ -166,23 +143,11 @@ Namespace Extreme.Mathematics
         Public Shared Operator -(a As Matrix, b As Matrix) As Matrix
             Return FromMathNet(a.M - b.M)
         End Operator
-        Public Shared Operator -(a As Matrix) As Matrix
-            Return FromMathNet(-a.M)
-        End Operator
-        Public Shared Operator *(a As Matrix, b As Matrix) As Matrix
-            Return FromMathNet(a.M * b.M)
-        End Operator
         Public Shared Operator *(a As Matrix, v As Vector) As Vector
             Return Vector.FromMathNet(a.M * v.V)
         End Operator
         Public Shared Operator *(s As Double, a As Matrix) As Matrix
             Return FromMathNet(s * a.M)
-        End Operator
-        Public Shared Operator *(a As Matrix, s As Double) As Matrix
-            Return FromMathNet(a.M * s)
-        End Operator
-        Public Shared Operator /(a As Matrix, s As Double) As Matrix
-            Return FromMathNet(a.M / s)
         End Operator
     End Class
 End Namespace

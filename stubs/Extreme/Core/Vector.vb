@@ -15,23 +15,20 @@ Namespace Extreme.Mathematics
             Return V
         End Function
         Public Shared Function FromMathNet(v As MV) As Vector
-            Return If(v Is Nothing, Nothing, New LinearAlgebra.DenseVector(v))
+            Return If(v Is Nothing, Nothing, New Vector(v))
         End Function
 
-        Public Shared Function Create(length As Integer) As LinearAlgebra.DenseVector
-            Return New LinearAlgebra.DenseVector(New MDV(length))
+        Public Shared Function Create(length As Integer) As Vector
+            Return New Vector(New MDV(length))
         End Function
-        Public Shared Function Create(ParamArray values As Double()) As LinearAlgebra.DenseVector
-            Return New LinearAlgebra.DenseVector(MDV.OfArray(values))
+        Public Shared Function Create(ParamArray values As Double()) As Vector
+            Return New Vector(MDV.OfArray(values))
         End Function
-        Public Shared Function Create(values As IList(Of Double)) As LinearAlgebra.DenseVector
-            Return New LinearAlgebra.DenseVector(MDV.OfEnumerable(values))
+        Public Shared Function Create(values As IList(Of Double)) As Vector
+            Return New Vector(MDV.OfEnumerable(values))
         End Function
-        Public Shared Function Create(length As Integer, f As Func(Of Integer, Double)) As LinearAlgebra.DenseVector
-            Return New LinearAlgebra.DenseVector(MDV.Create(length, f))
-        End Function
-        Public Shared Function CreateConstant(length As Integer, value As Double) As LinearAlgebra.DenseVector
-            Return New LinearAlgebra.DenseVector(MDV.Create(length, value))
+        Public Shared Function CreateConstant(length As Integer, value As Double) As Vector
+            Return New Vector(MDV.Create(length, value))
         End Function
         Public Shared Function DotProduct(a As Vector, b As Vector) As Double
             Return a.V.DotProduct(b.V)
@@ -72,11 +69,8 @@ Namespace Extreme.Mathematics
         Public Function ToArray() As Double()
             Return V.ToArray()
         End Function
-        Public Function ToDenseVector() As LinearAlgebra.DenseVector
-            Return New LinearAlgebra.DenseVector(MDV.OfVector(V))
-        End Function
-        Public Function Clone() As Vector
-            Return ToDenseVector()
+        Public Function ToDenseVector() As Vector
+            Return New Vector(MDV.OfVector(V))
         End Function
         Public Sub CopyTo(destination As Vector)
             V.CopyTo(destination.V)
@@ -127,9 +121,6 @@ Namespace Extreme.Mathematics
         Public Shared Operator -(a As Vector, b As Vector) As Vector
             Return FromMathNet(a.V - b.V)
         End Operator
-        Public Shared Operator -(a As Vector) As Vector
-            Return FromMathNet(-a.V)
-        End Operator
         Public Shared Operator *(s As Double, a As Vector) As Vector
             Return FromMathNet(s * a.V)
         End Operator
@@ -153,14 +144,5 @@ Namespace Extreme.Mathematics
         Public Overrides Function GetHashCode() As Integer
             Return V.GetHashCode()
         End Function
-    End Class
-End Namespace
-
-Namespace Extreme.Mathematics.LinearAlgebra
-    Public Class DenseVector
-        Inherits Vector
-        Public Sub New(v As MV)
-            MyBase.New(v)
-        End Sub
     End Class
 End Namespace

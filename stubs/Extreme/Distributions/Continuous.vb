@@ -10,7 +10,7 @@ Namespace Extreme.Statistics.Distributions
         Protected Lo As Double = Double.NegativeInfinity, Hi As Double = Double.PositiveInfinity
         Friend Shared ReadOnly Source As System.Random = MathNet.Numerics.Random.SystemRandomSource.Default
 
-        Protected Shared Sub Req(ok As Boolean)
+        Protected Friend Shared Sub Req(ok As Boolean)
             If Not ok Then Throw New ArgumentOutOfRangeException("parameters", "Invalid distribution parameter.")
         End Sub
 
@@ -60,9 +60,6 @@ Namespace Extreme.Statistics.Distributions
         Public Function Sample() As Double
             If Smp IsNot Nothing Then Return Smp()
             Return InverseDistributionFunction(Source.NextDouble())
-        End Function
-        Public Function Sample(random As System.Random) As Double
-            Return InverseDistributionFunction(random.NextDouble())
         End Function
     End Class
 

@@ -7,9 +7,6 @@ Namespace Extreme.Statistics.Distributions
         Protected Smp As Func(Of Integer)
         Protected Lo As Integer, Hi As Integer = Integer.MaxValue
 
-        Protected Shared Sub Req(ok As Boolean)
-            If Not ok Then Throw New ArgumentOutOfRangeException("parameters", "Invalid distribution parameter.")
-        End Sub
         Protected Sub Use(d As MD.IDiscreteDistribution)
             Pmf = AddressOf d.Probability
             Cdf = Function(k) d.CumulativeDistribution(k)
@@ -83,7 +80,7 @@ Namespace Extreme.Statistics.Distributions
         Inherits DiscreteDistribution
         Public Sub New(probabilityOfSuccess As Double)
             Dim p = probabilityOfSuccess
-            Req(p > 0 AndAlso p <= 1)
+            ContinuousDistribution.Req(p > 0 AndAlso p <= 1)
             Pmf = Function(k) p * Math.Pow(1 - p, k)
             Cdf = Function(k) 1 - Math.Pow(1 - p, k + 1.0)
         End Sub
@@ -93,7 +90,7 @@ Namespace Extreme.Statistics.Distributions
     Public Class LogarithmicSeriesDistribution
         Inherits DiscreteDistribution
         Public Sub New(p As Double)
-            Req(p > 0 AndAlso p < 1)
+            ContinuousDistribution.Req(p > 0 AndAlso p < 1)
             Lo = 1
             Dim c = -1 / Math.Log(1 - p)
             Pmf = Function(k) c * Math.Exp(k * Math.Log(p)) / k

@@ -53,9 +53,6 @@ Namespace Extreme.Statistics.Random
         Protected Overrides Function Sample() As Double
             Return (NextInt24() + NextInt24() / CDbl(Two24)) / Two24
         End Function
-        Public Overrides Function [Next]() As Integer
-            Return CInt(Math.Floor(Sample() * Integer.MaxValue))
-        End Function
     End Class
 
     ''' <summary>Generalized feedback shift register R250: x(n) = x(n-250) xor x(n-103).</summary>
@@ -79,9 +76,6 @@ Namespace Extreme.Statistics.Random
             B(Idx) = v
             Idx = If(Idx = 249, 0, Idx + 1)
             Return v / 4294967296.0
-        End Function
-        Public Overrides Function [Next]() As Integer
-            Return CInt(Math.Floor(Sample() * Integer.MaxValue))
         End Function
     End Class
 
@@ -113,9 +107,6 @@ Namespace Extreme.Statistics.Random
                 Return Point
             End Get
         End Property
-        Public Sub Reset()
-            N = 0
-        End Sub
     End Class
 
     ''' <summary>Faure points in base b (least prime >= d): dimension i scrambles the digits of n by the (i)th power of Pascal's matrix mod b.
@@ -162,8 +153,5 @@ Namespace Extreme.Statistics.Random
                 Return Point
             End Get
         End Property
-        Public Sub Reset()
-            N = Start
-        End Sub
     End Class
 End Namespace

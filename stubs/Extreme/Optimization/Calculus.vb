@@ -1,20 +1,14 @@
 ' Stand-in for the Extreme numerics library (Extreme.Mathematics.Calculus, .EquationSolvers and .Curves): integration,
 ' root finding and cubic splines handed on to MathNet.Numerics.
-Imports Extreme.Mathematics.Algorithms
 
 Namespace Extreme.Mathematics.Calculus
     Public Class AdaptiveIntegrator
         Public Property RelativeTolerance As Double = 0.0000000001
         Public Property ConvergenceCriterion As ConvergenceCriterion = ConvergenceCriterion.WithinRelativeTolerance
-        Public Property Status As AlgorithmStatus = AlgorithmStatus.Busy
-        Public Property EstimatedError As Double
 
         Public Function Integrate(integrand As Func(Of Double, Double), lowerBound As Double, upperBound As Double) As Double
             Dim err, l1 As Double
-            Dim r = MathNet.Numerics.Integrate.GaussKronrod(integrand, lowerBound, upperBound, err, l1, RelativeTolerance, 15, 15)
-            EstimatedError = err
-            Status = AlgorithmStatus.Converged
-            Return r
+            Return MathNet.Numerics.Integrate.GaussKronrod(integrand, lowerBound, upperBound, err, l1, RelativeTolerance, 15, 15)
         End Function
     End Class
 End Namespace
@@ -24,14 +18,10 @@ Namespace Extreme.Mathematics.EquationSolvers
         Public Property LowerBound As Double
         Public Property UpperBound As Double
         Public Property TargetFunction As Func(Of Double, Double)
-        Public Property AbsoluteTolerance As Double = 0.00000001
-        Public Property MaxIterations As Integer = 1000
-        Public Property Status As AlgorithmStatus = AlgorithmStatus.Busy
 
         Public Function Solve() As Double
             Dim root As Double
-            Status = If(MathNet.Numerics.RootFinding.Brent.TryFindRoot(TargetFunction, LowerBound, UpperBound, AbsoluteTolerance, MaxIterations, root), AlgorithmStatus.Converged, AlgorithmStatus.Failed)
-            Return If(Status = AlgorithmStatus.Converged, root, Double.NaN)
+            Return If(MathNet.Numerics.RootFinding.Brent.TryFindRoot(TargetFunction, LowerBound, UpperBound, 0.00000001, 1000, root), root, Double.NaN)
         End Function
     End Class
 End Namespace
@@ -43,11 +33,6 @@ Namespace Extreme.Mathematics.Curves
         Public Sub New(coefficients As Double())
             Parameters = Vector.Create(coefficients)
         End Sub
-        Public Function ValueAt(t As Double) As Double
-            Dim v = 0.0
-            For k = Parameters.Length - 1 To 0 Step -1 : v = v * t + Parameters(k) : Next
-            Return v
-        End Function
     End Class
 
     ' Natural cubic spline through the points.
@@ -58,9 +43,6 @@ Namespace Extreme.Mathematics.Curves
             Array.Sort(x)
             s = MathNet.Numerics.Interpolation.CubicSpline.InterpolateNatural(xValues, yValues)
         End Sub
-        Public Function ValueAt(t As Double) As Double
-            Return s.Interpolate(t)
-        End Function
         Public Function GetIntervalPolynomial(t As Double) As PolynomialBase
             Dim i = Array.BinarySearch(x, t)
             If i < 0 Then i = (Not i) - 1

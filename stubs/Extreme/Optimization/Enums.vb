@@ -8,14 +8,7 @@ Namespace Extreme.Mathematics.Optimization
         Bfgs = 0
     End Enum
     Public Enum IterativeAlgorithmStatus
-        Busy = 0
         Converged = -1
-        IterationLimitExceeded = 1
-        EvaluationLimitExceeded = 2
-        RoundOffError = 3
-        Divergent = 4
-        NoConvergence = 5
-        Failed = 6
     End Enum
     Public Enum OptimizationModelStatus
         Unknown = 0
@@ -28,7 +21,6 @@ Namespace Extreme.Mathematics.Optimization
         Unknown = 0
         OptimalSolutionFound = 1
         Infeasible = 2
-        Unbounded = 3
         IterationLimitExceeded = 4
     End Enum
     Public Enum ConstraintType

@@ -16,18 +16,18 @@ Namespace Extreme.Mathematics.Optimization
 
         ' First numberOfEqualities rows are A x = b, the rest A x <= b; variables are nonnegative.
         Public Sub New(costVector As Vector, constraintMatrix As Matrix, rightHandSide As Vector, numberOfEqualities As Integer)
-            Me.New(costVector, constraintMatrix, Nothing, rightHandSide, Vector.CreateConstant(costVector.Length, 0), Vector.CreateConstant(costVector.Length, Double.PositiveInfinity))
-            For i = 0 To rlo.Length - 1
-                rlo(i) = If(i < numberOfEqualities, rhi(i), Double.NegativeInfinity)
-            Next
+            Me.New(costVector, constraintMatrix, RowLower(rightHandSide, numberOfEqualities), rightHandSide, Vector.CreateConstant(costVector.Length, 0), Vector.CreateConstant(costVector.Length, Double.PositiveInfinity))
         End Sub
         Public Sub New(costVector As Vector, constraintMatrix As Matrix, minimumConstraintValues As Vector, maximumConstraintValues As Vector, lowerBounds As Vector, upperBounds As Vector)
-            c = costVector.ToArray() : A = constraintMatrix.ToMathNet().ToArray() : rhi = maximumConstraintValues.ToArray()
-            rlo = If(minimumConstraintValues Is Nothing, New Double(rhi.Length - 1) {}, minimumConstraintValues.ToArray())
+            c = costVector.ToArray() : A = constraintMatrix.ToMathNet().ToArray() : rhi = maximumConstraintValues.ToArray() : rlo = minimumConstraintValues.ToArray()
             For j = 0 To c.Length - 1
                 Variables.Add(New LinearProgramVariable With {.LowerBound = lowerBounds(j), .UpperBound = upperBounds(j)})
             Next
         End Sub
+
+        Friend Shared Function RowLower(b As Vector, numberOfEqualities As Integer) As Vector
+            Return Vector.Create(Enumerable.Range(0, b.Length).Select(Function(i) If(i < numberOfEqualities, b(i), Double.NegativeInfinity)).ToArray())
+        End Function
 
         Public Function GetDualSolution() As Vector
             Return If(dual Is Nothing, Nothing, Vector.Create(dual))

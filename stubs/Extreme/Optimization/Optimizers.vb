@@ -16,7 +16,7 @@ Namespace Extreme.Mathematics.Optimization
         Public ReadOnly Property SolutionTest As New SolutionTest
         Public Property Status As AlgorithmStatus = AlgorithmStatus.Busy
         Public Property MinIterations As Integer
-        Public Property MaxIterations As Integer = 10000
+        Protected Const MaxIterations As Integer = 10000
         Public Property IterationsNeeded As Integer
         Public Property EvaluationsNeeded As Integer
         Public Property GradientEvaluationsNeeded As Integer
@@ -40,7 +40,6 @@ Namespace Extreme.Mathematics.Optimization
     Public MustInherit Class OneDimensionalOptimizer
         Inherits OptimizerBase
         Public Property ObjectiveFunction As Func(Of Double, Double)
-        Public Property Extremum As Double
         Private _a As Double = 0, _b As Double = 1
         Protected lo, mid, hi As Double
 
@@ -74,15 +73,13 @@ Namespace Extreme.Mathematics.Optimization
         Public Function FindExtremum() As Double
             Status = AlgorithmStatus.Busy : EvaluationsNeeded = 0 : IterationsNeeded = 0
             If Not Bracket() Then
-                Status = AlgorithmStatus.Divergent : Extremum = mid
-            Else
-                Try
-                    Extremum = Search()
-                Catch ex As Exception
-                    Fail(ex) : Extremum = mid
-                End Try
+                Status = AlgorithmStatus.Divergent : Return mid
             End If
-            Return Extremum
+            Try
+                Return Search()
+            Catch ex As Exception
+                Fail(ex) : Return mid
+            End Try
         End Function
         Protected MustOverride Function Search() As Double
     End Class
@@ -201,11 +198,7 @@ Namespace Extreme.Mathematics.Optimization
 
     Public Class QuasiNewtonOptimizer
         Inherits MultidimensionalOptimizer
-        Public Property Method As QuasiNewtonMethod
-        Public Sub New()
-        End Sub
         Public Sub New(method As QuasiNewtonMethod)
-            Me.Method = method
         End Sub
         Protected Overrides Function Search(x As MV) As MV
             Dim r = New BfgsMinimizer(0.00001, SolutionTest.AbsoluteTolerance, SolutionTest.AbsoluteTolerance, MaxIterations).FindMinimum(MOF.Gradient(AddressOf F, AddressOf G), x)

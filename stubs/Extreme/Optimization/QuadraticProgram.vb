@@ -10,15 +10,11 @@ Namespace Extreme.Mathematics.Optimization
 
         ' First numberOfEqualities rows are A x = b, the rest A x <= b; variables are nonnegative.
         Public Sub New(linearTerm As Vector, quadraticTerm As Matrix, constraintMatrix As Matrix, rightHandSide As Vector, numberOfEqualities As Integer)
-            Me.New(linearTerm, quadraticTerm, constraintMatrix, Nothing, rightHandSide, Vector.CreateConstant(linearTerm.Length, 0), Vector.CreateConstant(linearTerm.Length, Double.PositiveInfinity))
-            For i = 0 To rlo.Length - 1
-                rlo(i) = If(i < numberOfEqualities, rhi(i), Double.NegativeInfinity)
-            Next
+            Me.New(linearTerm, quadraticTerm, constraintMatrix, LinearProgram.RowLower(rightHandSide, numberOfEqualities), rightHandSide, Vector.CreateConstant(linearTerm.Length, 0), Vector.CreateConstant(linearTerm.Length, Double.PositiveInfinity))
         End Sub
         Public Sub New(linearTerm As Vector, quadraticTerm As Matrix, constraintMatrix As Matrix, minimumConstraintValues As Vector, maximumConstraintValues As Vector, lowerBounds As Vector, upperBounds As Vector)
             c = linearTerm.ToArray() : H = quadraticTerm.ToMathNet().ToArray() : A = constraintMatrix.ToMathNet().ToArray()
-            rhi = maximumConstraintValues.ToArray()
-            rlo = If(minimumConstraintValues Is Nothing, New Double(rhi.Length - 1) {}, minimumConstraintValues.ToArray())
+            rhi = maximumConstraintValues.ToArray() : rlo = minimumConstraintValues.ToArray()
             xlo = lowerBounds.ToArray() : xhi = upperBounds.ToArray()
         End Sub
 

@@ -92,6 +92,13 @@ Namespace Extreme.Statistics
         Protected Shared Function Vec(a As IEnumerable(Of Double)) As Vector
             Return Vector.Create(a.ToArray())
         End Function
+        ''' <summary>Parameters, best-fit values, fitted values and response residuals y - fitted.</summary>
+        Protected Sub SetFit(names As String(), beta As IList(Of Double), se As Double(), df As Double, fitted As Double(), y As Double())
+            Parameters.Clear()
+            For i = 0 To names.Length - 1 : Parameters.Add(New Parameter(names(i), beta(i), se(i), df)) : Next
+            BestFitParameters = Vec(beta) : PredictedValues = Vec(fitted)
+            Residuals = Vec(y.Select(Function(v, i) v - fitted(i))) : ParameterCount = names.Length
+        End Sub
     End Class
 
     Public Enum StepwiseRegressionMethod
@@ -176,14 +183,7 @@ Namespace Extreme.Statistics
         Public Overrides Sub Compute()
             Dim names = If(StepwiseOptions Is Nothing, IndependentNames, Stepwise())
             Dim f = Ols(names), pn = ParameterNames(names), y = DependentVariable.ToArray(), n = y.Length
-            Parameters.Clear()
-            For i = 0 To pn.Length - 1
-                Parameters.Add(New Parameter(pn(i), f.Beta(i), f.SE(i), f.Df))
-            Next
-            BestFitParameters = Vec(f.Beta)
-            PredictedValues = Vec(f.Fitted)
-            Residuals = Vec(y.Select(Function(v, i) v - f.Fitted(i)))
-            ParameterCount = pn.Length
+            SetFit(pn, f.Beta, f.SE, f.Df, f.Fitted, y)
             Dim ic = If(NoIntercept, 0, 1), m = y.Average()
             Dim tss = y.Sum(Function(v) If(NoIntercept, v * v, (v - m) * (v - m)))
             _ResidualSumOfSquares = f.Rss
@@ -320,15 +320,7 @@ Namespace Extreme.Statistics
             Dim phi = If(fixedDisp, 1.0, Enumerable.Range(0, n).Sum(Function(i) (y(i) - m(i)) ^ 2 / Variance(m(i))) / (n - p))
             Dim xtwx = x.TransposeThisAndMultiply(ML.Matrix(Of Double).Build.DenseOfDiagonalArray(w) * x)
             Dim cov = If(p > 0, xtwx.Inverse() * phi, xtwx)
-            Dim pn = ParameterNames(IndependentNames)
-            Parameters.Clear()
-            For i = 0 To p - 1
-                Parameters.Add(New Parameter(pn(i), beta(i), Math.Sqrt(cov(i, i)), If(fixedDisp, 0, n - p)))
-            Next
-            BestFitParameters = Vec(beta)
-            PredictedValues = Vec(m)
-            Residuals = Vec(y.Select(Function(v, i) v - m(i)))
-            ParameterCount = p
+            SetFit(ParameterNames(IndependentNames), beta, Enumerable.Range(0, p).Select(Function(i) Math.Sqrt(cov(i, i))).ToArray(), If(fixedDisp, 0, n - p), m, y)
             LogLikelihood = LogLik(y, m)
         End Sub
 

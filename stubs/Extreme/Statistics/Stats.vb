@@ -50,33 +50,25 @@ Namespace Extreme.Statistics
             Return MStat.PopulationKurtosis(data)
         End Function
 
-        ' Columns of a matrix are the variables.
-        Private Shared Function Columns(m As DenseMatrix) As Double()()
-            Dim a = m.ToArray(), r = m.RowCount
-            Return Enumerable.Range(0, m.ColumnCount).Select(Function(j) a.Skip(j * r).Take(r).ToArray()).ToArray()
-        End Function
         Friend Shared Function ToSymmetric(m As ML.Matrix(Of Double)) As SymmetricMatrix
             Return Matrix.CreateSymmetric(m.RowCount, m.ToColumnMajorArray(), MatrixTriangle.Upper)
         End Function
-        Friend Shared Function FromMatrix(a As Double(), n As Integer) As ML.Matrix(Of Double)
-            Return ML.Matrix(Of Double).Build.DenseOfColumnMajor(n, a.Length \ n, a)
-        End Function
 
-        ''' <summary>Sample covariance matrix (divisor n - 1) of the columns.</summary>
+        ''' <summary>Sample covariance matrix (divisor n - 1) of the columns (the variables).</summary>
         Public Shared Function CovarianceMatrix(data As DenseMatrix) As SymmetricMatrix
-            Dim c = Columns(data), k = c.Length
+            Dim c = data.ToMathNet().ToColumnArrays(), k = c.Length
             Dim m = ML.Matrix(Of Double).Build.Dense(k, k, Function(i, j) MStat.Covariance(c(i), c(j)))
             Return ToSymmetric(m)
         End Function
         ''' <summary>Pearson correlation matrix of the columns.</summary>
         Public Shared Function CorrelationMatrix(data As DenseMatrix) As SymmetricMatrix
-            Return ToSymmetric(Correlation.PearsonMatrix(Columns(data)))
+            Return ToSymmetric(Correlation.PearsonMatrix(data.ToMathNet().ToColumnArrays()))
         End Function
 
         ''' <summary>Nearest correlation matrix (Higham's alternating projections with Dykstra's correction).</summary>
         Public Shared Function NearestCorrelationMatrix(m As SymmetricMatrix) As SymmetricMatrix
             Dim n = m.RowCount
-            Dim y = FromMatrix(m.ToArray(), n), ds = ML.Matrix(Of Double).Build.Dense(n, n), x = y
+            Dim y = m.ToMathNet().Clone(), ds = ML.Matrix(Of Double).Build.Dense(n, n), x = y
             For it = 1 To 1000
                 Dim r = y - ds
                 Dim e = r.Evd(ML.Symmetricity.Symmetric)

@@ -12,10 +12,11 @@ Namespace Extreme.Statistics.TimeSeriesAnalysis
         ''' <summary>Applies the first difference d times; the result is d values shorter.</summary>
         Public Shared Function Difference(data As NumericalVariable, d As Integer) As NumericalVariable
             Dim a = data.ToArray()
-            For k = 1 To d
-                a = Enumerable.Range(1, a.Length - 1).Select(Function(t) a(t) - a(t - 1)).ToArray()
-            Next
+            For k = 1 To d : a = Difference(a) : Next
             Return New NumericalVariable(data.Name, a)
+        End Function
+        Friend Shared Function Difference(a As Double()) As Double()
+            Return Enumerable.Range(1, a.Length - 1).Select(Function(t) a(t) - a(t - 1)).ToArray()
         End Function
 
         Friend Shared Function Acf(x As Double(), maxLag As Integer) As Double()
@@ -76,25 +77,24 @@ Namespace Extreme.Statistics.TimeSeriesAnalysis
             DependentVariable = data
             Me.p = p : Me.d = d : Me.q = q
             levels.Add(data.ToArray())
-            For k = 1 To d
-                Dim a = levels(k - 1)
-                levels.Add(Enumerable.Range(1, a.Length - 1).Select(Function(t) a(t) - a(t - 1)).ToArray())
-            Next
+            For k = 1 To d : levels.Add(TimeSeriesFunctions.Difference(levels(k - 1))) : Next
             w = levels(d)
         End Sub
 
+        ' One-step prediction of x(t) from earlier values x and innovations e.
+        Private Function Predict(par As Double(), x As IList(Of Double), e As IList(Of Double), t As Integer) As Double
+            Dim f = par(0)
+            For i = 1 To Math.Min(p, t)
+                f += par(i) * (x(t - i) - par(0))
+            Next
+            For j = 1 To Math.Min(q, t)
+                f += par(p + j) * e(t - j)
+            Next
+            Return f
+        End Function
         Private Function Resid(par As Double()) As Double()
             Dim n = w.Length, r(n - 1) As Double
-            For t = 0 To n - 1
-                Dim f = par(0)
-                For i = 1 To Math.Min(p, t)
-                    f += par(i) * (w(t - i) - par(0))
-                Next
-                For j = 1 To Math.Min(q, t)
-                    f += par(p + j) * r(t - j)
-                Next
-                r(t) = w(t) - f
-            Next
+            For t = 0 To n - 1 : r(t) = w(t) - Predict(par, w, r, t) : Next
             Return r
         End Function
         Private Function Css(par As Double()) As Double
@@ -154,14 +154,7 @@ Namespace Extreme.Statistics.TimeSeriesAnalysis
         Public Function Forecast(count As Integer) As Vector
             Dim n = w.Length, wf = w.ToList(), ef = e.ToList()
             For s = 0 To count - 1
-                Dim t = n + s, f = th(0)
-                For i = 1 To Math.Min(p, t)
-                    f += th(i) * (wf(t - i) - th(0))
-                Next
-                For j = 1 To Math.Min(q, t)
-                    f += th(p + j) * ef(t - j)
-                Next
-                wf.Add(f) : ef.Add(0)
+                wf.Add(Predict(th, wf, ef, n + s)) : ef.Add(0)
             Next
             Dim fc = wf.Skip(n).ToArray()
             For k = d To 1 Step -1

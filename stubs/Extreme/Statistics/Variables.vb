@@ -5,7 +5,6 @@ Namespace Extreme.Statistics
 
     ''' <summary>What ProcessMissingValues does with missing (NaN) values; 5 = replace them by the given value.</summary>
     Public Enum MissingValueAction
-        None = 0
         ListwiseDeletion = 1
         ReplaceWithValue = 5
     End Enum
@@ -52,11 +51,6 @@ Namespace Extreme.Statistics
         Public ReadOnly Property StandardDeviation As Double
             Get
                 Return MStat.StandardDeviation(Valid)
-            End Get
-        End Property
-        Public ReadOnly Property Variance As Double
-            Get
-                Return MStat.Variance(Valid)
             End Get
         End Property
         Public ReadOnly Property Median As Double
@@ -127,9 +121,6 @@ Namespace Extreme.Statistics
         Public Function Abs() As NumericalVariable
             Return Map(Function(a) Math.Abs(a))
         End Function
-        Public Function Log() As NumericalVariable
-            Return Map(Function(a) Math.Log(a))
-        End Function
         ''' <summary>Value lag periods earlier; the first lag values are missing (NaN).</summary>
         Public Function GetLag(lag As Integer) As NumericalVariable
             Dim a = v.ToArray(), r(a.Length - 1) As Double
@@ -143,11 +134,6 @@ Namespace Extreme.Statistics
     ''' <summary>Variables by position or by name.</summary>
     Public Class VariableCollection
         Inherits KeyedCollection(Of String, NumericalVariable)
-        Public Sub New()
-        End Sub
-        Public Sub New(vars As IEnumerable(Of NumericalVariable))
-            For Each v In vars : Add(v) : Next
-        End Sub
         Protected Overrides Function GetKeyForItem(item As NumericalVariable) As String
             Return If(String.IsNullOrEmpty(item.Name), Nothing, item.Name)
         End Function
