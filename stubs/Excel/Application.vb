@@ -22,18 +22,8 @@ Namespace Microsoft.Office.Interop.Excel
                 Return CType(Me, Application)
             End Get
         End Property
-        Public ReadOnly Property Parent As Object
-            Get
-                Return Me
-            End Get
-        End Property
         Public ReadOnly Property Version As String = "16.0"
-        Public ReadOnly Property Name As String = "Microsoft Excel"
         Public Property ScreenUpdating As Boolean = True
-        Public Property DisplayAlerts As Boolean = True
-        Public Property EnableEvents As Boolean = True
-        Public Property StatusBar As Object = False
-        Public Property Cursor As Integer
         Public Property ReferenceStyle As XlReferenceStyle = XlReferenceStyle.xlA1
         Private _calc As XlCalculation = XlCalculation.xlCalculationAutomatic
         Public Property Calculation As XlCalculation
@@ -61,11 +51,6 @@ Namespace Microsoft.Office.Interop.Excel
             End Get
         End Property
         Public ReadOnly Property ActiveWorkbook As Workbook
-            Get
-                Return _books.Active
-            End Get
-        End Property
-        Public ReadOnly Property ThisWorkbook As Workbook
             Get
                 Return _books.Active
             End Get
@@ -117,16 +102,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Return ActiveSheet.Cells
             End Get
         End Property
-        Public ReadOnly Property Rows As Range
-            Get
-                Return ActiveSheet.Rows
-            End Get
-        End Property
-        Public ReadOnly Property Columns As Range
-            Get
-                Return ActiveSheet.Columns
-            End Get
-        End Property
         Public Function Union(Arg1 As Range, Arg2 As Range, ParamArray more As Object()) As Range
             Dim a As New List(Of Rect)(Arg1.A)
             For Each r In New Object() {Arg2}.Concat(more)
@@ -134,26 +109,17 @@ Namespace Microsoft.Office.Interop.Excel
             Next
             Return New Range(Arg1.Ws, a)
         End Function
-        Public Function Intersect(Arg1 As Range, Arg2 As Range) As Range
-            Dim a = Arg1.A(0), b = Arg2.A(0)
-            If Arg1.Ws IsNot Arg2.Ws OrElse Not a.Hits(b) Then Return Nothing
-            Return New Range(Arg1.Ws, New Rect(Math.Max(a.R1, b.R1), Math.Max(a.C1, b.C1), Math.Min(a.R2, b.R2), Math.Min(a.C2, b.C2)))
-        End Function
         Public ReadOnly Property International(Optional Index As Object = Nothing) As Object
             Get
                 Select Case CType(Index, XlApplicationInternational)
                     Case XlApplicationInternational.xlListSeparator, XlApplicationInternational.xlColumnSeparator : Return ","
                     Case XlApplicationInternational.xlRowSeparator : Return ";"
                     Case XlApplicationInternational.xlDecimalSeparator : Return "."
-                    Case XlApplicationInternational.xlThousandsSeparator : Return ","
                     Case Else : Return Nothing
                 End Select
             End Get
         End Property
         Public Sub Calculate()
-            CalcAll(True)
-        End Sub
-        Public Sub CalculateFull()
             CalcAll(True)
         End Sub
 
@@ -168,17 +134,10 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function CallBuiltin(name As String, args As Object()) As Object
             Return Builtins.Invoke(Me, name, If(args, New Object() {}))
         End Function
-        ''' <summary>Evaluates a formula or reference against the active sheet.</summary>
-        Public Function Evaluate(Name As Object) As Object
-            Return ActiveSheet.Evaluate(Name)
-        End Function
+        ''' <summary>Only SELECTION() is kept: the selected cells as an R1C1 reference (nothing else can be selected here).</summary>
         Public Function ExecuteExcel4Macro(s As String) As Object
-            If s.Trim().StartsWith("Selection", StringComparison.OrdinalIgnoreCase) Then
-                If TypeOf Sel Is Series Then Return "S" & CType(Sel, Series).Index
-                If TypeOf Sel Is Range Then Return CType(Sel, Range).Address(ReferenceStyle:=XlReferenceStyle.xlR1C1)
-                Return Nothing
-            End If
-            Return Builtins.ToExcel(EvalText(s, ActiveSheet))
+            If s.Trim().StartsWith("Selection", StringComparison.OrdinalIgnoreCase) AndAlso TypeOf Sel Is Range Then Return CType(Sel, Range).Address(ReferenceStyle:=XlReferenceStyle.xlR1C1)
+            Return Nothing
         End Function
         ''' <summary>No user here: hands out the next queued answer (Type 8 turns an address into a Range), else False.</summary>
         Public Function InputBox(Prompt As String, Optional Title As Object = Nothing, Optional [Default] As Object = Nothing, Optional Left As Object = Nothing,
@@ -225,20 +184,10 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(a As _Application)
             App = a
         End Sub
-        Public ReadOnly Property Count As Integer
-            Get
-                Return L.Count
-            End Get
-        End Property
         Default Public ReadOnly Property Item(Index As Object) As Workbook
             Get
-                If TypeOf Index Is String Then
-                    Dim w = L.FirstOrDefault(Function(b) String.Equals(b.Name, CStr(Index), StringComparison.OrdinalIgnoreCase) OrElse
-                                                 String.Equals(IO.Path.GetFileNameWithoutExtension(b.Name), CStr(Index), StringComparison.OrdinalIgnoreCase))
-                    If w Is Nothing Then Throw New IndexOutOfRangeException("No workbook " & CStr(Index))
-                    Return w
-                End If
-                Return L(CInt(Index) - 1)
+                Return Pick(L, Index, Function(n) L.FirstOrDefault(Function(b) String.Equals(b.Name, n, StringComparison.OrdinalIgnoreCase) OrElse
+                                                                       String.Equals(IO.Path.GetFileNameWithoutExtension(b.Name), n, StringComparison.OrdinalIgnoreCase)))
             End Get
         End Property
         Public Function Add(Optional Template As Object = Nothing) As Workbook
@@ -252,20 +201,11 @@ Namespace Microsoft.Office.Interop.Excel
             Active = w
             Return w
         End Function
-        ''' <summary>Opens a workbook file: a .csv fills Sheet1 with its values; other files open as an empty workbook of that name.</summary>
+        ''' <summary>Opens a workbook file as an empty workbook of that name (its contents are not read here).</summary>
         Public Function Open(Filename As String, ParamArray rest As Object()) As Workbook
             If Not IO.File.Exists(Filename) Then Throw New IO.FileNotFoundException("'" & Filename & "' could not be found.", Filename)
             Dim w = Add()
             w.Name = IO.Path.GetFileName(Filename)
-            If Filename.EndsWith(".csv", StringComparison.OrdinalIgnoreCase) Then
-                Dim lines = IO.File.ReadAllLines(Filename)
-                For i = 0 To lines.Length - 1
-                    Dim f = lines(i).Split(","c)
-                    For j = 0 To f.Length - 1
-                        If f(j) <> "" Then w.ActSheet.Enter(i + 1, j + 1, f(j).Trim(""""c))
-                    Next
-                Next
-            End If
             Return w
         End Function
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
@@ -277,40 +217,14 @@ Namespace Microsoft.Office.Interop.Excel
         Private ReadOnly App As _Application
         Public Property Name As String
         Public Property Date1904 As Boolean
-        Public Property Saved As Boolean = True
         Public ReadOnly Property Worksheets As Sheets
         Friend ActSheet As Worksheet
         Friend Sub New(a As _Application, n As String)
             App = a : Name = n : Worksheets = New Sheets(Me)
         End Sub
-        Public ReadOnly Property Application As Application
-            Get
-                Return App.Application
-            End Get
-        End Property
         Friend ReadOnly Property Ap As _Application
             Get
                 Return App
-            End Get
-        End Property
-        Public ReadOnly Property Parent As Object
-            Get
-                Return App
-            End Get
-        End Property
-        Public ReadOnly Property FullName As String
-            Get
-                Return Name
-            End Get
-        End Property
-        Public ReadOnly Property Sheets As Sheets
-            Get
-                Return Worksheets
-            End Get
-        End Property
-        Public ReadOnly Property ActiveSheet As Worksheet
-            Get
-                Return ActSheet
             End Get
         End Property
         Public Sub Activate()
@@ -342,12 +256,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Property
         Default Public ReadOnly Property Item(Index As Object) As Worksheet
             Get
-                If TypeOf Index Is String Then
-                    Dim w = Book.FindSheet(CStr(Index))
-                    If w Is Nothing Then Throw New IndexOutOfRangeException("No sheet " & CStr(Index))
-                    Return w
-                End If
-                Return L(CInt(Index) - 1)
+                Return Pick(L, Index, AddressOf Book.FindSheet)
             End Get
         End Property
         ''' <summary>Adds a sheet (before/after a given sheet, else before the active one) and activates it.</summary>
@@ -378,37 +287,14 @@ Namespace Microsoft.Office.Interop.Excel
     Public Class Window
         Private ReadOnly App As _Application
         Public Property DisplayGridlines As Boolean = True
-        Public Property DisplayHeadings As Boolean = True
         Public Property ScrollRow As Integer = 1
         Public Property ScrollColumn As Integer = 1
-        Public Property Zoom As Object = 100
         Public Property Width As Double = 960
         Public Property Height As Double = 600
-        Public Property Caption As Object = "Book1"
         Friend Const CellW As Integer = 64, CellH As Integer = 20, HeadW As Integer = 40, HeadH As Integer = 120
         Friend Sub New(a As _Application)
             App = a
         End Sub
-        Public ReadOnly Property Application As Application
-            Get
-                Return App.Application
-            End Get
-        End Property
-        Public ReadOnly Property ActiveSheet As Worksheet
-            Get
-                Return App.ActiveSheet
-            End Get
-        End Property
-        Public ReadOnly Property ActiveCell As Range
-            Get
-                Return App.ActiveCell
-            End Get
-        End Property
-        Public ReadOnly Property Selection As Object
-            Get
-                Return App.Selection
-            End Get
-        End Property
         Public ReadOnly Property VisibleRange As Range
             Get
                 Dim rows = CInt(Math.Ceiling(Height * 4 / 3 / CellH)), cols = CInt(Math.Ceiling(Width * 4 / 3 / CellW))
@@ -420,12 +306,6 @@ Namespace Microsoft.Office.Interop.Excel
             If x < HeadW OrElse y < HeadH OrElse x > HeadW + Width * 4 / 3 OrElse y > HeadH + Height * 4 / 3 Then Return Nothing
             Dim r = ScrollRow + (y - HeadH) \ CellH, c = ScrollColumn + (x - HeadW) \ CellW
             Return New Range(App.ActiveSheet, New Rect(r, c, r, c))
-        End Function
-        Public Function PointsToScreenPixelsX(Points As Integer) As Integer
-            Return HeadW + CInt(Points * 4 / 3)
-        End Function
-        Public Function PointsToScreenPixelsY(Points As Integer) As Integer
-            Return HeadH + CInt(Points * 4 / 3)
         End Function
     End Class
 

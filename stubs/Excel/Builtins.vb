@@ -290,12 +290,6 @@ Namespace Microsoft.Office.Interop.Excel
             End If
             Return res
         End Function
-
-        ''' <summary>A result as Excel automation hands it out: references read, arrays 1-based.</summary>
-        Friend Function ToExcel(x As Object) As Object
-            x = Norm(Deref(x))
-            Return If(TypeOf x Is Object(,), OneBased(CType(x, Object(,))), x)
-        End Function
     End Module
 
 End Namespace

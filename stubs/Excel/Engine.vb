@@ -83,6 +83,7 @@ Namespace Microsoft.Office.Interop.Excel
         End Sub
         Public Shared Function Parse(text As String) As Node
             Dim ps As New Parser(If(text.StartsWith("="), text.Substring(1), text))
+            If ps.s.Trim() = "" Then Return Val(CellError.Value)
             Dim n = ps.Expr()
             ps.Ws()
             If ps.p < ps.s.Length Then Throw New FormatException("Formula error near: " & ps.s.Substring(ps.p))
@@ -106,47 +107,27 @@ Namespace Microsoft.Office.Interop.Excel
             Return New Node With {.K = "o"c, .Name = o, .A = {a, b}}
         End Function
         Private Function Expr() As Node
-            Dim a = Concat()
+            Dim a = Level(0)
             Do
                 Dim o As String = Nothing
                 For Each t In {"<>", "<=", ">=", "=", "<", ">"}
                     If Eat(t) Then o = t : Exit For
                 Next
                 If o Is Nothing Then Return a
-                a = Op(o, a, Concat())
+                a = Op(o, a, Level(0))
             Loop
         End Function
-        Private Function Concat() As Node
-            Dim a = Add()
-            While Eat("&")
-                a = Op("&", a, Add())
-            End While
-            Return a
-        End Function
-        Private Function Add() As Node
-            Dim a = Mul()
+        Private Shared ReadOnly Levels As String() = {"&", "+-", "*/", "^"}
+        ''' <summary>The left-associative operators from level i down (&amp;, then + -, * /, ^), then unary terms.</summary>
+        Private Function Level(i As Integer) As Node
+            If i = Levels.Length Then Return Unary()
+            Dim a = Level(i + 1)
             Do
                 Dim c = Peek()
-                If c <> "+"c AndAlso c <> "-"c Then Return a
+                If Levels(i).IndexOf(c) < 0 Then Return a
                 p += 1
-                a = Op(c, a, Mul())
+                a = Op(c, a, Level(i + 1))
             Loop
-        End Function
-        Private Function Mul() As Node
-            Dim a = Pow()
-            Do
-                Dim c = Peek()
-                If c <> "*"c AndAlso c <> "/"c Then Return a
-                p += 1
-                a = Op(c, a, Pow())
-            Loop
-        End Function
-        Private Function Pow() As Node
-            Dim a = Unary()
-            While Eat("^")
-                a = Op("^", a, Unary())
-            End While
-            Return a
         End Function
         Private Function Unary() As Node
             If Eat("-") Then Return New Node With {.K = "u"c, .A = {Unary()}}
@@ -350,23 +331,7 @@ Namespace Microsoft.Office.Interop.Excel
             If TypeOf x Is Double AndAlso (Double.IsNaN(CDbl(x)) OrElse Double.IsInfinity(CDbl(x))) Then Return CellError.Num
             If x Is Nothing OrElse TypeOf x Is String OrElse TypeOf x Is Boolean OrElse TypeOf x Is Double OrElse TypeOf x Is CellError OrElse TypeOf x Is Range Then Return x
             If TypeOf x Is Date Then Return CDate(x).ToOADate()
-            If TypeOf x Is Array Then
-                Dim a = CType(x, Array)
-                If a.Rank = 1 Then
-                    Dim r(0, a.Length - 1) As Object
-                    For j = 0 To a.Length - 1
-                        r(0, j) = Norm(a.GetValue(a.GetLowerBound(0) + j))
-                    Next
-                    Return r
-                End If
-                Dim m(a.GetLength(0) - 1, a.GetLength(1) - 1) As Object
-                For i = 0 To a.GetLength(0) - 1
-                    For j = 0 To a.GetLength(1) - 1
-                        m(i, j) = Norm(a.GetValue(a.GetLowerBound(0) + i, a.GetLowerBound(1) + j))
-                    Next
-                Next
-                Return m
-            End If
+            If TypeOf x Is Array Then Return If(CType(x, Array).Length = 0, CObj(CellError.Value), Grid(CType(x, Array), AddressOf Norm))
             If TypeOf x Is [Enum] Then Return CDbl(Convert.ToInt64(x))
             If TypeOf x Is IConvertible Then
                 Try
@@ -376,6 +341,31 @@ Namespace Microsoft.Office.Interop.Excel
                 End Try
             End If
             Return CellError.Value
+        End Function
+        ''' <summary>An array (1-D: one row) as a 0-based Object(,), each element passed through f.</summary>
+        Friend Function Grid(a As Array, Optional f As Func(Of Object, Object) = Nothing) As Object(,)
+            f = If(f, Function(v) v)
+            If a.Rank = 1 Then
+                Dim r(0, a.Length - 1) As Object
+                For j = 0 To a.Length - 1
+                    r(0, j) = f(a.GetValue(a.GetLowerBound(0) + j))
+                Next
+                Return r
+            End If
+            Dim m(a.GetLength(0) - 1, a.GetLength(1) - 1) As Object
+            For i = 0 To a.GetLength(0) - 1
+                For j = 0 To a.GetLength(1) - 1
+                    m(i, j) = f(a.GetValue(a.GetLowerBound(0) + i, a.GetLowerBound(1) + j))
+                Next
+            Next
+            Return m
+        End Function
+        ''' <summary>Item(i) of a collection (1-based), or Item(name) found by find.</summary>
+        Friend Function Pick(Of T As Class)(l As List(Of T), index As Object, find As Func(Of String, T)) As T
+            If Not TypeOf index Is String Then Return l(CInt(index) - 1)
+            Dim x = find(CStr(index))
+            If x Is Nothing Then Throw New IndexOutOfRangeException("Nothing named " & CStr(index))
+            Return x
         End Function
         ''' <summary>Dereferences a Range (one cell: its value; a block: 0-based Object(,)).</summary>
         Friend Function Deref(x As Object) As Object

@@ -30,11 +30,6 @@ Namespace Microsoft.Office.Interop.Excel
             Return New Range(Ws, New Rect(r, c, r, c))
         End Function
 
-        Public ReadOnly Property Application As Application
-            Get
-                Return App.Application
-            End Get
-        End Property
         Public ReadOnly Property Parent As Worksheet
             Get
                 Return Ws
@@ -77,16 +72,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Return New Range(Ws, A)
             End Get
         End Property
-        Public ReadOnly Property EntireRow As Range
-            Get
-                Return New Range(Ws, New Rect(B.R1, 1, B.R2, Rect.MaxC)) With {.Mode = 1}
-            End Get
-        End Property
-        Public ReadOnly Property EntireColumn As Range
-            Get
-                Return New Range(Ws, New Rect(1, B.C1, Rect.MaxR, B.C2)) With {.Mode = 2}
-            End Get
-        End Property
         Public ReadOnly Property Areas As Areas
             Get
                 Return New Areas(Me)
@@ -123,13 +108,6 @@ Namespace Microsoft.Office.Interop.Excel
             Get
                 Dim dr = If(RowOffset Is Nothing OrElse IsMissing(RowOffset), 0, CInt(RowOffset)), dc = If(ColumnOffset Is Nothing OrElse IsMissing(ColumnOffset), 0, CInt(ColumnOffset))
                 Return New Range(Ws, A.Select(Function(r) r.Shift(dr, dc)).ToList()) With {.Mode = Mode}
-            End Get
-        End Property
-        Public ReadOnly Property Resize(Optional RowSize As Object = Nothing, Optional ColumnSize As Object = Nothing) As Range
-            Get
-                Dim nr = If(RowSize Is Nothing OrElse IsMissing(RowSize), B.Rows, CInt(RowSize)), nc = If(ColumnSize Is Nothing OrElse IsMissing(ColumnSize), B.Cols, CInt(ColumnSize))
-                If nr < 1 OrElse nc < 1 Then Throw New ArgumentException("Bad size")
-                Return New Range(Ws, New Rect(B.R1, B.C1, B.R1 + nr - 1, B.C1 + nc - 1))
             End Get
         End Property
         ''' <summary>Range(...) read relative to this range's top-left cell (A1 is that cell).</summary>
@@ -199,22 +177,6 @@ Namespace Microsoft.Office.Interop.Excel
                 End If
             Next
         End Sub
-        Private Shared Function Grid(a As Array) As Object(,)
-            If a.Rank = 1 Then
-                Dim r(0, a.Length - 1) As Object
-                For j = 0 To a.Length - 1
-                    r(0, j) = a.GetValue(a.GetLowerBound(0) + j)
-                Next
-                Return r
-            End If
-            Dim m(a.GetLength(0) - 1, a.GetLength(1) - 1) As Object
-            For i = 0 To a.GetLength(0) - 1
-                For j = 0 To a.GetLength(1) - 1
-                    m(i, j) = a.GetValue(a.GetLowerBound(0) + i, a.GetLowerBound(1) + j)
-                Next
-            Next
-            Return m
-        End Function
         Private Function FormulaOf(r As Integer, c As Integer) As String
             Dim x = Ws.GetCell(r, c, False)
             If x Is Nothing Then Return ""
@@ -234,14 +196,6 @@ Namespace Microsoft.Office.Interop.Excel
                     Next
                 Next
                 Return m
-            End Get
-            Set(v As Object)
-                Assign(v)
-            End Set
-        End Property
-        Public Property FormulaLocal As Object
-            Get
-                Return Formula
             End Get
             Set(v As Object)
                 Assign(v)
@@ -315,24 +269,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Next
             End Set
         End Property
-        Public Property NumberFormatLocal As Object
-            Get
-                Return NumberFormat
-            End Get
-            Set(v As Object)
-                NumberFormat = v
-            End Set
-        End Property
-        Public Property HorizontalAlignment As Object
-            Get
-                Return Ws.Style(B.R1, B.C1, "HorizontalAlignment", 1)
-            End Get
-            Set(v As Object)
-                For Each x In A
-                    Ws.SetStyle(x, "HorizontalAlignment", v)
-                Next
-            End Set
-        End Property
         Public Property ColumnWidth As Object
             Get
                 Return Ws.Style(1, B.C1, "ColumnWidth", 8.43)
@@ -340,16 +276,6 @@ Namespace Microsoft.Office.Interop.Excel
             Set(v As Object)
                 For Each x In A
                     Ws.SetStyle(New Rect(1, x.C1, Rect.MaxR, x.C2), "ColumnWidth", CDbl(v))
-                Next
-            End Set
-        End Property
-        Public Property RowHeight As Object
-            Get
-                Return Ws.Style(B.R1, 1, "RowHeight", 15.0)
-            End Get
-            Set(v As Object)
-                For Each x In A
-                    Ws.SetStyle(New Rect(x.R1, 1, x.R2, Rect.MaxC), "RowHeight", CDbl(v))
                 Next
             End Set
         End Property
@@ -404,26 +330,12 @@ Namespace Microsoft.Office.Interop.Excel
             Ws.Notes(k) = c
             Return c
         End Function
-        Public Sub ClearComments()
-            For Each k In Ws.Notes.Keys.Where(Function(q) A.Any(Function(x) x.Has(New Rect(CInt(q \ 20000), CInt(q Mod 20000), CInt(q \ 20000), CInt(q Mod 20000))))).ToList()
-                Ws.Notes.Remove(k)
-            Next
-        End Sub
 
         ' --- actions ---
         Public Function [Select]() As Object
             Ws.Activate()
             App.Sel = Me
             App.ActCell = New Range(Ws, New Rect(B.R1, B.C1, B.R1, B.C1))
-            Return True
-        End Function
-        Public Function Activate() As Object
-            Dim s = TryCast(App.Sel, Range)
-            If B.Rows = 1 AndAlso B.Cols = 1 AndAlso s IsNot Nothing AndAlso s.Ws Is Ws AndAlso s.A.Any(Function(x) x.Has(B)) Then
-                App.ActCell = New Range(Ws, B)
-            Else
-                [Select]()
-            End If
             Return True
         End Function
         Public Function ClearContents() As Object
@@ -437,14 +349,6 @@ Namespace Microsoft.Office.Interop.Excel
             Next
             Return True
         End Function
-        Public Function Clear() As Object
-            ClearContents()
-            ClearComments()
-            For Each x In A
-                Ws.Styles.RemoveAll(Function(s) x.Has(s.R))
-            Next
-            Return True
-        End Function
         Public Function Calculate() As Object
             For Each f In App.Formulas
                 If f.Ws Is Ws AndAlso A.Any(Function(x) x.Hits(f.Blk)) Then f.Dirty = True
@@ -455,31 +359,23 @@ Namespace Microsoft.Office.Interop.Excel
         ''' <summary>All cells on this sheet that the range's formulas read, directly or through other formulas.</summary>
         Public ReadOnly Property Precedents As Range
             Get
-                Return Prec(True)
-            End Get
-        End Property
-        Public ReadOnly Property DirectPrecedents As Range
-            Get
-                Return Prec(False)
-            End Get
-        End Property
-        Private Function Prec(deep As Boolean) As Range
-            Dim found As New List(Of Rect), todo As New Queue(Of Rect)(A), seen As New HashSet(Of Fml)
-            While todo.Count > 0
-                Dim x = todo.Dequeue()
-                For Each f In App.Formulas.ToArray()
-                    If f.Ws IsNot Ws OrElse Not f.Blk.Hits(x) OrElse Not seen.Add(f) Then Continue For
-                    For Each p In f.Prec
-                        If p.Key Is Ws AndAlso Not found.Contains(p.Value) Then
-                            found.Add(p.Value)
-                            If deep Then todo.Enqueue(p.Value)
-                        End If
+                Dim found As New List(Of Rect), todo As New Queue(Of Rect)(A), seen As New HashSet(Of Fml)
+                While todo.Count > 0
+                    Dim x = todo.Dequeue()
+                    For Each f In App.Formulas.ToArray()
+                        If f.Ws IsNot Ws OrElse Not f.Blk.Hits(x) OrElse Not seen.Add(f) Then Continue For
+                        For Each p In f.Prec
+                            If p.Key Is Ws AndAlso Not found.Contains(p.Value) Then
+                                found.Add(p.Value)
+                                todo.Enqueue(p.Value)
+                            End If
+                        Next
                     Next
-                Next
-            End While
-            If found.Count = 0 Then Throw New InvalidOperationException("No cells were found.")
-            Return New Range(Ws, found)
-        End Function
+                End While
+                If found.Count = 0 Then Throw New InvalidOperationException("No cells were found.")
+                Return New Range(Ws, found)
+            End Get
+        End Property
         ''' <summary>Copies to a destination, or to the clipboard for PasteSpecial / Worksheet.Paste.</summary>
         Public Function Copy(Optional Destination As Object = Nothing) As Object
             App.Clip = Me
@@ -589,7 +485,6 @@ Namespace Microsoft.Office.Interop.Excel
     End Class
 
     Public Class Areas
-        Implements IEnumerable
         Private ReadOnly R As Range
         Friend Sub New(r As Range)
             Me.R = r
@@ -604,9 +499,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Return New Range(R.Ws, R.A(Index - 1))
             End Get
         End Property
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return R.A.Select(Function(x) New Range(R.Ws, x)).GetEnumerator()
-        End Function
     End Class
 
     ''' <summary>A format of a range kept as records on its sheet: reads give the top-left cell's setting.</summary>
@@ -628,16 +520,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Rg.Ws.SetStyle(x, P & k, v)
             Next
         End Sub
-        Public ReadOnly Property Application As Application
-            Get
-                Return Rg?.Application
-            End Get
-        End Property
-        Public ReadOnly Property Parent As Object
-            Get
-                Return Rg
-            End Get
-        End Property
     End Class
 
     Public Class Interior
@@ -650,39 +532,7 @@ Namespace Microsoft.Office.Interop.Excel
                 Return G("Color", 16777215.0)
             End Get
             Set(v As Object)
-                S("Color", v) : S("ColorIndex", Nothing)
-            End Set
-        End Property
-        Public Property ColorIndex As Object
-            Get
-                Return G("ColorIndex", XlColorIndex.xlColorIndexNone)
-            End Get
-            Set(v As Object)
-                S("ColorIndex", v)
-            End Set
-        End Property
-        Public Property Pattern As Object
-            Get
-                Return G("Pattern", XlPattern.xlPatternNone)
-            End Get
-            Set(v As Object)
-                S("Pattern", v)
-            End Set
-        End Property
-        Public Property ThemeColor As Object
-            Get
-                Return G("ThemeColor", 0)
-            End Get
-            Set(v As Object)
-                S("ThemeColor", v)
-            End Set
-        End Property
-        Public Property TintAndShade As Object
-            Get
-                Return G("TintAndShade", 0.0)
-            End Get
-            Set(v As Object)
-                S("TintAndShade", v)
+                S("Color", v)
             End Set
         End Property
     End Class
@@ -724,14 +574,6 @@ Namespace Microsoft.Office.Interop.Excel
                 S("ColorIndex", v)
             End Set
         End Property
-        Public Property ThemeColor As Object
-            Get
-                Return G("ThemeColor", 0)
-            End Get
-            Set(v As Object)
-                S("ThemeColor", v)
-            End Set
-        End Property
         Public Property Bold As Object
             Get
                 Return G("Bold", False)
@@ -756,19 +598,10 @@ Namespace Microsoft.Office.Interop.Excel
                 S("Underline", v)
             End Set
         End Property
-        Public Property Strikethrough As Object
-            Get
-                Return G("Strikethrough", False)
-            End Get
-            Set(v As Object)
-                S("Strikethrough", v)
-            End Set
-        End Property
     End Class
 
     Public Class Borders
         Inherits FormatView
-        Implements IEnumerable
         Friend Sub New(r As Range)
             MyBase.New(r, "")
         End Sub
@@ -782,25 +615,12 @@ Namespace Microsoft.Office.Interop.Excel
                 Return {XlBordersIndex.xlEdgeLeft, XlBordersIndex.xlEdgeTop, XlBordersIndex.xlEdgeBottom, XlBordersIndex.xlEdgeRight, XlBordersIndex.xlInsideVertical, XlBordersIndex.xlInsideHorizontal}.Select(Function(i) Item(i))
             End Get
         End Property
-        Public ReadOnly Property Count As Integer
-            Get
-                Return 6
-            End Get
-        End Property
         Public Property LineStyle As Object
             Get
                 Return Item(XlBordersIndex.xlEdgeLeft).LineStyle
             End Get
             Set(v As Object)
                 For Each x In All : x.LineStyle = v : Next
-            End Set
-        End Property
-        Public Property Weight As Object
-            Get
-                Return Item(XlBordersIndex.xlEdgeLeft).Weight
-            End Get
-            Set(v As Object)
-                For Each x In All : x.Weight = v : Next
             End Set
         End Property
         Public Property Color As Object
@@ -811,9 +631,6 @@ Namespace Microsoft.Office.Interop.Excel
                 For Each x In All : x.Color = v : Next
             End Set
         End Property
-        Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return All.GetEnumerator()
-        End Function
     End Class
 
     Public Class Border
@@ -845,30 +662,6 @@ Namespace Microsoft.Office.Interop.Excel
                 S("Color", v)
             End Set
         End Property
-        Public Property ColorIndex As Object
-            Get
-                Return G("ColorIndex", XlColorIndex.xlColorIndexAutomatic)
-            End Get
-            Set(v As Object)
-                S("ColorIndex", v)
-            End Set
-        End Property
-        Public Property ThemeColor As Object
-            Get
-                Return G("ThemeColor", 0)
-            End Get
-            Set(v As Object)
-                S("ThemeColor", v)
-            End Set
-        End Property
-        Public Property TintAndShade As Object
-            Get
-                Return G("TintAndShade", 0.0)
-            End Get
-            Set(v As Object)
-                S("TintAndShade", v)
-            End Set
-        End Property
     End Class
 
     ''' <summary>A cell comment: its text and the shape that shows it.</summary>
@@ -876,33 +669,18 @@ Namespace Microsoft.Office.Interop.Excel
         Private ReadOnly Cell As Range
         Private _text As String = ""
         Public Property Visible As Boolean
-        Public Property Author As String = "SAFE"
         Public ReadOnly Property Shape As Shape
         Friend Sub New(c As Range)
             Cell = c
-            Shape = New Shape(Nothing, MsoShapeType.msoComment) With {.Name = "Comment " & c.Address(False, False), .Left = CSng(c.Left) + 50, .Top = CSng(c.Top), .Width = 108, .Height = 59}
+            Shape = New Shape(Nothing)
         End Sub
-        Public ReadOnly Property Parent As Range
-            Get
-                Return Cell
-            End Get
-        End Property
         ''' <summary>The text.</summary>
         Public Function Text() As String
             Return _text
         End Function
-        ''' <summary>Sets the text, or writes it at Start (over the old text unless Overwrite is False).</summary>
-        Public Sub Text(Text As Object, Optional Start As Object = Nothing, Optional Overwrite As Object = Nothing)
-            Dim t = CStr(Text)
-            If Start Is Nothing OrElse IsMissing(Start) Then
-                _text = t
-            ElseIf Overwrite Is Nothing OrElse IsMissing(Overwrite) OrElse CBool(Overwrite) Then
-                Dim st = Math.Max(0, CInt(Start) - 1)
-                _text = _text.PadRight(st).Substring(0, st) & t & If(st + t.Length < _text.Length, _text.Substring(st + t.Length), "")
-            Else
-                _text = _text.Insert(Math.Min(_text.Length, Math.Max(0, CInt(Start) - 1)), t)
-            End If
-            Shape.TextFrame.Characters.Text = _text
+        ''' <summary>Sets the text.</summary>
+        Public Sub Text(Text As Object)
+            _text = CStr(Text)
         End Sub
         Public Sub Delete()
             Cell.Ws.Notes.Remove(Worksheet.Key(Cell.Row, Cell.Column))

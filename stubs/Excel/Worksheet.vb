@@ -14,7 +14,6 @@ Namespace Microsoft.Office.Interop.Excel
         Friend ReadOnly Charts As ChartObjects
         Private _name As String
         Public ReadOnly Property Shapes As Shapes
-        Public Property Visible As Object = XlSheetVisibility.xlSheetVisible
 
         Friend Sub New(b As Workbook, n As String)
             Book = b : _name = n : Charts = New ChartObjects(Me) : Shapes = New Shapes(Me)
@@ -35,30 +34,12 @@ Namespace Microsoft.Office.Interop.Excel
                 _name = v
             End Set
         End Property
-        Public ReadOnly Property Application As Application
-            Get
-                Return App.Application
-            End Get
-        End Property
-        Public ReadOnly Property Parent As Workbook
-            Get
-                Return Book
-            End Get
-        End Property
-        Public ReadOnly Property Index As Integer
-            Get
-                Return Book.Worksheets.L.IndexOf(Me) + 1
-            End Get
-        End Property
         Public Sub Activate()
             Book.Activate()
             If Book.ActSheet IsNot Me Then
                 Book.ActSheet = Me
                 App.Sel = New Range(Me, New Rect(1, 1, 1, 1)) : App.ActCell = Nothing
             End If
-        End Sub
-        Public Sub [Select](Optional Replace As Object = Nothing)
-            Activate()
         End Sub
         Public Sub Delete()
             Book.Worksheets.L.Remove(Me)
@@ -100,11 +81,6 @@ Namespace Microsoft.Office.Interop.Excel
                 Return New Range(Me, New Rect(1, 1, Rect.MaxR, Rect.MaxC))
             End Get
         End Property
-        Public ReadOnly Property Rows As Range
-            Get
-                Return New Range(Me, New Rect(1, 1, Rect.MaxR, Rect.MaxC)) With {.Mode = 1}
-            End Get
-        End Property
         Public ReadOnly Property Columns As Range
             Get
                 Return New Range(Me, New Rect(1, 1, Rect.MaxR, Rect.MaxC)) With {.Mode = 2}
@@ -131,15 +107,13 @@ Namespace Microsoft.Office.Interop.Excel
             Dim r = App.EvalText(CStr(Name), Me)
             Return If(TypeOf r Is Object(,), OneBased(CType(r, Object(,))), r)
         End Function
-        ''' <summary>Pastes what was copied: cells (to the destination or the selection), else a picture shape at the active cell.</summary>
+        ''' <summary>Pastes what was copied: cells (to the destination or the selection), else a picture shape.</summary>
         Public Sub Paste(Optional Destination As Object = Nothing, Optional Link As Object = Nothing)
             Dim dst = If(TryCast(Destination, Range), TryCast(App.Selection, Range))
             If App.Clip IsNot Nothing AndAlso dst IsNot Nothing Then
                 dst.PasteSpecial()
             Else
-                Dim c = If(dst, App.ActiveCell)
-                Dim s = Shapes.AddShape(MsoShapeType.msoPicture, CSng(c.Left), CSng(c.Top), 480, 288)
-                s.Name = "Picture " & Shapes.L.Count
+                Shapes.AddShape()
             End If
         End Sub
 
@@ -251,9 +225,6 @@ Namespace Microsoft.Office.Interop.Excel
             App.Formulas.Add(f)
             App.Changed(Me, b)
             If f.Dirty AndAlso Not f.Gone Then App.Compute(f)
-        End Sub
-        Friend Sub Enter(r As Integer, c As Integer, s As String)
-            Write(New Rect(r, c, r, c), Function(i, j) s)
         End Sub
 
         ' --- formats: records of (block, key, value); the last record covering a cell wins ---
