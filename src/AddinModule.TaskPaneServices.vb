@@ -8,13 +8,11 @@ Partial Public Class AddinModule
 #Region "Finance instruments"
     ''' <summary>
     ''' Worksheet function that values each instrument of the finance tab's instrument list.
-    ''' Merton (1973) and Black (1977) are the generalized Black and Scholes model with the cost of
-    ''' carry set to r - q and to 0.
     ''' </summary>
     Private Shared ReadOnly InstrumentFunctions As New Dictionary(Of String, String) From {
         {"Stock options: Black and Scholes (1973)", "sOptions_BlackScholes"},
-        {"Options on stock indices: Merton (1973)", "sOptions_GeneralizedBlackScholes"},
-        {"Options on futures/forwards: Black (1977)", "sOptions_GeneralizedBlackScholes"},
+        {"Options on stock indices: Merton (1973)", "sOptions_Merton73"},
+        {"Options on futures/forwards: Black (1977)", "sOptions_Black76"},
         {"Currency options: Garman and Kohlhagen (1983)", "sOptions_GarmanKolhagen"},
         {"Stock options: Generalized Black and Scholes", "sOptions_GeneralizedBlackScholes"},
         {"Options (trading day volatility): French (1984)", "sOptions_French"},
@@ -84,7 +82,8 @@ Partial Public Class AddinModule
     ''' <summary>
     ''' Lays out the chosen instrument from the top-left cell of OutputRangeAddress, as
     ''' cInsertCalendarFunction does: one row per argument of its worksheet function, the argument
-    ''' name in the first column and an input cell to its right, then a "Value" row whose formula
+    ''' name in the first column and an input cell to its right (a row of 10 cells for a vector
+    ''' argument, whose name ends in "Vector"), then a "Value" row whose formula
     ''' refers to the input cells. The balance sheet goes to a new worksheet. An unknown name
     ''' writes nothing.
     ''' </summary>
@@ -102,7 +101,7 @@ Partial Public Class AddinModule
             Dim Addresses As New List(Of String)
             For i As Integer = 0 To UBound(ParameterNames)
                 cInsertInstrument_Cell(rng.Offset(i, 0), ParameterNames(i), "label")
-                Addresses.Add(cInsertInstrument_Cell(rng.Offset(i, 1), Nothing, "input"))
+                Addresses.Add(cInsertInstrument_Cell(rng.Offset(i, 1).Range(If(ParameterNames(i).EndsWith("Vector"), "A1:J1", "A1")), Nothing, "input"))
             Next
             cInsertInstrument_Cell(rng.Offset(ParameterNames.Length, 0), "Value", "label")
             cInsertInstrument_Cell(rng.Offset(ParameterNames.Length, 1), "=" & FunctionName & "(" & String.Join(",", Addresses) & ")", "output")

@@ -230,7 +230,7 @@ Partial Public Class XLLModule1
         FunDesc_sIfRowToCol.ParameterDescriptors.Add(PramDesc_sIfRowToColMatrix)
 
         FunDesc_sGetStringBetweenCaracters.Description = "Returns a string contained within the delimiters specified in vector."
-        FunDesc_sGetStringBetweenCaracters.FunctionName = "sGetStringBetweenCharacters"
+        FunDesc_sGetStringBetweenCaracters.FunctionName = "sGetStringBetweenCaracters"
         FunDesc_sGetStringBetweenCaracters.ParameterDescriptors.Add(PramDesc_sGetStringBetweenCaractersTargetString)
         FunDesc_sGetStringBetweenCaracters.ParameterDescriptors.Add(PramDesc_sGetStringBetweenCaractersCaracters)
         FunDesc_sGetStringBetweenCaracters.ParameterDescriptors.Add(PramDesc_sGetStringBetweenCaractersNumOccur)

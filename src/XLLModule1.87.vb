@@ -227,6 +227,10 @@ PlugOut:
             Return Transpose(Matrix)
         End Function
 
+        Public Shared Function sGetStringBetweenCaracters(TargetString As String, Characters As Object, NumOccur As Object, StartingFrom As Object) As Object
+            Return sGetStringBetweenCharacters(TargetString, Characters, NumOccur, StartingFrom)
+        End Function
+
         Public Shared Function sMxSize(ByVal Matrix As Object, Optional ByVal Base0 As Object = sMissing) As Double(,)
             Dim an As Integer = 1, m As Integer, n As Integer
             If sIsMissing(Base0) Then

@@ -83,6 +83,11 @@ Public Class ActuarialPaneTests
         Assert.Equal(Qx(30), CDbl(ws.Range("E35").Value2), 8)
         Assert.Equal(1 - CDbl(ws.Range("E35").Value2), CDbl(ws.Range("F35").Value2), 12)
         Assert.Equal(CDbl(ws.Range("F35").Value2), CDbl(ws.Range("C36").Value2) / CDbl(ws.Range("C35").Value2), 10)
+        ' The generational layouts (age 30, qx from C8 or C9) read the seeded improvement scales, 1% a year: age 31 is a year on.
+        For Each g In {"Generational-1d (qx vector)|C39", "Generational-2d (qx vector)|C40"}
+            Dim wg = OnNewSheet("Act" & g.Substring(0, 15), Sub(a) AddIn.cActuarialTable(g.Split("|"c)(0), a))
+            Assert.Equal(0.99 * CDbl(F.Calc("=sActuarialqxValue(1,31)")), CDbl(wg.Range(g.Split("|"c)(1)).Value2), 12)
+        Next
     End Sub
 
     ' An item that matches no layout writes nothing.

@@ -34,6 +34,7 @@ Public Class UtilityTests
     ' "=F(B2,C3)" has delimiters at 3, 6 and 9: the 2nd piece is "C3"; an empty string gives "Empty".
     <Theory>
     <InlineData("sGetStringBetweenCharacters(""=F(B2,C3)"",{""("";"","";"")""},2,1)", "C3")>
+    <InlineData("sGetStringBetweenCaracters(""=F(B2,C3)"",{""("";"","";"")""},2,1)", "C3")>
     <InlineData("sGetStringBetweenCharacters("""",""("",1,1)", "Empty")>
     <InlineData("sFindAndReplace(""a-b-c"",""-"",""+"")", "a+b+c")>
     <InlineData("sGetType(""x"")", "String")>
