@@ -22,7 +22,10 @@ Public Class FormActuarialTable
             Text = "New actuarial table"
             Dim y = 12
             For Each c As DataColumn In Query("Select * from ActuarialTableNames Where 1=0").Columns
-                If c.Ordinal > 0 Then TextBoxFields(c.ColumnName) = FormRefEdit.AddRow(Me, c.ColumnName, y, New TextBox) : y += 28
+                If c.Ordinal > 0 Then
+                    TextBoxFields(c.ColumnName) = FormRefEdit.AddRow(Me, c.ColumnName, y, New TextBox)
+                    y += 28
+                End If
             Next
             For age = 0 To Query("Select * from ActuarialTableValues Where 1=0").Columns.Count - 2
                 DataGridViewActuarialTable.Rows.Add(age, 0.0)
@@ -63,7 +66,9 @@ Public Class FormActuarialTable
               New Object() {n}.Concat(TextBoxFields.Values.Select(Function(t) CObj(t.Text))).ToArray())
         Query("Insert into ActuarialTableValues Values (" & String.Join(", ", Enumerable.Range(0, values.Count).Select(Function(i) "@p" & i)) & ")", values.ToArray())
         globalActuarialSelectedTableNumber = n
-        MsgBox("Table (" & n & ") " & TextBoxFields.Values.FirstOrDefault()?.Text & " saved.")
+        Dim TableName As String = ""
+        If TextBoxFields.Count > 0 Then TableName = TextBoxFields.Values.First().Text
+        MsgBox("Table (" & n & ") " & TableName & " saved.")
         Close()
     End Sub
 

@@ -21,30 +21,43 @@ Partial Public Class XLLModule1
         ''' DayOrWeekOrMonth): one row a date, the date serial first, then the asked fields (all when none is asked).
         ''' </summary>
         Private Shared Function GetAwaiter(ByVal symbol As String, ByVal StartDate As Integer, ByVal EndDate As Integer, ByVal DayOrWeekOrMonth As String, ByVal Fields As Object) As Task(Of Object(,))
-            Dim a = Date.FromOADate(StartDate), b = Date.FromOADate(EndDate)
-            Dim request = String.Format("table.csv?s={0}&a={1}&b={2}&c={3}&d={4}&e={5}&f={6}&g={7}", Uri.EscapeDataString(symbol),
+            Dim a As Date = Date.FromOADate(StartDate)
+            Dim b As Date = Date.FromOADate(EndDate)
+            Dim request As String = String.Format("table.csv?s={0}&a={1}&b={2}&c={3}&d={4}&e={5}&f={6}&g={7}", Uri.EscapeDataString(symbol),
                                         a.Month - 1, a.Day, a.Year, b.Month - 1, b.Day, b.Year, LCase(Left(Trim(DayOrWeekOrMonth), 1)))
             Return Task.Run(Function() QuoteTable(QuoteServiceGet(request), Fields))
         End Function
 
         Private Shared Function QuoteTable(ByVal csv As String, ByVal Fields As Object) As Object(,)
-            Dim lines = csv.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
-            Dim head = lines(0).Split(","c).Select(Function(h) h.Trim()).ToList()
+            Dim lines() As String = csv.Split({vbCr, vbLf}, StringSplitOptions.RemoveEmptyEntries)
+            Dim head As New List(Of String)
+            For Each h As String In lines(0).Split(","c)
+                head.Add(h.Trim())
+            Next
             Dim items As IEnumerable = If(TypeOf Fields Is Array, CType(Fields, IEnumerable), New Object() {Fields})
-            Dim asked = items.Cast(Of Object)().Where(Function(f) Not sIsMissing(f)).Select(Function(f) Trim(CStr(f))).
-                Where(Function(f) f <> "" AndAlso Not f.Equals("Date", StringComparison.OrdinalIgnoreCase)).ToList()
-            Dim cols = New List(Of Integer) From {0}
-            For Each f In asked
-                Dim c = head.FindIndex(Function(h) h.Equals(f, StringComparison.OrdinalIgnoreCase))
+            Dim asked As New List(Of String)
+            For Each f As Object In items
+                If Not sIsMissing(f) Then
+                    Dim Field As String = Trim(CStr(f))
+                    If Field <> "" AndAlso Not Field.Equals("Date", StringComparison.OrdinalIgnoreCase) Then asked.Add(Field)
+                End If
+            Next
+            Dim cols As New List(Of Integer) From {0}
+            For Each f As String In asked
+                Dim c As Integer = head.FindIndex(Function(h) h.Equals(f, StringComparison.OrdinalIgnoreCase))
                 If c < 0 Then Throw New ArgumentException("Unknown field: " & f)
                 cols.Add(c)
             Next
-            If asked.Count = 0 Then cols.AddRange(Enumerable.Range(1, head.Count - 1))
+            If asked.Count = 0 Then
+                For j As Integer = 1 To head.Count - 1
+                    cols.Add(j)
+                Next
+            End If
             Dim table(lines.Length - 2, cols.Count - 1) As Object
-            For i = 1 To lines.Length - 1
-                Dim v = lines(i).Split(","c)
+            For i As Integer = 1 To lines.Length - 1
+                Dim v() As String = lines(i).Split(","c)
                 table(i - 1, 0) = Date.ParseExact(v(0).Trim(), "yyyy-MM-dd", Globalization.CultureInfo.InvariantCulture).ToOADate()
-                For j = 1 To cols.Count - 1
+                For j As Integer = 1 To cols.Count - 1
                     table(i - 1, j) = Double.Parse(v(cols(j)), Globalization.CultureInfo.InvariantCulture)
                 Next
             Next

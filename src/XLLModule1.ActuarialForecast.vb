@@ -69,11 +69,13 @@ Partial Public Class XLLModule1
             Dim d As Double = 1
             For y = 0 To globalLastAgeIndex
                 If CBool(isval) Or y < x Then
-                    Result(y, 0) = Table(y, 11) : Result(y, 1) = Table(y, 12)
+                    Result(y, 0) = Table(y, 11)
+                    Result(y, 1) = Table(y, 12)
                 Else
                     ' Disabled at age x: only disabled mortality applies.
                     d *= 1 - qd(y, 0)
-                    Result(y, 0) = 0 : Result(y, 1) = d
+                    Result(y, 0) = 0
+                    Result(y, 1) = d
                 End If
             Next
             Return Result
@@ -114,12 +116,19 @@ Partial Public Class XLLModule1
             Dim la As Double = L0, ld As Double = 0
             Dim q, i, qi, idep, joint, E As Double
             For y = 0 To globalLastAgeIndex
-                q = qv(y, 0) : i = iv(y, 0) : qi = dv(y, 0)
+                q = qv(y, 0)
+                i = iv(y, 0)
+                qi = dv(y, 0)
                 idep = i * (1 - q / 2)
                 joint = idep * qi / 2
-                Result(y, 0) = y : Result(y, 2) = la : Result(y, 3) = ld
-                Result(y, 8) = q : Result(y, 9) = i : Result(y, 10) = qi
-                Result(y, 13) = q * (1 - i / 2) : Result(y, 15) = joint
+                Result(y, 0) = y
+                Result(y, 2) = la
+                Result(y, 3) = ld
+                Result(y, 8) = q
+                Result(y, 9) = i
+                Result(y, 10) = qi
+                Result(y, 13) = q * (1 - i / 2)
+                Result(y, 15) = joint
                 E = If(y >= x, la * idep, 0)
                 Result(y, 14) = If(ld + E > 0, qi * (ld + E / 2) / (ld + E), qi)
                 If y >= x Then
@@ -130,10 +139,14 @@ Partial Public Class XLLModule1
                     ld = ld * (1 - qi) + E * (1 - qi / 2)
                     la = la * (1 - q) * (1 - i)
                 Else
-                    Result(y, 4) = 0 : Result(y, 5) = 0 : Result(y, 6) = 0 : Result(y, 7) = 0
+                    Result(y, 4) = 0
+                    Result(y, 5) = 0
+                    Result(y, 6) = 0
+                    Result(y, 7) = 0
                 End If
                 Result(y, 1) = la + ld
-                Result(y, 11) = la / L0 : Result(y, 12) = ld / L0
+                Result(y, 11) = la / L0
+                Result(y, 12) = ld / L0
             Next
             Return Result
         End Function

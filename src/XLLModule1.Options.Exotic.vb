@@ -9,8 +9,10 @@ Partial Public Class XLLModule1
         ' 1 for a call, -1 for a put and 0 otherwise; only the first letter counts, in any case.
         Private Shared Function sOptions_CallPutSign(ByVal CallOrPut As String) As Integer
             Select Case UCase(CallOrPut).Substring(0, 1)
-                Case "C" : Return 1
-                Case "P" : Return -1
+                Case "C"
+                    Return 1
+                Case "P"
+                    Return -1
             End Select
             Return 0
         End Function
@@ -52,10 +54,14 @@ Partial Public Class XLLModule1
             Dim d2 As Double = (Log(AssetPrice2 / StrikePrice2) + (CostOfCarry2 - Volatility2 ^ 2 / 2) * T) / (Volatility2 * Sqrt(T))
             Dim p As Double = 0
             Select Case TypeFlag
-                Case 1 : p = sCDF_BivariateStandardNormal(d1, d2, Correlation)
-                Case 2 : p = sCDF_BivariateStandardNormal(-d1, -d2, Correlation)
-                Case 3 : p = sCDF_BivariateStandardNormal(d1, -d2, -Correlation)
-                Case 4 : p = sCDF_BivariateStandardNormal(-d1, d2, -Correlation)
+                Case 1
+                    p = sCDF_BivariateStandardNormal(d1, d2, Correlation)
+                Case 2
+                    p = sCDF_BivariateStandardNormal(-d1, -d2, Correlation)
+                Case 3
+                    p = sCDF_BivariateStandardNormal(d1, -d2, -Correlation)
+                Case 4
+                    p = sCDF_BivariateStandardNormal(-d1, d2, -Correlation)
             End Select
             Return Cash * Exp(-RiskFreeRate * T) * p
         End Function
@@ -136,7 +142,8 @@ Partial Public Class XLLModule1
                 y2 = (ls + 2 * n * (lu - ll) - Log(hi) + a) / vt
                 y3 = ((2 * n + 2) * ll - 2 * n * lu - ls - Log(lo) + a) / vt
                 y4 = ((2 * n + 2) * ll - 2 * n * lu - ls - Log(hi) + a) / vt
-                p1 = n * (lu - ll) : p3 = (n + 1) * ll - n * lu - ls
+                p1 = n * (lu - ll)
+                p3 = (n + 1) * ll - n * lu - ls
                 s1 += Exp(mu1 * p1 + mu2 * (ll - ls)) * (sCDF_StandardNormal(y1) - sCDF_StandardNormal(y2)) - Exp(mu3 * p3) * (sCDF_StandardNormal(y3) - sCDF_StandardNormal(y4))
                 s2 += Exp((mu1 - 2) * p1 + mu2 * (ll - ls)) * (sCDF_StandardNormal(y1 - vt) - sCDF_StandardNormal(y2 - vt)) - Exp((mu3 - 2) * p3) * (sCDF_StandardNormal(y3 - vt) - sCDF_StandardNormal(y4 - vt))
             Next
@@ -181,16 +188,26 @@ Partial Public Class XLLModule1
             Dim TypeA As Double = SE * (sCDF_BivariateStandardNormal(d1, eta * e1, eta * rho) - h1 * sCDF_BivariateStandardNormal(f1, eta * e3, eta * rho)) - XE * (sCDF_BivariateStandardNormal(d2, eta * e2, eta * rho) - h0 * sCDF_BivariateStandardNormal(f2, eta * e4, eta * rho))
             ' A put is the call less the forward-like payoff alive on the same paths.
             Select Case LCase(TypeFlag)
-                Case "cdoa" : Return TypeA
-                Case "cuoa" : Return TypeA
-                Case "pdoa" : Return TypeA - SE * z5 + XE * z1
-                Case "puoa" : Return TypeA - SE * z6 + XE * z2
-                Case "cdob2" : Return Down
-                Case "cuob2" : Return Up
-                Case "pdob2" : Return Down - SE * z7 + XE * z3
-                Case "puob2" : Return Up - SE * z8 + XE * z4
-                Case "cob1" : Return If(X > H, DownHigh, Up + Down)
-                Case "pob1" : Return If(X > H, DownHigh, Up + Down) - SE * (z7 + z8) + XE * (z3 + z4)
+                Case "cdoa"
+                    Return TypeA
+                Case "cuoa"
+                    Return TypeA
+                Case "pdoa"
+                    Return TypeA - SE * z5 + XE * z1
+                Case "puoa"
+                    Return TypeA - SE * z6 + XE * z2
+                Case "cdob2"
+                    Return Down
+                Case "cuob2"
+                    Return Up
+                Case "pdob2"
+                    Return Down - SE * z7 + XE * z3
+                Case "puob2"
+                    Return Up - SE * z8 + XE * z4
+                Case "cob1"
+                    Return If(X > H, DownHigh, Up + Down)
+                Case "pob1"
+                    Return If(X > H, DownHigh, Up + Down) - SE * (z7 + z8) + XE * (z3 + z4)
             End Select
             Return 0
         End Function

@@ -134,9 +134,10 @@ Namespace Microsoft.Office.Interop.Excel
         Public Function CallBuiltin(name As String, args As Object()) As Object
             Return Builtins.Invoke(Me, name, If(args, New Object() {}))
         End Function
-        ''' <summary>Only SELECTION() is kept: the selected cells as an R1C1 reference (nothing else can be selected here).</summary>
+        ''' <summary>Only SELECTION() is kept: the selected cells as an R1C1 reference, or a selected chart series as "S" and its number.</summary>
         Public Function ExecuteExcel4Macro(s As String) As Object
             If s.Trim().StartsWith("Selection", StringComparison.OrdinalIgnoreCase) AndAlso TypeOf Sel Is Range Then Return CType(Sel, Range).Address(ReferenceStyle:=XlReferenceStyle.xlR1C1)
+            If s.Trim().StartsWith("Selection", StringComparison.OrdinalIgnoreCase) AndAlso TypeOf Sel Is Series Then Return "S" & (CType(Sel, Series).C.Series.IndexOf(Sel) + 1)
             Return Nothing
         End Function
         ''' <summary>No user here: hands out the next queued answer (Type 8 turns an address into a Range), else False.</summary>

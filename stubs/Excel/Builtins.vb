@@ -77,17 +77,17 @@ Namespace Microsoft.Office.Interop.Excel
                     Dim d = Date.FromOADate(Math.Floor(Num(Arg(a, 0)))).AddMonths(CInt(Math.Truncate(Num(Arg(a, 1)))))
                     Return New Date(d.Year, d.Month, Date.DaysInMonth(d.Year, d.Month)).ToOADate()
                 Case "EDATE" : Return Date.FromOADate(Math.Floor(Num(Arg(a, 0)))).AddMonths(CInt(Math.Truncate(Num(Arg(a, 1))))).ToOADate()
-                Case "PERCENTILE", "PERCENTILE.INC"
+                Case "PERCENTILE"
                     Dim v = Nums(Arg(a, 0)), k = Num(Arg(a, 1))
                     If v.Count = 0 OrElse k < 0 OrElse k > 1 Then Throw NumErr()
                     v.Sort()
                     Dim p = k * (v.Count - 1), lo = CInt(Math.Floor(p))
                     Return If(lo + 1 < v.Count, v(lo) + (p - lo) * (v(lo + 1) - v(lo)), v(lo))
-                Case "BINOMDIST", "BINOM.DIST"
+                Case "BINOMDIST"
                     Dim x = Math.Floor(Num(Arg(a, 0))), t = Math.Floor(Num(Arg(a, 1))), p = Num(Arg(a, 2))
                     If x < 0 OrElse x > t OrElse p < 0 OrElse p > 1 Then Throw NumErr()
                     Return If(Bool(Arg(a, 3), False), Distributions.Binomial.CDF(p, CInt(t), x), Distributions.Binomial.PMF(p, CInt(t), CInt(x)))
-                Case "POISSON", "POISSON.DIST"
+                Case "POISSON"
                     Dim x = Math.Floor(Num(Arg(a, 0))), m = Num(Arg(a, 1))
                     If x < 0 OrElse m < 0 Then Throw NumErr()
                     If m = 0 Then Return 1.0 * If(x = 0 OrElse Bool(Arg(a, 2), False), 1, 0)
@@ -100,7 +100,7 @@ Namespace Microsoft.Office.Interop.Excel
                     Dim x = Math.Floor(Num(Arg(a, 0))), sn = Math.Floor(Num(Arg(a, 1))), ps = Math.Floor(Num(Arg(a, 2))), pn = Math.Floor(Num(Arg(a, 3)))
                     If x < 0 OrElse x > sn OrElse x > ps OrElse sn > pn OrElse ps > pn OrElse sn - x > pn - ps OrElse pn <= 0 Then Throw NumErr()
                     Return Math.Exp(SpecialFunctions.BinomialLn(CInt(ps), CInt(x)) + SpecialFunctions.BinomialLn(CInt(pn - ps), CInt(sn - x)) - SpecialFunctions.BinomialLn(CInt(pn), CInt(sn)))
-                Case "GAMMALN", "GAMMALN.PRECISE"
+                Case "GAMMALN"
                     Dim x = Num(Arg(a, 0))
                     If x <= 0 Then Throw NumErr()
                     Return SpecialFunctions.GammaLn(x)
@@ -110,84 +110,32 @@ Namespace Microsoft.Office.Interop.Excel
                     Return Deref(app.EvalText(CStr(ToText(Arg(a, 0))), ws))
                 Case "CALLER"
                     Return If(CObj(app.Caller), CellError.Ref)
-                Case "SHEETNM", "SHEET.NAME"
+                Case "SHEETNM"
                     Dim r = If(TryCast(Arg(a, 0), Range), app.Caller)
                     If r Is Nothing Then Return CellError.Ref
                     Return "[" & r.Ws.Book.Name & "]" & r.Ws.Name
                 Case "VOLATILE"
                     app.MarkVolatile()
                     Return True
-                ' --- a few everyday ones for formulas typed into the sheet ---
+                ' --- the ones in formulas the add-in writes or names ---
                 Case "SUM" : Return Nums(a).Sum()
-                Case "AVERAGE"
-                    Dim v = Nums(a)
-                    If v.Count = 0 Then Return CellError.Div0
-                    Return v.Average()
-                Case "MIN", "MAX"
-                    Dim v = Nums(a)
-                    Return If(v.Count = 0, 0.0, If(n = "MIN", v.Min(), v.Max()))
-                Case "COUNT" : Return CDbl(a.Sum(Function(x) ToMatrix(x).Cast(Of Object).Count(Function(v) TypeOf v Is Double)))
-                Case "ABS" : Return Math.Abs(Num(Arg(a, 0)))
                 Case "SQRT"
                     Dim x = Num(Arg(a, 0))
                     If x < 0 Then Throw NumErr()
                     Return Math.Sqrt(x)
                 Case "EXP" : Return Math.Exp(Num(Arg(a, 0)))
-                Case "LN"
-                    Dim x = Num(Arg(a, 0))
-                    If x <= 0 Then Throw NumErr()
-                    Return Math.Log(x)
-                Case "ROUND"
-                    Dim x = Num(Arg(a, 0)), d = CInt(Math.Truncate(Num(Arg(a, 1)))), f = Math.Pow(10, d)
-                    Return Math.Sign(x) * Math.Floor(Math.Abs(x) * f + 0.5) / f
-                Case "PI" : Return Math.PI
                 Case "RAND"
                     app.MarkVolatile()
                     Return Rnd.NextDouble()
-                Case "NORMSINV", "NORM.S.INV"
+                Case "NORMSINV"
                     Dim p = Num(Arg(a, 0))
                     If p <= 0 OrElse p >= 1 Then Throw NumErr()
                     Return Distributions.Normal.InvCDF(0, 1, p)
-                Case "TODAY", "NOW"
-                    app.MarkVolatile()
-                    Return If(n = "TODAY", Date.Today, Date.Now).ToOADate()
-                Case "DATE" : Return New Date(CInt(Num(Arg(a, 0))), 1, 1).AddMonths(CInt(Num(Arg(a, 1))) - 1).AddDays(Num(Arg(a, 2)) - 1).ToOADate()
-                Case "NA" : Return CellError.NA
                 Case "IF"
                     Dim c = Deref(Arg(a, 0))
                     If TypeOf c Is CellError Then Return c
                     If Bool(c, False) Then Return If(Given(a, 1), a(1), CObj(True))
                     Return If(Given(a, 2), a(2), CObj(False))
-                Case "AND", "OR"
-                    Dim v = a.SelectMany(Function(x) ToMatrix(x).Cast(Of Object)).Where(Function(x) x IsNot Nothing AndAlso Not TypeOf x Is String).Select(Function(x) Bool(x, False)).ToList()
-                    If v.Count = 0 Then Return CellError.Value
-                    Return If(n = "AND", v.All(Function(x) x), v.Any(Function(x) x))
-                Case "NOT" : Return Not Bool(Arg(a, 0), False)
-                Case "ISERROR" : Return TypeOf Deref(Arg(a, 0)) Is CellError
-                Case "IFERROR" : Return If(TypeOf Deref(Arg(a, 0)) Is CellError, Arg(a, 1), Arg(a, 0))
-                Case "ROWS" : Return CDbl(ToMatrix(Arg(a, 0)).GetLength(0))
-                Case "COLUMNS" : Return CDbl(ToMatrix(Arg(a, 0)).GetLength(1))
-                Case "TRANSPOSE"
-                    Dim m = ToMatrix(Arg(a, 0))
-                    Dim t(m.GetLength(1) - 1, m.GetLength(0) - 1) As Object
-                    For i = 0 To m.GetLength(0) - 1
-                        For j = 0 To m.GetLength(1) - 1
-                            t(j, i) = m(i, j)
-                        Next
-                    Next
-                    Return t
-                Case "INDEX"
-                    Dim m = ToMatrix(Arg(a, 0)), r = If(Given(a, 1), CInt(Num(a(1))), 0), c = If(Given(a, 2), CInt(Num(a(2))), 0)
-                    If m.GetLength(0) = 1 AndAlso Not Given(a, 2) Then c = r : r = 1
-                    If r < 0 OrElse c < 0 OrElse r > m.GetLength(0) OrElse c > m.GetLength(1) Then Return CellError.Ref
-                    If r = 0 AndAlso c = 0 Then Return m
-                    If r = 0 Then
-                        Dim col(m.GetLength(0) - 1, 0) As Object
-                        For i = 0 To m.GetLength(0) - 1 : col(i, 0) = m(i, c - 1) : Next
-                        Return col
-                    End If
-                    If c = 0 Then Return Enumerable.Range(0, m.GetLength(1)).Select(Function(j) m(r - 1, j)).ToArray()
-                    Return m(r - 1, c - 1)
                 Case Else : Throw New MissingMemberException("The function is not available: " & n)
             End Select
         End Function

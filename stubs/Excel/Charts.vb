@@ -173,6 +173,7 @@ Namespace Microsoft.Office.Interop.Excel
 
     Public Class Point
         Public ReadOnly Property DataLabel As New DataLabel
+        Public ReadOnly Property Format As New ChartFormat
     End Class
 
     Public Class Series
@@ -190,6 +191,11 @@ Namespace Microsoft.Office.Interop.Excel
         Friend Sub New(c As Chart)
             Me.C = c : ChartType = c.ChartType
         End Sub
+        Public Function [Select]() As Object
+            C.App.ActChart = C
+            C.App.Sel = Me
+            Return True
+        End Function
         ''' <summary>The values as a 1-based array (a reference is read from the sheet now).</summary>
         Public Property Values As Object
             Get

@@ -44,8 +44,8 @@ Public Class ActuarialTests
     <InlineData("sActuarialAssuranceLiability(CE60:CE64,CD60:CD190,60,5)", 0.044916907274)>
     <InlineData("sActuarialAnnuityCertainPresentValue(CE60:CE64,5)", 4.579707187195)>
     <InlineData("sActuarialAnnuityCertainFutureValue(CE60:CE64,5)", 5.30913581)>
-    <InlineData("INDEX(sActuarialnpxForecastVector(CD60:CD190,60),10,1)", 0.904382075009)>
-    <InlineData("INDEX(sActuarialFlatRateVector(0.03),131,1)", 0.03)>
+    <InlineData("sMxGetElement(sActuarialnpxForecastVector(CD60:CD190,60),10,1)", 0.904382075009)>
+    <InlineData("sMxGetElement(sActuarialFlatRateVector(0.03),131,1)", 0.03)>
     Public Sub TableFromRange(formula As String, expected As Double)
         F.Fill("CD60", Enumerable.Range(0, 131).Select(Function(x) New Object() {If(x = 130, 1, 0.01), If(x < 5, 0.03, "")}).ToArray())
         Assert.Equal(expected, CDbl(F.Calc("=" & formula)), 9)
