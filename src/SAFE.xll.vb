@@ -458,13 +458,15 @@ Partial Public Class XLLModule1
             Dim res As Double
 
             Dim nu As Double = degrees_of_freedom
-            Dim s As Double = standard_dev
+            ' standard_dev is the standard deviation, as in sCDF_TStudentGeneralized, so the t
+            ' scale is standard_dev*sqrt((nu-2)/nu).
+            Dim s As Double = standard_dev * Sqrt((nu - 2) / nu)
             ' The normalizing constant Gamma((nu+1)/2) / (Gamma(nu/2)*sqrt(pi*nu)*s) is formed
             ' from a difference of LogGamma values. This keeps large nu from overflowing the Gamma
-            ' function. For example, nu = 1 and s = 1 give 1/pi ≈ 0.318, the Cauchy peak.
+            ' function.
             Dim c As Double = Exp(Special.LogGamma((nu + 1) / 2) - Special.LogGamma(nu / 2)) * (1 / (Sqrt(PI * nu) * s))
-            ' This is the kernel (1 + z^2/nu)^(-(nu+1)/2) with z = (x - mean)/s. Here standard_dev
-            ' is used directly as the scale, and nu and s are not checked.
+            ' This is the kernel (1 + z^2/nu)^(-(nu+1)/2) with z = (x - mean)/s. nu and s are not
+            ' checked.
             Dim d As Double = Math.Pow(1 + 1 / nu * Math.Pow(((x - mean) / s), 2), (-(nu + 1) / 2))
             res = c * d
 

@@ -10,7 +10,7 @@ Imports XLLModule1.XLLContainer
 
 Partial Module SAFEExtreme
     ''' <summary>
-    ''' Log-likelihood of a Student t with location 0 and scale 1, where parameters is the degrees
+    ''' Log-likelihood of a Student t with mean 0 and unit variance, where parameters is the degrees
     ''' of freedom. A negative value is scored at its absolute value and the sum is scaled by 1.1,
     ''' which lowers a negative log-likelihood so the maximizer is pushed back toward positive
     ''' values.
@@ -23,15 +23,17 @@ Partial Module SAFEExtreme
         End If
         Dim n%, T#
         n = data.Length - 1
-        ' Normalizing constant Γ((ν+1)/2) / (Γ(ν/2)·√(πν)), computed through LogGamma to avoid
-        ' overflow. For ν = 1 it is 1/π ≈ 0.318.
-        Dim c = Exp(LogGamma((parameters + 1) / 2) - LogGamma(parameters / 2)) * (1 / (Sqrt(pi * parameters) * 1))
+        ' Unit variance: the t scale is √((ν-2)/ν).
+        Dim sc = Sqrt((parameters - 2) / parameters)
+        ' Normalizing constant Γ((ν+1)/2) / (Γ(ν/2)·√(πν)·scale), computed through LogGamma to avoid
+        ' overflow.
+        Dim c = Exp(LogGamma((parameters + 1) / 2) - LogGamma(parameters / 2)) * (1 / (Sqrt(pi * parameters) * sc))
         T = 0
 
         xLOGLIK_TStudentStandardized = 0
 
         For i = 0 To n
-            T = (1 + 1 / parameters * ((data(i) - 0) / 1) ^ 2) ^ (-((parameters + 1) / 2))
+            T = (1 + 1 / parameters * ((data(i) - 0) / sc) ^ 2) ^ (-((parameters + 1) / 2))
             xLOGLIK_TStudentStandardized = xLOGLIK_TStudentStandardized + Log(c * T) * dShape
         Next
 

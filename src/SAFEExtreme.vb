@@ -687,7 +687,7 @@ Partial Module SAFEExtreme
 
     ''' <summary>
     ''' Log-likelihood of a location-scale Student-t, with parameters(0) = location, parameters(1) =
-    ''' scale and parameters(2) = degrees of freedom.
+    ''' standard deviation and parameters(2) = degrees of freedom.
     ''' </summary>
     Public Function xLOGLIK_TStudentGeneralized(ByVal data As Vector, ByVal parameters As Vector) As Double
 
@@ -714,11 +714,11 @@ Partial Module SAFEExtreme
         Dim df = parameters(2) ' degree of freedom
         ' n is the last index, not the count.
         Dim n As Integer = data.Length - 1
-        Dim Sqm As Double = parameters(1)
+        ' The t scale of standard deviation parameters(1) is parameters(1)*Sqrt((df-2)/df).
+        Dim Sqm As Double = parameters(1) * System.Math.Sqrt((df - 2) / df)
 
         ' Ks is the density's normalising constant. Using the difference of LogGamma values avoids
-        ' overflowing Gamma for large df. For example, df = 1 and scale = 1 give
-        ' Gamma(1)/(Gamma(0.5)*Sqrt(PI)) = 1/PI ≈ 0.318, the Cauchy peak.
+        ' overflowing Gamma for large df.
         Dim Ks As Double = System.Math.Exp(Special.LogGamma((df + 1) / 2) - Special.LogGamma(df / 2)) * (1 / (System.Math.Sqrt(PI * df) * Sqm))
         Dim Vi As Double = 0
         xLOGLIK_TStudentGeneralized = 0

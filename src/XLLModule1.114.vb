@@ -331,7 +331,7 @@ Partial Public Class XLLModule1
             'ATTENTION!!!
             SAFEEconometricsGlobals.globalModelComparisonVector(2) = GeneralDiagnosticsMatrix(1, 1)
             SAFEEconometricsGlobals.globalModelComparisonVector(3) = GeneralDiagnosticsMatrix(2, 1)
-            SAFEEconometricsGlobals.globalModelComparisonVector(4) = GeneralDiagnosticsMatrix(3, 4)
+            SAFEEconometricsGlobals.globalModelComparisonVector(4) = GeneralDiagnosticsMatrix(3, 1)
             
             ' Slots 7, 8 and 9 follow the same layout as the logistic model, so results can be
             ' compared side by side.

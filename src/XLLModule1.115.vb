@@ -179,11 +179,11 @@ Partial Public Class XLLModule1
             For i As Integer = 0 To UBound(globalModelComparisonVector, 1)
                 globalModelComparisonVector(i) = Nothing
             Next
-            ' Slots 2, 3 and 4 take the AIC, corrected AIC and log-likelihood; 7 the largest
+            ' Slots 2, 3 and 4 take the AIC, corrected AIC and BIC; 7 the largest
             ' P-value, 8 the parameter count and 9 the S.E. of regression.
             globalModelComparisonVector(2) = OutputPartAfterEq(1, 1)
             globalModelComparisonVector(3) = OutputPartAfterEq(2, 1)
-            globalModelComparisonVector(4) = OutputPartAfterEq(3, 4)
+            globalModelComparisonVector(4) = OutputPartAfterEq(3, 1)
             globalModelComparisonVector(7) = MaxLenghtOfVariableNames
             globalModelComparisonVector(8) = NumberOfColumns
             globalModelComparisonVector(9) = OutputPartAfterEq(1, 4)
@@ -391,7 +391,7 @@ Partial Public Class XLLModule1
             Next
             globalModelComparisonVector(2) = OutputPartAfterEq(1, 1)
             globalModelComparisonVector(3) = OutputPartAfterEq(2, 1)
-            globalModelComparisonVector(4) = OutputPartAfterEq(3, 4)
+            globalModelComparisonVector(4) = OutputPartAfterEq(3, 1)
             globalModelComparisonVector(7) = MaxLenghtOfVariableNames
             globalModelComparisonVector(8) = NumberOfColumns
             globalModelComparisonVector(9) = OutputPartAfterEq(1, 4)

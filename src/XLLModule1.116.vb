@@ -215,7 +215,7 @@ Partial Public Class XLLModule1
 
       globalModelComparisonVector(2) = modelstatistics(1, 1)      'Akaik criterion
       globalModelComparisonVector(3) = modelstatistics(2, 1)      'corrected Akaik criterion
-      globalModelComparisonVector(4) = modelstatistics(3, 4)      'log likelihood
+      globalModelComparisonVector(4) = modelstatistics(3, 1)      'Bayesian criterion
       globalModelComparisonVector(7) = ControlVariable4     'variable exclusion test
       ' cc counts the intercept plus the regressors.
       globalModelComparisonVector(8) = cc     'number of regressores
@@ -457,7 +457,7 @@ Partial Public Class XLLModule1
 
       globalModelComparisonVector(2) = modelstatistics(1, 1)      'Akaik criterion
       globalModelComparisonVector(3) = modelstatistics(2, 1)      'corrected Akaik criterion
-      globalModelComparisonVector(4) = modelstatistics(3, 4)      'log likelihood
+      globalModelComparisonVector(4) = modelstatistics(3, 1)      'Bayesian criterion
       globalModelComparisonVector(7) = ControlVariable4     'variable exclusion test
       globalModelComparisonVector(8) = cc     'number of regressores
       globalModelComparisonVector(9) = modelstatistics(1, 4)      'S.E of regression

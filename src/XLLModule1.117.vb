@@ -187,7 +187,7 @@ Partial Public Class XLLModule1
             ' Statistic number k is stored in slot k+1.
             SAFEEconometricsGlobals.globalModelComparisonVector(1 + 1) = Output3(1, 1) 'akaike criterion
             SAFEEconometricsGlobals.globalModelComparisonVector(2 + 1) = Output3(2, 1) 'coorected akaike information criterion
-            SAFEEconometricsGlobals.globalModelComparisonVector(3 + 1) = Output3(3, 4) 'log-likelihood function value
+            SAFEEconometricsGlobals.globalModelComparisonVector(3 + 1) = Output3(3, 1) 'Bayesian information criterion
 
             SAFEEconometricsGlobals.globalModelComparisonVector(6 + 1) = PValueMaximumValue
             SAFEEconometricsGlobals.globalModelComparisonVector(7 + 1) = NumberOfColumnsTimeSeries

@@ -268,7 +268,7 @@ Partial Public Class XLLModule1
         End Function
 
         ''' <summary>
-        ''' Builds standard normals, multiplies them by the cached Cholesky factor, then maps
+        ''' Builds standard normals, multiplies them by the transposed Cholesky factor, then maps
         ''' each result back through the normal CDF. The output is a 1 x Dimension row of
         ''' uniforms in (0, 1). The correlation is imposed on the normals, so the uniforms'
         ''' correlation is close to the matrix entries but not equal to them.
@@ -314,7 +314,7 @@ Partial Public Class XLLModule1
                 SAFESimulationsGlobals.SequenceCorrelatedUniformCholesky = sMxDecompositionCholesky(CorrelationMatrix)
             End If
 
-            CorrelatedNormals = sMxMult(NormalVector, SAFESimulationsGlobals.SequenceCorrelatedUniformCholesky, sMissing, sMissing, sMissing, sMissing, sMissing, sMissing, sMissing, sMissing)
+            CorrelatedNormals = sMxMult(NormalVector, sMxT(SAFESimulationsGlobals.SequenceCorrelatedUniformCholesky), sMissing, sMissing, sMissing, sMissing, sMissing, sMissing, sMissing, sMissing)
 
             ReDim Result(0, Dimension - 1)
             For k = 0 To Dimension - 1
