@@ -220,7 +220,7 @@ Partial Public Class AddinModule
 
                 Case "is positive definite?"
 
-                    rOutputRangeFullAddress.FormulaArray = "=sMxIsPositiveDefinite(" & MatrixA & "," & MatrixB & ")"
+                    rOutputRangeFullAddress.FormulaArray = "=sMxIsPositiveDefinite(" & MatrixA & ")"
                     rOutputRangeFullAddress.Calculate()
                     rOutputRangeFullAddress.Select()
                     cMultipleValuesFormula()

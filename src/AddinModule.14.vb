@@ -104,8 +104,8 @@ Partial Public Class AddinModule
                     Next i
                     Dim vS As Object() = sVecOrder(vtwL, 8348712389471288784L)
                     For i As Integer = 0 To nCols Step 1
-                        ' vS entries are used as 1-based positions into vN.
-                        rOutput.Offset(i, 0).Value = vN(vS(i) - 1)
+                        ' vS(i) is the 1-based rank of cell i, its place in the output.
+                        rOutput.Offset(vS(i) - 1, 0).Value = vN(i)
                     Next i
                 Case "vertical (row-major order)"
                     Dim rLast As Object = vX.Max()
@@ -119,7 +119,7 @@ Partial Public Class AddinModule
                     Next i
                     Dim vS As Object() = sVecOrder(vtwL, 8348712389471288784L)
                     For i As Integer = 0 To nCols Step 1
-                        rOutput.Offset(i, 0).Value = vN(vS(i) - 1)
+                        rOutput.Offset(vS(i) - 1, 0).Value = vN(i)
                     Next i
                 Case "horizontal (column-major order)"
                     Dim rLast As Object = vX.Max()
@@ -131,7 +131,7 @@ Partial Public Class AddinModule
                     Next i
                     Dim vS As Object() = sVecOrder(vtwL, 8348712389471288784L)
                     For i As Integer = 0 To nCols Step 1
-                        rOutput.Offset(0, i).Value = vN(vS(i) - 1)
+                        rOutput.Offset(0, vS(i) - 1).Value = vN(i)
                     Next i
                 Case "horizontal (row-major order)"
                     Dim rLast As Object = vX.Max()
@@ -143,7 +143,7 @@ Partial Public Class AddinModule
                     Next i
                     Dim vS As Object() = sVecOrder(vtwL, 8348712389471288784L)
                     For i As Integer = 0 To nCols Step 1
-                        rOutput.Offset(0, i).Value = vN(vS(i) - 1)
+                        rOutput.Offset(0, vS(i) - 1).Value = vN(i)
                     Next i
                 Case "flip horizontally"
                     Dim nMax As Integer = vT.Max()

@@ -228,10 +228,10 @@ Partial Public Class AddinModule
             'X1 creation
             For i = 1 To X1Npoints
                 If i = 1 Then pointvector1(i - 1) = X1MinValue
-                ' Interior points use step (max - min) / N, but the last point is forced to max.
-                ' For N = 5 on [0, 10] this gives 0, 2, 4, 6, 10. With N = 1 the single point is
+                ' Interior points use step (max - min) / (N - 1), and the last point is max. For
+                ' N = 5 on [0, 10] this gives 0, 2.5, 5, 7.5, 10. With N = 1 the single point is
                 ' max.
-                If i > 1 And i < X1Npoints Then pointvector1(i - 1) = (((i - 1) * (X1MaxValue - X1MinValue) / (X1Npoints)) + X1MinValue)
+                If i > 1 And i < X1Npoints Then pointvector1(i - 1) = (((i - 1) * (X1MaxValue - X1MinValue) / (X1Npoints - 1)) + X1MinValue)
                 If i = X1Npoints Then pointvector1(i - 1) = X1MaxValue
             Next
 
@@ -239,7 +239,7 @@ Partial Public Class AddinModule
             'X2 creation
             For i = 1 To X2Npoints
                 If i = 1 Then pointvector2(i - 1) = X2MinValue
-                If i > 1 And i < X2Npoints Then pointvector2(i - 1) = (((i - 1) * (X2MaxValue - X2MinValue) / X2Npoints) + X2MinValue)
+                If i > 1 And i < X2Npoints Then pointvector2(i - 1) = (((i - 1) * (X2MaxValue - X2MinValue) / (X2Npoints - 1)) + X2MinValue)
                 If i = X2Npoints Then pointvector2(i - 1) = X2MaxValue
             Next
         End If
@@ -425,7 +425,7 @@ Partial Public Class AddinModule
             'X1 creation
             For i = 1 To X1Npoints
                 If i = 1 Then pointvector1(i - 1) = X1MinValue
-                If i > 1 And i < X1Npoints Then pointvector1(i - 1) = (((i - 1) * (X1MaxValue - X1MinValue) / (X1Npoints)) + X1MinValue)
+                If i > 1 And i < X1Npoints Then pointvector1(i - 1) = (((i - 1) * (X1MaxValue - X1MinValue) / (X1Npoints - 1)) + X1MinValue)
                 If i = X1Npoints Then pointvector1(i - 1) = X1MaxValue
             Next
 
@@ -433,7 +433,7 @@ Partial Public Class AddinModule
             'X2 creation
             For i = 1 To X2Npoints
                 If i = 1 Then pointvector2(i - 1) = X2MinValue
-                If i > 1 And i < X2Npoints Then pointvector2(i - 1) = (((i - 1) * (X2MaxValue - X2MinValue) / X2Npoints) + X2MinValue)
+                If i > 1 And i < X2Npoints Then pointvector2(i - 1) = (((i - 1) * (X2MaxValue - X2MinValue) / (X2Npoints - 1)) + X2MinValue)
                 If i = X2Npoints Then pointvector2(i - 1) = X2MaxValue
             Next
         End If

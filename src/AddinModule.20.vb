@@ -303,9 +303,7 @@ Partial Public Class AddinModule
             If Not XLLContainer.sIsExcelDefaultMissingValue(tempData(i, 5)) Then
                 cntForecast_MSE_Summation += 1
                 Forecast_MAE += Math.Abs(tempData(i, 5))
-                ' Divides the absolute error by the actual value itself, not by its absolute
-                ' value, so the sign of each term follows the actual value.
-                Forecast_MPE += Math.Abs(tempData(i, 5)) / tempData(i, 3)
+                Forecast_MPE += Math.Abs(tempData(i, 5) / tempData(i, 3))
                 Forecast_MSE += tempData(i, 5) ^ 2
             End If
         Next

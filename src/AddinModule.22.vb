@@ -92,11 +92,11 @@ Partial Public Class AddinModule
 
             ' Determine the theoretical density
             For i As Integer = 0 To MaxDensityIndex
-                ' The fits below receive these grid points from column 0 of the density result,
-                ' not the observations in ts2. Every fitted parameter set therefore depends on
-                ' where sEmpiricalDensity placed its grid.
+                ' The densities below are evaluated at these grid points from column 0 of the
+                ' density result; the fits take the observations in ts2.
                 xValues(i) = DensityValue(i, 0)
             Next
+            Dim Observations As Double() = SAFEExtreme.xFromObject2dToDouble1d(ts2)
             ' This is declared as Object so each fit's result can be indexed late-bound. The
             ' number of entries read, from one to four, must match what the corresponding sFIT_
             ' call returns. Otherwise the index raises and that case exits.
@@ -133,7 +133,7 @@ Partial Public Class AddinModule
                     End Try
                 Case UCase("Beta")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Beta(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Beta(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Beta(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1))
                         Next
@@ -143,7 +143,7 @@ Partial Public Class AddinModule
 
                 Case UCase("Binomial")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Binomial(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Binomial(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Binomial(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1))
                         Next
@@ -154,7 +154,7 @@ Partial Public Class AddinModule
                 Case UCase("Burr")
 
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Burr(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Burr(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Burr(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1), TheoreticalDistributionParam(2))
                         Next
@@ -165,7 +165,7 @@ Partial Public Class AddinModule
                 Case UCase("Cauchy")
 
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Cauchy(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Cauchy(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Cauchy(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1))
                         Next
@@ -174,7 +174,7 @@ Partial Public Class AddinModule
                     End Try
                 Case UCase("Chi Square")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_ChiSquare(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_ChiSquare(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_ChiSquare(xValues(j), TheoreticalDistributionParam(0))
                         Next
@@ -184,7 +184,7 @@ Partial Public Class AddinModule
 
                 Case UCase("Erlang")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Erlang(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Erlang(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Erlang(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1))
                         Next
@@ -194,7 +194,7 @@ Partial Public Class AddinModule
 
                 Case UCase("Exponential")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Exponential(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Exponential(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Exponential(xValues(j), TheoreticalDistributionParam(0))
                         Next
@@ -205,7 +205,7 @@ Partial Public Class AddinModule
 
                 Case UCase("F")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_F(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_F(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_F(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1))
                         Next
@@ -215,7 +215,7 @@ Partial Public Class AddinModule
 
                 Case UCase("Gamma")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Gamma(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Gamma(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Gamma(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1), TheoreticalDistributionParam(2))
                         Next
@@ -226,7 +226,7 @@ Partial Public Class AddinModule
 
                 Case UCase("Generalized Pareto")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_GeneralizedPareto(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_GeneralizedPareto(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_GeneralizedPareto(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1), TheoreticalDistributionParam(2))
                         Next
@@ -236,7 +236,7 @@ Partial Public Class AddinModule
                 Case UCase("Geometric")
 
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Geometric(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Geometric(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Geometric(xValues(j), TheoreticalDistributionParam(0))
                         Next
@@ -246,7 +246,7 @@ Partial Public Class AddinModule
                 Case UCase("Gumbel")
 
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Gumbel(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Gumbel(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Gumbel(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1))
                         Next
@@ -256,7 +256,7 @@ Partial Public Class AddinModule
                 Case UCase("Hyperbolic")
 
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Hyperbolic(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Hyperbolic(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Hyperbolic(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1), TheoreticalDistributionParam(2), TheoreticalDistributionParam(3))
                         Next
@@ -265,7 +265,7 @@ Partial Public Class AddinModule
                     End Try
                 Case UCase("Inverse Burr")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_InverseBurr(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_InverseBurr(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_InverseBurr(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1), TheoreticalDistributionParam(2))
                         Next
@@ -275,7 +275,7 @@ Partial Public Class AddinModule
                 Case UCase("Inverse Gamma")
 
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_InverseGamma(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_InverseGamma(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_InverseGamma(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1))
                         Next
@@ -285,7 +285,7 @@ Partial Public Class AddinModule
                 Case UCase("Inverse Gaussian")
 
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_InverseGaussian(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_InverseGaussian(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_InverseGaussian(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1))
                         Next
@@ -295,7 +295,7 @@ Partial Public Class AddinModule
 
                 Case UCase("Inverse Pareto")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_InversePareto(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_InversePareto(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_InversePareto(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1))
                         Next
@@ -305,7 +305,7 @@ Partial Public Class AddinModule
 
                 Case UCase("Laplace")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Laplace(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Laplace(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Laplace(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1))
                         Next
@@ -314,7 +314,7 @@ Partial Public Class AddinModule
                     End Try
                 Case UCase("Logarithmic")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Logarithmic(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Logarithmic(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Logarithmic(xValues(j), TheoreticalDistributionParam(0))
                         Next
@@ -323,7 +323,7 @@ Partial Public Class AddinModule
                     End Try
                 Case UCase("Logistic")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Logistic(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Logistic(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Logistic(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1))
                         Next
@@ -333,7 +333,7 @@ Partial Public Class AddinModule
                 Case UCase("Loglogistic")
 
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_LogLogistic(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_LogLogistic(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_LogLogistic(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1), TheoreticalDistributionParam(2))
                         Next
@@ -342,7 +342,7 @@ Partial Public Class AddinModule
                     End Try
                 Case UCase("Lognormal")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Lognormal(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Lognormal(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Lognormal(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1))
                         Next
@@ -351,7 +351,7 @@ Partial Public Class AddinModule
                     End Try
                 Case UCase("Maxwell")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Maxwell(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Maxwell(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Maxwell(xValues(j), TheoreticalDistributionParam(0))
                         Next
@@ -360,7 +360,7 @@ Partial Public Class AddinModule
                     End Try
                 Case UCase("Negative Binomial")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_NegativeBinomial(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_NegativeBinomial(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_NegativeBinomial(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1))
                         Next
@@ -371,7 +371,7 @@ Partial Public Class AddinModule
                 Case UCase("Normal")
 
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Normal(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Normal(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Normal(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1))
                         Next
@@ -381,7 +381,7 @@ Partial Public Class AddinModule
 
                 Case UCase("Normal Inverse Gaussian")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_NormalInverseGaussian(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_NormalInverseGaussian(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_NormalInverseGaussian(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1), TheoreticalDistributionParam(2), TheoreticalDistributionParam(3))
                         Next
@@ -392,7 +392,7 @@ Partial Public Class AddinModule
                 Case UCase("Paralogistic")
 
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Paralogistic(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Paralogistic(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Paralogistic(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1), TheoreticalDistributionParam(2))
                         Next
@@ -402,7 +402,7 @@ Partial Public Class AddinModule
 
                 Case UCase("Pareto")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Pareto(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Pareto(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Pareto(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1))
                         Next
@@ -412,7 +412,7 @@ Partial Public Class AddinModule
 
                 Case UCase("Pert")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Pert(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Pert(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Pert(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1), TheoreticalDistributionParam(2), 8348712389471288784L)
                         Next
@@ -423,7 +423,7 @@ Partial Public Class AddinModule
                 Case UCase("Poisson")
 
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Poisson(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Poisson(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             ' The Poisson mass takes an integer, so each grid point is rounded by
                             ' CInt, which rounds halves to even: 2.5 gives 2 and 3.5 gives 4.
@@ -437,7 +437,7 @@ Partial Public Class AddinModule
                     End Try
                 Case UCase("Rayleigh")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Rayleigh(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Rayleigh(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Rayleigh(xValues(j), TheoreticalDistributionParam(0))
                         Next
@@ -447,7 +447,7 @@ Partial Public Class AddinModule
                 Case UCase("Transformed Beta")
 
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_TransformedBeta(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_TransformedBeta(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_TransformedBeta(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1), TheoreticalDistributionParam(2), TheoreticalDistributionParam(3))
                         Next
@@ -458,7 +458,7 @@ Partial Public Class AddinModule
                 Case UCase("Transformed Gamma")
                     Try
 
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_TransformedGamma(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_TransformedGamma(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_TransformedGamma(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1), TheoreticalDistributionParam(2))
                         Next
@@ -470,7 +470,7 @@ Partial Public Class AddinModule
 
                 Case UCase("Triangular")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Triangular(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Triangular(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Triangular(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1), TheoreticalDistributionParam(2))
                         Next
@@ -479,7 +479,7 @@ Partial Public Class AddinModule
                     End Try
                 Case UCase("TStudent")
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_TStudent(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_TStudent(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_TStudent(xValues(j), TheoreticalDistributionParam(0))
                         Next
@@ -490,7 +490,7 @@ Partial Public Class AddinModule
                 Case UCase("TStudent Generalized")
                     Try
 
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_TStudentGeneralized(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_TStudentGeneralized(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_TStudentGeneralized(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1), TheoreticalDistributionParam(2))
                         Next
@@ -501,7 +501,7 @@ Partial Public Class AddinModule
                 Case UCase("TStudent Standardized")
 
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_TStudentStandardized(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_TStudentStandardized(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_TStudentStandardized(xValues(j), TheoreticalDistributionParam(0))
                         Next
@@ -511,7 +511,7 @@ Partial Public Class AddinModule
                 Case UCase("Wald")
 
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Wald(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Wald(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Wald(xValues(j), TheoreticalDistributionParam(0))
                         Next
@@ -522,7 +522,7 @@ Partial Public Class AddinModule
                 Case UCase("Weibull")
 
                     Try
-                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Weibull(xValues)
+                        TheoreticalDistributionParam = XLLModule1.XLLContainer.sFIT_Weibull(Observations)
                         For j As Integer = 0 To MaxDensityIndex
                             Values(j) = XLLModule1.XLLContainer.sPDF_Weibull(xValues(j), TheoreticalDistributionParam(0), TheoreticalDistributionParam(1), TheoreticalDistributionParam(2))
                         Next

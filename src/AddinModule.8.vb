@@ -436,7 +436,7 @@ Partial Public Class AddinModule
             cPlotRunSimulationsHistogram(GraphHist, SimNumber, RowNumber, ColNumber, 1, NoSim)
             cPlotRunSimulationsSamplePoints(GraphSample, SimNumber, RowNumber, ColNumber, NoSim, Nothing)
             cPlotRunSimulationsSampleRunningAverage(GraphRunningAverage, SimNumber, RowNumber, ColNumber, NoSim, Nothing)
-            cPrintRunSimulationsSummary(DataGrid, SimNumber, ColNumber, RowNumber, NoSim, Nothing)
+            cPrintRunSimulationsSummary(DataGrid, SimNumber, RowNumber, ColNumber, NoSim, Nothing)
             cPlotRunSimulationsSeries(GraphRowColSeries, SimNumber, ColNumber, True)
         End If
         If SimStopButtonWasClicked = True Then

@@ -106,6 +106,7 @@ Partial Public Class SAFETaskPane
 
 
             If TabControlSimulationsGraphs.SelectedIndex = 4 Then
+                DataGridViewSimulationsSummary.Rows.Clear()
                 AddinModule.cPrintRunSimulationsSummary(DataGridViewSimulationsSummary, SimNum, WorksheetScenario, WorksheetIndicator, SampleSize)
             End If
 

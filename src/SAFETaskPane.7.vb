@@ -15,7 +15,7 @@ Partial Public Class SAFETaskPane
     ''' colors nothing.
     ''' </summary>
     Private Sub BtnApplyFormat_Click(sender As Object, e As EventArgs) Handles BtnApplyFormat.Click
-        Dim TxtSelection As String = ComboBoxApplyFormat.SelectedItem.ToString
+        Dim TxtSelection As String = CStr(ComboBoxApplyFormat.SelectedItem)
         Dim uniform As String = Nothing
 
         If Not IsNothing(TxtSelection) Then

@@ -21,16 +21,16 @@ Partial Public Class SAFETaskPane
         If GlobalSimTabPaneRangeSource = Nothing Then
             AddinModule.cSetSimTabPaneRangeSource(1, 1, 1)
         End If
-        ' An absolute address such as "$B$2" splits into "", "B" and "2". Index 1 holds the column
-        ' letters and index 2 the row, which gives a title like "$B:$B".
-        Dim cellsArray() As String = GlobalSimTabPaneRangeSource.Split(CChar("$"))
+        ' The source is stored as a relative address such as "B2", read as "B" and "2". Index 0
+        ' holds the column letters and index 1 the row, which gives a title like "$B:$B".
+        Dim cellsArray() As String = {GlobalSimTabPaneRangeSource.TrimEnd("0123456789".ToCharArray()), GlobalSimTabPaneRangeSource.TrimStart("ABCDEFGHIJKLMNOPQRSTUVWXYZ".ToCharArray())}
         Dim col_row As String
         Dim vName As String
         If GlobalSimTabPaneByCol = True Then
-            vName = cellsArray(1)
+            vName = cellsArray(0)
             col_row = "column"
         Else
-            vName = cellsArray(2)
+            vName = cellsArray(1)
             col_row = "row"
         End If
 
