@@ -337,7 +337,7 @@ Partial Public Class AddinModule
             ' The arguments pass row bounds of selected asset + 1 twice and column bounds 2 to
             ' NExplanatoryIndex + 1. That picks the selected asset's betas as one row, as wide as
             ' the index expected return row it is paired with.
-            LocalRange.Formula = "=sAPT_ExpectedReturn(" & RiskFreeRateAddress & "," & ExplanatoryIndexExpectedReturnsAddress & ",sMxGetSubMatrix(" & ParametersBetaAddress & "," & AssetSelectionAddress & "+1," & AssetSelectionAddress & "+1,2, " & NExplanatoryIndex & "+1))"
+            LocalRange.Formula = "=sAPT_ExpectedReturn(" & RiskFreeRateAddress & ",sMxGetSubMatrix(" & ParametersBetaAddress & "," & AssetSelectionAddress & "+1," & AssetSelectionAddress & "+1,2, " & NExplanatoryIndex & "+1)," & ExplanatoryIndexExpectedReturnsAddress & ")"
             cFormatRange_ParameterValue1(True)
 
             ' From the expected return cell D14, moving up 3 rows lands on D11, the row left blank

@@ -262,7 +262,7 @@ Partial Public Class AddinModule
             oRange_Origin = oRange_Origin.Offset(lRow_Offset, lColumn_Offset)
             oRange_Origin = oRange_Origin.Range(oCellRange, oRange_Destination)
             oRange_Origin.Select()
-            oRange_Origin.Value = 1
+            oRange_Origin.Value = Scale
             cFormatRange_InputValue1(True)
             sScaleAddress = oRange_Origin.Address()
 
@@ -377,7 +377,7 @@ Partial Public Class AddinModule
             oRange_Origin.Select()
             ' Here the returns range is multiplied by the Scale cell inside the argument, whereas
             ' the mean is scaled after the call.
-            oRange_Origin.FormulaArray = "=sPortfolio_CVaRHistoricalIndividualAsset(" & ReturnsSeriesAddress & "*" & sScaleAddress & "," & sSignificanceLevelAddress & ",1)"
+            oRange_Origin.FormulaArray = "=sPortfolio_CVaRHistoricalIndividualAsset(" & ReturnsSeriesAddress & "*" & sScaleAddress & ",1-" & sSignificanceLevelAddress & ",1)"
             oRange_Origin.NumberFormat = "0.0%"
             cFormatRange_ParameterValue1(True)
             sPorfolioCVaRVariationAddress = oRange_Origin.Address()
@@ -545,7 +545,7 @@ Partial Public Class AddinModule
             oRange_Origin.Select()
             ' The weights start at zero, so this row reflects user input only after the weight
             ' cells are edited.
-            oRange_Origin.Formula = "=sPortfolio_CVaRHistorical(" & ReturnsSeriesAddress & "," & sPorfolioWeightAddress & "," & sSignificanceLevelAddress & ",1)"
+            oRange_Origin.Formula = "=sPortfolio_CVaRHistorical(" & ReturnsSeriesAddress & "," & sPorfolioWeightAddress & ",1-" & sSignificanceLevelAddress & ",1)"
             cFormatRange_ParameterValue2(True)
             oRange_Origin.NumberFormat = "0.0%"
 

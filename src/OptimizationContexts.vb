@@ -46,7 +46,7 @@ Friend Class CVaRSearchState
 
     Public Function EvaluateCVaR(TargetReturn As Double) As Double
         Dim Weights As Double() = CType(XLLModule1.XLLContainer.sPortfolio_MeanCVaR(TargetReturn, Confidence, Returns, Normalize), Double())
-        Return CDbl(XLLModule1.XLLContainer.sPortfolio_CVaRHistorical(Returns, Weights, Confidence, 1)) - Offset
+        Return CDbl(XLLModule1.XLLContainer.sPortfolio_CVaRHistorical(Returns, Weights, 1 - Confidence, 1)) - Offset
     End Function
 End Class
 

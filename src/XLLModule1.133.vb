@@ -81,7 +81,7 @@ Partial Public Class XLLModule1
                     Dim minasset_cvar As Double()
                     ' Each asset's CVaR is a tail-mean return; the lowest is the worst
                     ' single-asset tail.
-                    minasset_cvar = sPortfolio_CVaRHistoricalIndividualAsset(ReturnsSeries, SignificanceLevel, 1)
+                    minasset_cvar = sPortfolio_CVaRHistoricalIndividualAsset(ReturnsSeries, 1 - SignificanceLevel, 1)
                     Dim lowest_cvar As Double
                     lowest_cvar = minasset_cvar(0)
 
@@ -395,7 +395,7 @@ Partial Public Class XLLModule1
             MinRisk = CType(sPortfolio_MeanCVaRMinimumCVaR(SearchState.Confidence, SearchState.Returns, SearchState.Normalize), Double())
 
             Dim MinCVaR As Double
-            MinCVaR = sPortfolio_CVaRHistorical(SearchState.Returns, MinRisk, SearchState.Confidence, 1)
+            MinCVaR = sPortfolio_CVaRHistorical(SearchState.Returns, MinRisk, 1 - SearchState.Confidence, 1)
 
             ' Both values are tail-mean returns. A target at or above the minimum-risk portfolio's
             ' CVaR returns that portfolio without searching.

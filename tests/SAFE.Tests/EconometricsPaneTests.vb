@@ -73,6 +73,11 @@ Public Class EconometricsPaneTests
         ' In sample each prediction is the previous value; the 10% forecast window (3 rows) repeats y(30) = 92.5.
         Assert.Equal(Y(29), Values("ChartEconometricsLine", "Predicted")(29))
         Assert.Equal({92.5, 92.5, 92.5}, Values("ChartEconometricsLine", "Predicted (Out of sample)").Skip(30))
+        ' A 90% sample ends at y(27) = 82.5; actuals -82.5 after it give |e / y| = 165 / 82.5: MAPE 2.
+        Ctl(Of TextBox)("TextBoxEconometricsInSampleMaxPercentual").Text = "90"
+        F.Fill("A29", {New Object() {-82.5}, New Object() {-82.5}, New Object() {-82.5}})
+        Run("ForecastLastValue()")
+        Assert.Contains("2", Ctl(Of DataGridView)("DataGridViewEconometricModelComparison").Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(4).Value)))
     End Sub
 
     <Fact>
@@ -89,6 +94,9 @@ Public Class EconometricsPaneTests
         MenuItem(hist, "ToolStripEconometricsHistogramei").PerformClick()
         CType(MenuItem(hist, "ToolStripEconometricsDistributionsComboBox"), ToolStripComboBox).SelectedItem = "Normal"
         Assert.Equal(2, hist.Series.Count)
+        ' The overlay is the Normal fitted to the residuals: mean 0, standard deviation with divisor n.
+        Dim sd = Math.Sqrt(e.Sum(Function(v) v * v) / 30)
+        Assert.All(hist.Series("theoretical").Points, Sub(p) Assert.Equal(Math.Exp(-p.XValue ^ 2 / (2 * sd * sd)) / (sd * Math.Sqrt(2 * Math.PI)), p.YValues(0), 6))
         Dim box = Ctl(Of Chart)("ChartEconometricsBoxPlot")
         MenuItem(box, "ToolStripEconometricsBoxPlotEi").PerformClick()
         Run(Opens(Of SAFE.FormEconometricsBoxPlot)(Sub() MenuItem(box, "ToolStripMenuItemEconometricsSeasonality").PerformClick()), "OK", "TextBoxEconometricsSeasonLenght", "5")

@@ -75,26 +75,36 @@ Public Class FinancePaneTests
     End Sub
 
     ' Returns made exactly as 0.3 I1 - 0.2 I2 and 1.5 I1 + 0.4 I2 from two uncorrelated indices: the APT betas are those weights.
+    ' With rf 0.001 and index expected returns (0.01, 0.02), X's expected return is rf + 0.3 (0.01 - rf) - 0.2 (0.02 - rf).
     <Fact>
     Public Sub AptReport()
         Dim ws = OnNewSheet("FinApt", Sub(a)
                                           F.Fill("B2", {New Object() {"X", "Y", "I1", "I2"}})
                                           F.Fill("B3", Enumerable.Range(0, 12).Select(Function(k) New Object() {0.3 * Math.Sin(k) - 0.2 * Math.Cos(k), 1.5 * Math.Sin(k) + 0.4 * Math.Cos(k), Math.Sin(k), Math.Cos(k)}).ToArray())
-                                          Run(New SAFE.FormAPT(), "Run", "TextBoxAssetNames", "B2:C2", "TextBoxAssetReturns", "B3:C14", "TextBoxIndexNames", "D2:E2", "TextBoxIndexReturns", "D3:E14", "TextBoxPercentualExplained", "1")
+                                          Run(New SAFE.FormAPT(), "Run", "TextBoxAssetNames", "B2:C2", "TextBoxAssetReturns", "B3:C14", "TextBoxIndexNames", "D2:E2", "TextBoxIndexReturns", "D3:E14", "TextBoxPercentualExplained", "1", "TextBoxRiskFreeRate", "0.001")
                                       End Sub)
         Assert.Equal({0.3, -0.2, 1.5, 0.4}, {"D19", "E19", "D20", "E20"}.Select(Function(c) Math.Round(CDbl(ws.Range(c).Value2), 9)))
+        ws.Range("D12").Value2 = 0.01
+        ws.Range("E12").Value2 = 0.02
+        Assert.Equal(0.001 + 0.3 * 0.009 - 0.2 * 0.019, CDbl(ws.Range("D14").Value2), 9)
     End Sub
 
-    ' Black-Scholes call, S = K = 100, T = 1, r = 5%, sigma = 20%: 10.4505835722 (textbook value). An unknown instrument writes nothing.
+    ' Black-Scholes call, S = K = 100, T = 1, r = 5%, sigma = 20%: 10.4505835722 (textbook value); Merton (1973) with a 3% dividend
+    ' yield: 8.6525285539; Black (1977) on a futures price of 100: 7.5770821464. A 3-year 5% coupon bond of 100 with forward yields
+    ' 4%, 4.5%, 5% in its vector range: 5/1.04 + 5/(1.04*1.045) + 105/(1.04*1.045*1.05). An unknown instrument writes nothing.
     <Theory>
-    <InlineData("Stock options: Black and Scholes (1973)", 10.4505835722)>
-    <InlineData("No such instrument", Nothing)>
-    Public Sub InstrumentPricing(name As String, value As Object)
-        Dim ws = OnNewSheet("FinInstr" & (value Is Nothing), Sub(a)
-                                                                 AddIn.cInsertInstrument(name, a)
-                                                                 If value IsNot Nothing Then F.Fill("C2", {"c", 100, 100, 1, 0.05, 0.2}.Select(Function(x) New Object() {x}).ToArray())
-                                                             End Sub)
-        If value Is Nothing Then Assert.Null(ws.Range("B2").Value2) Else Assert.Equal(CDbl(value), CDbl(ws.Range("C8").Value2), 9)
+    <InlineData("Stock options: Black and Scholes (1973)", 10.4505835722, "c,100,100,1,0.05,0.2")>
+    <InlineData("Options on stock indices: Merton (1973)", 8.6525285539, "c,100,100,1,0.05,0.03,0.2")>
+    <InlineData("Options on futures/forwards: Black (1977)", 7.5770821464, "c,100,100,1,0.05,0.2")>
+    <InlineData("Standard coupon bond", 101.4216047111, "100,3,0.05,1,0.04 0.045 0.05")>
+    <InlineData("No such instrument", Nothing, "")>
+    Public Sub InstrumentPricing(name As String, value As Object, inputs As String)
+        Dim rows = inputs.Split(","c).Select(Function(r) r.Split(" "c).Select(Function(x) If(x = "c", CObj(x), Val(x))).ToArray()).ToArray()
+        Dim ws = OnNewSheet("FinInstr" & value, Sub(a)
+                                                    AddIn.cInsertInstrument(name, a)
+                                                    If value IsNot Nothing Then F.Fill("C2", rows)
+                                                End Sub)
+        If value Is Nothing Then Assert.Null(ws.Range("B2").Value2) Else Assert.Equal(CDbl(value), CDbl(ws.Range("C" & (2 + rows.Length)).Value2), 9)
     End Sub
 
     ' The futures margin account over 20 days: whatever path the price takes, the cumulative gain is (last - first) x contract size.

@@ -25,10 +25,10 @@ Public Class GeneralToolsTests
         F.App.InputBoxAnswers.Enqueue("$E$1")
         Choose("ComboBoxGeneralCopyAndPaste", "Transpose", "ButtonGeneralCopyAndPaste")
         Assert.Equal("1;4;10;2;5;8;3;6;9", Block("E1:G3"))
-        Sheet.Range("A1:C3").Select()
+        Sheet.Range("A1:C2").Select()
         F.App.InputBoxAnswers.Enqueue("$I$1")
         Choose("ComboBoxGeneralCopyAndPaste", "Vertical (column-major order)", "ButtonGeneralCopyAndPaste")
-        Assert.Equal("1;4;10;2;5;8;3;6;9", Block("I1:I9"))
+        Assert.Equal("1;4;2;5;3;6", Block("I1:I6"))
     End Sub
 
     <Fact>
@@ -59,6 +59,11 @@ Public Class GeneralToolsTests
         ' A*A, first row: 1+8+30, 2+10+24, 3+12+27
         Assert.Equal("39;36;42", Block("E5:G5"))
         Assert.False(CBool(Sheet.Range("E5").HasFormula))
+        ' Matrix B left filled; det A = -9 < 0, so A is not positive definite.
+        ops.SelectedItem = "Is positive definite?"
+        Run(Opens(Of SAFE.FormGeneralCommonOperations)(Sub() Click("ButtonGeneralCommonOperations")), "OK", "TextBoxRefEditCommonOperations2", "$A$1:$C$3",
+            "TextBoxRefEditCommonOperationsOutput", "E9", "RadioButtonCommonOperationsFormulas", True)
+        Assert.Equal(Of Object)(False, Sheet.Range("E9").Value2)
     End Sub
 
     ''' <summary>f(x) = x^2 + 3 in C5 with x in A5.</summary>
@@ -71,9 +76,11 @@ Public Class GeneralToolsTests
     <Fact>
     Public Sub LevelCurvePlotsTheFormulaOverTheInterval()
         Formula()
-        Run(Opens(Of SAFE.FormGeneralSensitivityAnalisys)(Sub() Click("ButtonGeneralRunSensitivityAnalisys")), "Run", "TextBoxx", "$A$5", "TextBoxMinimum", "0", "TextBoxMaximum", "4", "TextBoxNumberOfPoints", "5")
+        Dim form = Opens(Of SAFE.FormGeneralSensitivityAnalisys)(Sub() Click("ButtonGeneralRunSensitivityAnalisys"))
+        Field(Of CheckBox)(form, "CheckBoxChebyshev").Checked = False
+        Run(form, "Run", "TextBoxx", "$A$5", "TextBoxMinimum", "0", "TextBoxMaximum", "4", "TextBoxNumberOfPoints", "5")
         Dim pts = Ctl(Of Chart)("ChartGeneralSensitivityAnalisys").Series(0).Points
-        Assert.Equal(5, pts.Count)
+        Assert.Equal({0.0, 1, 2, 3, 4}, pts.Select(Function(p) p.XValue))
         Assert.All(pts, Sub(p) Assert.Equal(p.XValue * p.XValue + 3, p.YValues(0), 9))
         Assert.Equal(2.0, Sheet.Range("A5").Value2)
     End Sub
@@ -104,6 +111,8 @@ Public Class GeneralToolsTests
         Dim s1 = co.Chart.SeriesCollection().NewSeries(), s2 = co.Chart.SeriesCollection().NewSeries()
         s1.Values = Sheet.Range("A1:A3") : s2.Values = Sheet.Range("B1:B3")
         co.Activate()
+        ' With nothing chosen the button does nothing.
+        Click("BtnApplyFormat")
         Ctl(Of ComboBox)("ComboBoxPaletteType").SelectedItem = "Sequence"
         Ctl(Of ComboBox)("ComboBoxPaletteName").SelectedItem = "Blues"
         ' Blues, 8 colours: first (247,251,255), last (8,48,107).
@@ -112,6 +121,10 @@ Public Class GeneralToolsTests
         Choose("ComboBoxApplyFormat", "All chart series", "BtnApplyFormat")
         Assert.Equal(RGB(247, 251, 255), s1.Format.Line.ForeColor.RGB)
         Assert.Equal(RGB(8, 48, 107), s2.Format.Fill.ForeColor.RGB)
+        ' The selected series B1:B3 = 2, 5, 8, uniform over 50 shades: 8 takes the last.
+        s2.Select()
+        Choose("ComboBoxApplyFormat", "Selected chart series (uniform)", "BtnApplyFormat")
+        Assert.Equal(RGB(8, 48, 107), s2.Points(3).Format.Fill.ForeColor.RGB)
         Click("ButtonGeneralGraphGray")
         Assert.Equal(RGB(230, 230, 230), co.Chart.PlotArea.Format.Fill.ForeColor.RGB)
         Sheet.Range("A1:C3").Select()

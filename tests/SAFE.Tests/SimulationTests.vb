@@ -25,6 +25,11 @@ Public Class SimulationTests
         Return slot
     End Function
 
+    Const Any = BindingFlags.NonPublic Or BindingFlags.Instance
+    Private Declare Function XOpenDisplay Lib "libX11" (name As IntPtr) As IntPtr
+    Private Declare Function XSetInputFocus Lib "libX11" (d As IntPtr, w As IntPtr, revertTo As Integer, time As IntPtr) As Integer
+    Private Declare Function XSync Lib "libX11" (d As IntPtr, discard As Boolean) As Integer
+
     Private Function Points(chart As String) As List(Of DataPoint)
         Return Ctl(Of Chart)(chart).Series(0).Points.ToList()
     End Function
@@ -50,6 +55,24 @@ Public Class SimulationTests
         Ctl(Of TabControl)("TabControlSimulationsGraphs").SelectedIndex = 1
         Click("ButtonSimulationsRefresh")
         Assert.Equal(a.Select(Function(x) 2 * x), Points("ChartSimulations2").Select(Function(p) p.YValues(0)))
+        ' A run watching B1 summarises B1; Refresh on the summary tab refills the grid in place.
+        AnswerNextDialog("40")
+        Click("BtnStartSimulation")
+        Dim rows = grid.Rows.Count
+        Assert.Equal(Enumerable.Range(0, 40).Average(Function(k) SimData(s)(0, 1, k)), CDbl(grid.Rows(1).Cells(1).Value), 9)
+        Ctl(Of TabControl)("TabControlSimulationsGraphs").SelectedIndex = 4
+        Click("ButtonSimulationsRefresh")
+        Assert.Equal(rows, grid.Rows.Count)
+        ' Double-clicking the series chart titles the active form after column B. With no window manager to pass the
+        ' focus to the zoom window, a form of the test's own holds it.
+        Dim active As New Form()
+        active.Show()
+        Application.DoEvents()
+        Dim d = XOpenDisplay(IntPtr.Zero)
+        XSetInputFocus(d, active.Handle, 2, IntPtr.Zero)
+        XSync(d, False)
+        GetType(SAFE.SAFETaskPane).GetMethod("ChartSimulations4_DoubleClick", Any).Invoke(Pane, {Ctl(Of Chart)("ChartSimulations4"), EventArgs.Empty})
+        Assert.EndsWith("column: $B:$B", active.Text)
     End Sub
 
     <Fact>
