@@ -106,7 +106,7 @@ Partial Public Class XLLModule1
                     ' NumParameters is the length of the returned parameter array, not the number
                     ' of values passed to the likelihood call. It is the parameter count the
                     ' criterion receives.
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     ' Column 2 is written last, so a row that shows an AIC had every step of its
                     ' block succeed.
                     TableOfComputationResults(Called, 2) = ListOfAIC
@@ -125,7 +125,7 @@ Partial Public Class XLLModule1
                     NumParameters = 0
                     If NumParameters > MaxNumberOfParameters Then MaxNumberOfParameters = NumParameters
                     NLL = sLOGLIK_Uniform(data)
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
 
@@ -149,7 +149,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Beta(data, Parameters(0), Parameters(1))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -167,7 +167,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Binomial(data, Parameters(0), Parameters(1))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -188,7 +188,7 @@ Partial Public Class XLLModule1
                     ' values are passed to this likelihood. The two must agree for the penalty to
                     ' match the model that is scored.
                     NLL = sLOGLIK_Burr(data, Parameters(0), Parameters(1), Parameters(2))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -206,7 +206,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Cauchy(data, Parameters(0), Parameters(1))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -224,7 +224,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_ChiSquare(data, Parameters(0))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -242,7 +242,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Erlang(data, Parameters(0), Parameters(1))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -260,7 +260,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Exponential(data, Parameters(0))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -278,7 +278,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_F(data, Parameters(0), Parameters(1))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -296,7 +296,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Gamma(data, Parameters(0), Parameters(1), Parameters(2))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -314,7 +314,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_GeneralizedPareto(data, Parameters(0), Parameters(1), Parameters(2))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -332,7 +332,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Geometric(data, Parameters(0))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -350,7 +350,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Gumbel(data, Parameters(0), Parameters(1))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -368,7 +368,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Hyperbolic(data, Parameters(0), Parameters(1), Parameters(2), Parameters(3))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -386,7 +386,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_InverseBurr(data, Parameters(0), Parameters(1), Parameters(2))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -404,7 +404,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_InverseGamma(data, Parameters(0), Parameters(1))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -422,7 +422,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_InverseGaussian(data, Parameters(0), Parameters(1))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -440,7 +440,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_InversePareto(data, Parameters(0), Parameters(1))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -458,7 +458,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Laplace(data, Parameters(0), Parameters(1))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -476,7 +476,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Logarithmic(data, Parameters(0))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -494,7 +494,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Logistic(data, Parameters(0), Parameters(1))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -512,7 +512,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_LogLogistic(data, Parameters(0), Parameters(1), Parameters(2))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -530,7 +530,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Lognormal(data, Parameters(0), Parameters(1))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -548,7 +548,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Maxwell(data, Parameters(0))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -566,7 +566,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_NegativeBinomial(data, Parameters(0), Parameters(1))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -587,7 +587,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Normal(data, Parameters(0), Parameters(1))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -605,7 +605,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_NormalInverseGaussian(data, Parameters(0), Parameters(1), Parameters(2), Parameters(3))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -623,7 +623,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Paralogistic(data, Parameters(0), Parameters(1), Parameters(2))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -641,7 +641,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Pareto(data, Parameters(0), Parameters(1))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -659,7 +659,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Pert(data, Parameters(0), Parameters(1), Parameters(2))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -677,7 +677,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Poisson(data, Parameters(0))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -695,7 +695,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Rayleigh(data, Parameters(0))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -713,7 +713,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_TransformedBeta(data, Parameters(0), Parameters(1), Parameters(2), Parameters(3))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -731,7 +731,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_TransformedGamma(data, Parameters(0), Parameters(1), Parameters(2))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -749,7 +749,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Triangular(data, Parameters(0), Parameters(1), Parameters(2))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -767,7 +767,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_TStudent(data, Parameters(0))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -785,7 +785,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_TStudentGeneralized(data, Parameters(0), Parameters(1), Parameters(2))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -803,7 +803,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_TStudentStandardized(data, Parameters(0))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -821,7 +821,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Wald(data, Parameters(0))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -840,7 +840,7 @@ Partial Public Class XLLModule1
                         TableOfComputationResults(Called, i) = Parameters(i - nCount)
                     Next i
                     NLL = sLOGLIK_Weibull(data, Parameters(0), Parameters(1), Parameters(2))
-                    ListOfAIC = sAkaikeInformationCriterion(NLL, NumParameters)
+                    ListOfAIC = If(TypeOf NLL Is AddinExpress.MSO.ADXExcelError, globalExcelDefaultMissingValue, sAkaikeInformationCriterion(NLL, NumParameters))
                     TableOfComputationResults(Called, 2) = ListOfAIC
                 Catch ex As Exception
                 End Try
@@ -859,13 +859,18 @@ Partial Public Class XLLModule1
                     ' row before sorting.
                     TableOfResultsTemp(n, i) = TableOfComputationResults(n + 1, i)
                 Next i
+                ' Column 0, where the rank goes after the sort, holds the sort key: the AIC, or 1E+300
+                ' for a row without a finite one, raised by one part in 1E+12 per row so that no two
+                ' keys tie, even at 6.8E+38.
+                TableOfResultsTemp(n, 0) = If(IsNumeric(TableOfResultsTemp(n, 2)) AndAlso Math.Abs(TableOfResultsTemp(n, 2)) < 1.0E+300, TableOfResultsTemp(n, 2), 1.0E+300)
+                TableOfResultsTemp(n, 0) = TableOfResultsTemp(n, 0) + Math.Abs(TableOfResultsTemp(n, 0)) * 0.000000000001 * n
             Next n
 
             ' The rank written at the end is simply the sorted position, so the key column chosen
-            ' by argument 3 decides what the ranks mean. Rows whose AIC was never computed take
-            ' part in the sort with the missing value as their key. The sorted result replaces the
-            ' temporary table.
-            TableOfResultsTemp = sMxOrderBy(TableOfResultsTemp, 3, True, sMissing)
+            ' by argument 1 decides what the ranks mean. Rows whose AIC was never computed (they
+            ' show the missing value) sort last, in the order they were filled. The sorted result
+            ' replaces the temporary table.
+            TableOfResultsTemp = sMxOrderBy(TableOfResultsTemp, 1, True, sMissing)
 
 
             'Build a one-row array holding the column headers of the result table and bind it

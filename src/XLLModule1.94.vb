@@ -262,7 +262,7 @@ Partial Public Class XLLModule1
             If ByCol = True Then
                 Dim Vector() As Object = xFromObject2dTo1d(sMxGetCol(Matrix, Index))
                 For i = 0 To UBound(Vector)
-                    Vector(i) = If(IsNumeric(Vector(i)), Vector(i) + Intercept * i, 1.0E+300 * (1 + i))
+                    Vector(i) = Vector(i) + Intercept * i
                 Next
                 Dim IndexOrdered() As Object
                 IndexOrdered = sVecOrder(Vector, Ascending)
@@ -278,7 +278,7 @@ Partial Public Class XLLModule1
             Else
                 Dim Vector() As Object = xFromObject2dTo1d(sMxGetRow(Matrix, Index))
                 For i = 0 To UBound(Vector)
-                    Vector(i) = If(IsNumeric(Vector(i)), Vector(i) + Intercept * i, 1.0E+300 * (1 + i))
+                    Vector(i) = Vector(i) + Intercept * i
                 Next
                 Dim IndexOrdered() As Object
                 IndexOrdered = sVecOrder(Vector, Ascending)

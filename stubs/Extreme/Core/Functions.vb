@@ -34,9 +34,9 @@ Namespace Extreme.Mathematics
         Public Shared Function IncompleteBeta(a As Double, b As Double, x As Double) As Double
             Return SpecialFunctions.BetaIncomplete(a, b, x)
         End Function
-        ''' <summary>Lower incomplete gamma function γ(a,x) = ∫0..x t^(a-1) e^-t dt (not regularized).</summary>
+        ''' <summary>Upper incomplete gamma function Γ(a,x) = ∫x..∞ t^(a-1) e^-t dt (not regularized).</summary>
         Public Shared Function IncompleteGamma(a As Double, x As Double) As Double
-            Return SpecialFunctions.GammaLowerIncomplete(a, x)
+            Return SpecialFunctions.GammaUpperIncomplete(a, x)
         End Function
     End Class
 

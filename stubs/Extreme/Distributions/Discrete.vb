@@ -64,6 +64,8 @@ Namespace Extreme.Statistics.Distributions
         Inherits DiscreteDistribution
         Public Sub New(successes As Integer, probabilityOfSuccess As Double)
             Use(New MD.NegativeBinomial(successes, probabilityOfSuccess))
+            ' MathNet's own sampler draws from the wrong distribution: sample through the inverse instead.
+            Smp = Nothing
         End Sub
     End Class
 

@@ -146,9 +146,13 @@ Namespace Extreme.Mathematics.Optimization
         Public Property FastGradientFunction As Func(Of Vector, Vector, Vector)
         Public Property InitialGuess As Vector
         Public Property Extremum As Vector
+        ' The lowest point the search has evaluated, kept when MathNet gives up.
+        Protected Best As MV, BestValue As Double
 
         Protected Function F(x As MV) As Double
-            Return Clean(ObjectiveFunction(Vector.FromMathNet(x.Clone())))
+            Dim v = Clean(ObjectiveFunction(Vector.FromMathNet(x)))
+            If v < BestValue Then Best = x.Clone() : BestValue = v
+            Return v
         End Function
         Protected Function G(x As MV) As MV
             GradientEvaluationsNeeded += 1
@@ -169,11 +173,11 @@ Namespace Extreme.Mathematics.Optimization
         Public Function FindExtremum() As Vector
             Status = AlgorithmStatus.Busy : EvaluationsNeeded = 0 : GradientEvaluationsNeeded = 0 : IterationsNeeded = 0
             Dim x = InitialGuess.ToMathNet().Clone()
+            Best = x : BestValue = Double.PositiveInfinity
             Try
                 x = Search(x)
-                Status = AlgorithmStatus.Converged
             Catch ex As Exception
-                Fail(ex)
+                Fail(ex) : x = Best
             End Try
             Extremum = Vector.FromMathNet(x)
             Return Extremum
@@ -184,13 +188,15 @@ Namespace Extreme.Mathematics.Optimization
     Public Class NelderMeadOptimizer
         Inherits MultidimensionalOptimizer
         Protected Overrides Function Search(x As MV) As MV
-            ' MathNet tests the spread of function values; restarts until the point itself settles.
-            Dim nm As New NelderMeadSimplex(Math.Min(SolutionTest.AbsoluteTolerance, 0.000000000001), MaxIterations)
+            ' MathNet tests the spread of function values; restarts from the best point until it settles
+            ' (a restart that finds no better point would only repeat itself).
+            Dim nm As New NelderMeadSimplex(Math.Min(SolutionTest.AbsoluteTolerance, 0.0000000001), MaxIterations)
+            Status = AlgorithmStatus.IterationLimitExceeded
             For k = 1 To 20
                 Dim r = nm.FindMinimum(MOF.Value(AddressOf F), x)
-                Dim dx = (r.MinimizingPoint - x).InfinityNorm()
-                x = r.MinimizingPoint : IterationsNeeded += r.Iterations
-                If IterationsNeeded >= MinIterations AndAlso dx <= SolutionTest.AbsoluteTolerance + SolutionTest.RelativeTolerance * x.InfinityNorm() Then Exit For
+                Dim dx = (Best - x).InfinityNorm()
+                x = Best : IterationsNeeded += r.Iterations
+                If (IterationsNeeded >= MinIterations OrElse dx = 0) AndAlso dx <= SolutionTest.AbsoluteTolerance + SolutionTest.RelativeTolerance * x.InfinityNorm() Then Status = AlgorithmStatus.Converged : Exit For
             Next
             Return x
         End Function
@@ -202,7 +208,7 @@ Namespace Extreme.Mathematics.Optimization
         End Sub
         Protected Overrides Function Search(x As MV) As MV
             Dim r = New BfgsMinimizer(0.00001, SolutionTest.AbsoluteTolerance, SolutionTest.AbsoluteTolerance, MaxIterations).FindMinimum(MOF.Gradient(AddressOf F, AddressOf G), x)
-            IterationsNeeded = r.Iterations
+            IterationsNeeded = r.Iterations : Status = AlgorithmStatus.Converged
             EstimatedError = r.FunctionInfoAtMinimum.Gradient.L2Norm()
             Return r.MinimizingPoint
         End Function

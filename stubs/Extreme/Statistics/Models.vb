@@ -203,7 +203,7 @@ Namespace Extreme.Statistics
         End Function
     End Class
 
-    Public Enum ModelFamily
+    Friend Enum FamilyKind
         Normal = 0
         Binomial = 1
         Poisson = 2
@@ -211,6 +211,22 @@ Namespace Extreme.Statistics
         InverseGaussian = 4
         NegativeBinomial = 5
     End Enum
+
+    ''' <summary>The distribution of a generalized linear model; NegativeBinomial(k) carries its fixed k (NB2: variance m + k m^2).</summary>
+    Public Class ModelFamily
+        Friend ReadOnly Kind As FamilyKind, K As Double
+        Private Sub New(kind As FamilyKind, k As Double)
+            Me.Kind = kind : Me.K = k
+        End Sub
+        Public Shared ReadOnly Normal As New ModelFamily(FamilyKind.Normal, 0)
+        Public Shared ReadOnly Binomial As New ModelFamily(FamilyKind.Binomial, 0)
+        Public Shared ReadOnly Poisson As New ModelFamily(FamilyKind.Poisson, 0)
+        Public Shared ReadOnly Gamma As New ModelFamily(FamilyKind.Gamma, 0)
+        Public Shared ReadOnly InverseGaussian As New ModelFamily(FamilyKind.InverseGaussian, 0)
+        Public Shared Function NegativeBinomial(k As Double) As ModelFamily
+            Return New ModelFamily(FamilyKind.NegativeBinomial, k)
+        End Function
+    End Class
 
     Public Enum LinkFunction
         Identity = 0
@@ -226,10 +242,8 @@ Namespace Extreme.Statistics
     ''' Residuals are response residuals y - mu; PredictedValues are the fitted means.</summary>
     Public Class GeneralizedLinearModel
         Inherits UnivariateModel
-        Public Property ModelFamily As ModelFamily
+        Public Property ModelFamily As ModelFamily = ModelFamily.Normal
         Public Property LinkFunction As LinkFunction
-        ' Negative binomial (NB2) dispersion: variance m + alpha m^2, re-estimated by moments while fitting.
-        Private alpha As Double = 1
 
         Public Sub New(data As VariableCollection, dependentVariable As String, independentVariables As String())
             MyBase.New(data, dependentVariable, independentVariables)
@@ -269,27 +283,27 @@ Namespace Extreme.Statistics
             End Select
         End Function
         Private Function Variance(m As Double) As Double
-            Select Case ModelFamily
-                Case ModelFamily.Binomial : Return m * (1 - m)
-                Case ModelFamily.Poisson : Return m
-                Case ModelFamily.NegativeBinomial : Return m + alpha * m * m
-                Case ModelFamily.Gamma : Return m * m
-                Case ModelFamily.InverseGaussian : Return m * m * m
+            Select Case ModelFamily.Kind
+                Case FamilyKind.Binomial : Return m * (1 - m)
+                Case FamilyKind.Poisson : Return m
+                Case FamilyKind.NegativeBinomial : Return m + ModelFamily.K * m * m
+                Case FamilyKind.Gamma : Return m * m
+                Case FamilyKind.InverseGaussian : Return m * m * m
                 Case Else : Return 1
             End Select
         End Function
         Private Function Clamp(m As Double) As Double
-            Return If(ModelFamily = ModelFamily.Binomial, Math.Min(Math.Max(m, 0.0000000001), 1 - 0.0000000001), m)
+            Return If(ModelFamily.Kind = FamilyKind.Binomial, Math.Min(Math.Max(m, 0.0000000001), 1 - 0.0000000001), m)
         End Function
 
         Public Overrides Sub Compute()
             Dim x = Design(IndependentNames), y = DependentVariable.ToArray(), n = y.Length, p = x.ColumnCount
             Dim ym = y.Average()
             Dim mu0 = y.Select(Function(v)
-                                   Select Case ModelFamily
-                                       Case ModelFamily.Binomial : Return (v + 0.5) / 2
-                                       Case ModelFamily.Poisson, ModelFamily.NegativeBinomial : Return v + 0.1
-                                       Case ModelFamily.Normal : Return v
+                                   Select Case ModelFamily.Kind
+                                       Case FamilyKind.Binomial : Return (v + 0.5) / 2
+                                       Case FamilyKind.Poisson, FamilyKind.NegativeBinomial : Return v + 0.1
+                                       Case FamilyKind.Normal : Return v
                                        Case Else : Return If(v > 0, v, ym)
                                    End Select
                                End Function).ToArray()
@@ -307,8 +321,6 @@ Namespace Extreme.Statistics
                 Dim nb = If(p > 0, xw.QR(ML.Factorization.QRMethod.Thin).Solve(z), beta)
                 Dim ev = x * nb
                 eta = ev.ToArray() : m = eta.Select(Function(e) Clamp(Mu(e))).ToArray()
-                Dim mm = m
-                If ModelFamily = ModelFamily.NegativeBinomial Then alpha = Math.Max(0.00000001, Enumerable.Range(0, n).Sum(Function(i) ((y(i) - mm(i)) ^ 2 - mm(i)) / (mm(i) * mm(i))) / Math.Max(1, n - p))
                 Dim delta = If(p > 0, (nb - beta).AbsoluteMaximum(), 0)
                 beta = nb
                 If delta < 0.0000000001 * (1 + beta.AbsoluteMaximum()) Then Exit For
@@ -316,7 +328,7 @@ Namespace Extreme.Statistics
             For i = 0 To n - 1
                 Dim d = DMu(eta(i)) : w(i) = d * d / Variance(m(i))
             Next
-            Dim fixedDisp = ModelFamily = ModelFamily.Binomial OrElse ModelFamily = ModelFamily.Poisson OrElse ModelFamily = ModelFamily.NegativeBinomial
+            Dim fixedDisp = ModelFamily.Kind = FamilyKind.Binomial OrElse ModelFamily.Kind = FamilyKind.Poisson OrElse ModelFamily.Kind = FamilyKind.NegativeBinomial
             Dim phi = If(fixedDisp, 1.0, Enumerable.Range(0, n).Sum(Function(i) (y(i) - m(i)) ^ 2 / Variance(m(i))) / (n - p))
             Dim xtwx = x.TransposeThisAndMultiply(ML.Matrix(Of Double).Build.DenseOfDiagonalArray(w) * x)
             Dim cov = If(p > 0, xtwx.Inverse() * phi, xtwx)
@@ -326,27 +338,27 @@ Namespace Extreme.Statistics
 
         Private Function LogLik(y As Double(), m As Double()) As Double
             Dim n = y.Length, s = 0.0
-            Select Case ModelFamily
-                Case ModelFamily.Binomial
+            Select Case ModelFamily.Kind
+                Case FamilyKind.Binomial
                     For i = 0 To n - 1
                         If y(i) > 0 Then s += y(i) * Math.Log(m(i))
                         If y(i) < 1 Then s += (1 - y(i)) * Math.Log(1 - m(i))
                     Next
-                Case ModelFamily.Poisson
+                Case FamilyKind.Poisson
                     For i = 0 To n - 1
                         s += If(y(i) > 0, y(i) * Math.Log(m(i)), 0) - m(i) - MathNet.Numerics.SpecialFunctions.GammaLn(y(i) + 1)
                     Next
-                Case ModelFamily.Gamma
+                Case FamilyKind.Gamma
                     Dim dev = Enumerable.Range(0, n).Sum(Function(i) 2 * (-Math.Log(y(i) / m(i)) + (y(i) - m(i)) / m(i)))
                     Dim nu = n / dev
                     For i = 0 To n - 1
                         s += nu * Math.Log(nu * y(i) / m(i)) - nu * y(i) / m(i) - Math.Log(y(i)) - MathNet.Numerics.SpecialFunctions.GammaLn(nu)
                     Next
-                Case ModelFamily.NegativeBinomial
+                Case FamilyKind.NegativeBinomial
                     For i = 0 To n - 1
-                        s += MathNet.Numerics.SpecialFunctions.GammaLn(y(i) + 1 / alpha) - MathNet.Numerics.SpecialFunctions.GammaLn(1 / alpha) - MathNet.Numerics.SpecialFunctions.GammaLn(y(i) + 1) + y(i) * Math.Log(alpha * m(i) / (1 + alpha * m(i))) - Math.Log(1 + alpha * m(i)) / alpha
+                        s += MathNet.Numerics.SpecialFunctions.GammaLn(y(i) + 1 / ModelFamily.K) - MathNet.Numerics.SpecialFunctions.GammaLn(1 / ModelFamily.K) - MathNet.Numerics.SpecialFunctions.GammaLn(y(i) + 1) + y(i) * Math.Log(ModelFamily.K * m(i) / (1 + ModelFamily.K * m(i))) - Math.Log(1 + ModelFamily.K * m(i)) / ModelFamily.K
                     Next
-                Case ModelFamily.InverseGaussian
+                Case FamilyKind.InverseGaussian
                     Dim phi = Enumerable.Range(0, n).Sum(Function(i) (y(i) - m(i)) ^ 2 / (m(i) * m(i) * y(i))) / n
                     For i = 0 To n - 1
                         s += -0.5 * (Math.Log(2 * Math.PI * phi * y(i) ^ 3) + (y(i) - m(i)) ^ 2 / (phi * m(i) * m(i) * y(i)))

@@ -69,7 +69,8 @@ Namespace Extreme.Statistics
         Public Shared Function NearestCorrelationMatrix(m As SymmetricMatrix) As SymmetricMatrix
             Dim n = m.RowCount
             Dim y = m.ToMathNet().Clone(), ds = ML.Matrix(Of Double).Build.Dense(n, n), x = y
-            For it = 1 To 1000
+            Dim change As Double
+            Do
                 Dim r = y - ds
                 Dim e = r.Evd(ML.Symmetricity.Symmetric)
                 Dim d = e.D.Clone()
@@ -82,10 +83,9 @@ Namespace Extreme.Statistics
                 For i = 0 To n - 1
                     yNew(i, i) = 1
                 Next
-                Dim change = (yNew - y).FrobeniusNorm()
+                change = (yNew - y).FrobeniusNorm()
                 y = yNew
-                If change < 0.000000000001 * Math.Max(1, y.FrobeniusNorm()) Then Exit For
-            Next
+            Loop While change >= 0.000000000001 * Math.Max(1, y.FrobeniusNorm())
             Return ToSymmetric(y)
         End Function
     End Class
