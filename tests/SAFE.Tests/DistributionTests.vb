@@ -14,7 +14,7 @@ Public Class DistributionTests
     ' References computed independently (mpmath, 20 digits) from the textbook formulas: pmf sums for discrete families,
     ' quadrature for Hyperbolic/NIG, the normal-kernel estimate with h = (4 s^5 / 3n)^(1/5) for KernelNormal, bisection
     ' on the distribution function for the inverses (discrete: least k with F(k) >= 0.3). TStudentGeneralized and
-    ' TStudentStandardized read standard_dev as the t scale in the density but as the standard deviation elsewhere.
+    ' TStudentStandardized (standard_dev 1) read standard_dev s as the standard deviation: t scale s * sqrt((v - 2) / v).
     <Theory>
     <InlineData("DiscreteUniform", "1,6", 3, 0.166666666667, 0.5, 2)>
     <InlineData("DiscreteWeighted", "{1,2,3},{0.2,0.3,0.5}", 2, 0.3, 0.5, 2)>
@@ -26,8 +26,8 @@ Public Class DistributionTests
     <InlineData("StandardNormal", "", 1, 0.241970724519, 0.841344746069, -0.524400512708)>
     <InlineData("Normal", "0,2", 1, 0.176032663382, 0.691462461274, -1.04880102542)>
     <InlineData("TStudent", "4", 1.5, 0.12288, 0.896, -0.56864906305)>
-    <InlineData("TStudentGeneralized", "1,2,4", 1.5, 0.180371457826, 0.629239471846, 0.195808782804)>
-    <InlineData("TStudentStandardized", "4", 1.5, 0.12288, 0.949404246391, -0.402095608598)>
+    <InlineData("TStudentGeneralized", "1,2,4", 1.5, 0.245531018869, 0.629239471846, 0.195808782804)>
+    <InlineData("TStudentStandardized", "4", 1.5, 0.0805654671401, 0.949404246391, -0.402095608598)>
     <InlineData("Cauchy", "0,2", 1, 0.127323954474, 0.64758361765, -1.45308505601)>
     <InlineData("Triangular", "0,2,4", 1, 0.25, 0.125, 1.54919333848)>
     <InlineData("Lognormal", "0,1", 1.5, 0.244973651711, 0.657432169485, 0.59191010061)>
@@ -76,6 +76,8 @@ Public Class DistributionTests
     <InlineData("Gamma", "AZ1:AZ20,2,1.5,0", -35.2136715288)>
     <InlineData("Weibull", "AZ1:AZ20,1.5,3,0", -35.1882846981)>
     <InlineData("Poisson", "AY1:AY20,3", -40.3398334946)>
+    <InlineData("TStudentGeneralized", "AZ1:AZ20,2,1.5,5", -36.6762040938)>
+    <InlineData("TStudentStandardized", "AZ1:AZ20,5", -86.3238442052)>
     Public Sub LogLikelihood(family As String, args As String, expected As Double)
         Assert.Equal(expected, CDbl(F.Calc($"=sLOGLIK_{family}({args})")), 7)
     End Sub
@@ -97,15 +99,18 @@ Public Class DistributionTests
     End Sub
 
     ' Ranked by AIC = 2k - 2 ln L at the fitted parameters (lognormal: 4 - 2(-32.7459...) = 69.4918); a one-parameter fit
-    ' (Exponential: 2 - 2(-40.3046...) = 82.6092) is ranked too, and a name it does not know comes last with no AIC.
+    ' (Exponential: 2 - 2(-40.3046...) = 82.6092) is ranked too, Burr (fitted with positive parameters) among them;
+    ' LogLogistic, Pert and Weibull, whose fits leave a zero density (AIC 6.8E+38 each; Weibull keeps its starting guess
+    ' 5, 7, 8), follow in turn, and a name it does not know comes last with no AIC.
     <Fact>
     Public Sub RankDistributions()
-        F.Fill("AX1", {New Object() {"Normal"}, New Object() {"Lognormal"}, New Object() {"Exponential"}, New Object() {"Nonesuch"}})
-        Dim r = F.CalcArray("AA32:AF36", "=sRankDistributions(AZ1:AZ20,AX1:AX4)")
-        Assert.Equal({"Lognormal", "Normal", "Exponential"}, {r(2, 2), r(3, 2), r(4, 2)})
+        F.Fill("AX1", {New Object() {"Normal"}, New Object() {"Lognormal"}, New Object() {"Exponential"}, New Object() {"Nonesuch"}, New Object() {"Burr"}, New Object() {"Loglogistic"}, New Object() {"Pert"}, New Object() {"Weibull"}})
+        Dim r = F.CalcArray("AA31:AG39", "=sRankDistributions(AZ1:AZ20,AX1:AX8)")
+        Assert.Equal({"Lognormal", "Burr", "Normal", "Exponential", "Loglogistic", "Pert", "Weibull"}, Enumerable.Range(2, 7).Select(Function(i) r(i, 2)))
         Assert.Equal(69.4918457233, CDbl(r(2, 3)), 7)
-        Assert.Equal(82.6092271892, CDbl(r(4, 3)), 7)
-        Assert.Equal("*", r(5, 3))
+        Assert.Equal(82.6092271892, CDbl(r(5, 3)), 7)
+        Assert.Equal(8, CDbl(r(8, 6)))
+        Assert.Equal("*", r(9, 3))
     End Sub
 
     ' Arguments the functions refuse themselves.
@@ -121,7 +126,7 @@ Public Class DistributionTests
     End Sub
 
     ' Special functions (references: mpmath): erf, erfc and their inverses, Gamma(4.5) = 105 sqrt(pi) / 16, ln 9!,
-    ' B(2,3) = 1/12, the unregularised incomplete beta B(0.4; 2,3), the regularised P(2, 1.5) = 1 - 2.5 e^-1.5, 17 mod 5.
+    ' B(2,3) = 1/12, the unregularised incomplete beta B(0.4; 2,3), the upper incomplete gamma Gamma(2, 1.5) = 2.5 e^-1.5, 17 mod 5.
     <Theory>
     <InlineData("=sErrorFunction(0.5)", 0.520499877813)>
     <InlineData("=sComplementaryErrorFunction(0.5)", 0.479500122187)>
@@ -131,7 +136,7 @@ Public Class DistributionTests
     <InlineData("=sGammaFunctionLn(10)", 12.8018274801)>
     <InlineData("=sBetaFunction(2,3)", 0.0833333333333)>
     <InlineData("=sIncompleteBetaFunction(2,3,0.4)", 0.0437333333333)>
-    <InlineData("=sIncompleteGamma(2,1.5)", 0.442174599629)>
+    <InlineData("=sIncompleteGamma(2,1.5)", 0.557825400371)>
     <InlineData("=sRemainder(17,5)", 2)>
     Public Sub SpecialFunction(formula As String, expected As Double)
         Assert.Equal(expected, CDbl(F.Calc(formula)), 9)

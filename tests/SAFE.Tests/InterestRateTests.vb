@@ -69,7 +69,8 @@ Public Class InterestRateTests
         AssertRow({2.890244263065, 0.04461971831, 0.00498380063}, r, 10)
     End Sub
 
-    ' Zero-coupon prices made from Nelson-Siegel (4%, 2%, 1%, tau 0.2) give those parameters back.
+    ' Zero-coupon prices made from Nelson-Siegel (4%, 2%, 1%, tau 0.2) give those parameters back. Prices made from Svensson
+    ' (5%, 5%, 4%, 5%, taus 0.05 and 0.5), near its starting guess, are fitted: the fit gives back the 2-year yield.
     <Fact>
     Public Sub NelsonSiegelFit()
         Dim ts = {0.25, 0.5, 1, 2, 3, 5, 10}
@@ -77,6 +78,9 @@ Public Class InterestRateTests
         F.Fill("CA22", ts.Select(Function(t) New Object() {100 * Math.Exp(-ns(t) * t), 100, t}).ToArray())
         Dim r = F.CalcArray("CD22:CG22", "=sInterestRatesNelsonSiegel_FIT(CA22:CA28,CB22:CB28,CC22:CC28)")
         AssertRow({0.04, 0.02, 0.01, 0.2}, r, 6)
+        F.Fill("CH22", {98.102493673606, 96.453909293518, 93.300020942984, 88.054825792348, 83.605053566106, 75.617116853867, 58.889934638833}.Select(Function(p) New Object() {p}).ToArray())
+        F.CalcArray("CI22:CN22", "=sInterestRatesSvensson_FIT(CH22:CH28,CB22:CB28,CC22:CC28)")
+        Assert.Equal(0.0636052725695, CDbl(F.Calc("=sInterestRatesSvensson_SpotYield(2,CI22,CJ22,CK22,CL22,CM22,CN22)")), 7)
     End Sub
 
     ' HJM step with zero shocks: f_i + mu_i dt + slope dt in percent: 2 + 0.01*0.1 + (3-2)/1*0.1 = 2.101% and so on; the last

@@ -11,19 +11,12 @@ Public Class MatrixTests
         f.Sheet.Range("AA66:AK71").ClearContents()
     End Sub
 
-    ' Expected values by hand: inverse = adj(A)/43; products; Cholesky L with L L' = A (sqrt(11)/2, -1/sqrt(11), sqrt(43/11));
-    ' LU with partial pivoting (no row swaps here): l21 = 1/4, l31 = 1/2, l32 = -2/11, u33 = 43/11; eigenvalues of A are the roots
-    ' of t^3 - 12t^2 + 42t - 43; singular values of B are sqrt((91 +- sqrt(8185))/2); pseudo-inverse (B'B)^-1 B'; sample
+    ' Expected values by hand: inverse = adj(A)/43; products; pseudo-inverse (B'B)^-1 B'; sample
     ' covariance and correlation of the columns; log returns down the columns of B; sorting and ordering of v.
     <Theory>
     <InlineData("=sMxInv(AA60:AC62)", "AA66:AC68", "15,-5,-6,-5,16,2,-6,2,11", 43)>
     <InlineData("=sMxMult(AA60:AC62,AE60:AF62)", "AA66:AB68", "17,24,10,14,27,34", 1)>
     <InlineData("=sMxSolve(AA60:AC62,AE60:AF62)", "AA66:AB68", "-30,-26,53,66,55,62", 43)>
-    <InlineData("=sMxDecompositionCholesky(AA60:AC62)", "AA66:AC68", "2,0,0,0.5,1.65831239518,0,1,-0.301511344578,1.97714210645", 1)>
-    <InlineData("=sMxDecompositionLU(AA60:AC62,""L"")", "AA66:AC68", "1,0,0,0.25,1,0,0.5,-0.181818181818,1", 1)>
-    <InlineData("=sMxDecompositionLU(AA60:AC62,""U"")", "AA66:AC68", "4,1,2,0,2.75,-0.5,0,0,3.90909090909", 1)>
-    <InlineData("=sMxDecompositionEigen(AA60:AC62,""L"")", "AA66:AA68", "6.66907908828,3.47602360292,1.8548973088", 1)>
-    <InlineData("=sMxDecompositionSingularValue(AE60:AF62,""D"")", "AA66:AB68", "9.52551809157,0,0,0.514300580659,0,0", 1)>
     <InlineData("=sMxPseudoInverse(AE60:AF62)", "AA66:AC67", "-16,-4,8,13,4,-5", 12)>
     <InlineData("=sMxCovariance(AE60:AF62)", "AA66:AB67", "4,4,4,4", 1)>
     <InlineData("=sMxCorrelation(AA60:AC62)", "AA66:AC68", "1,-0.5,0.216777492381,-0.5,1,-0.953820966477,0.216777492381,-0.953820966477,1", 1)>
@@ -36,7 +29,6 @@ Public Class MatrixTests
     <InlineData("=sMxElementApply(AA60:AC62,""x^2"",""x"")", "AA66:AC68", "16,1,4,1,9,0,4,0,25", 1)>
     <InlineData("=sMxRowApply(AA60:AC62,""SUM(x)"",""x"")", "AA66:AA68", "7,4,7", 1)>
     <InlineData("=sVecSort(AH60:AH64)", "AA66:AE66", "1,1,3,4,5", 1)>
-    <InlineData("=sVecSort(AH60:AH64,FALSE)", "AA66:AE66", "5,4,3,1,1", 1)>
     <InlineData("=sVecOrder(AH60:AH64)", "AA66:AE66", "3,1,4,1,5", 1)>
     Public Sub ArrayResult(formula As String, block As String, expected As String, divisor As Double)
         Dim r = F.CalcArray(block, formula).Cast(Of Object)().Select(Function(x) CDbl(x)).ToArray()

@@ -71,10 +71,15 @@ Public Class RandomTests
         Assert.InRange(b, lo, hi)
     End Sub
 
-    ' A given uniform is turned by the inverse: N(10, 2) at 0.975 is 10 + 2 * 1.95996398454.
+    ' A given uniform is turned by the inverse: N(10, 2) at 0.975 is 10 + 2 * 1.95996398454. Correlated uniforms
+    ' (0.3, 0.8) with rho = 0.7: z = (Phi^-1(0.3), Phi^-1(0.8)) times the Cholesky factor's transpose, Phi(0.7 z1 + sqrt(0.51) z2).
     <Fact>
     Public Sub GivenUniformIsInverted()
         Assert.Equal(13.9199279691, CDbl(F.Calc("=sRAND_Normal(10,2,0.975)")), 9)
+        F.Fill("AA40", {New Object() {1, 0.7, 0.3, 0.8}, New Object() {0.7, 1}})
+        Dim u = F.CalcArray("AE40:AF40", "=sRAND_Uniform_Correlated(AA40:AB41,AC40:AD40)")
+        Assert.Equal(0.3, CDbl(u(1, 1)), 9)
+        Assert.Equal(0.592490982949, CDbl(u(1, 2)), 9)
     End Sub
 
     ' Antithetic pairs: the draw after u is 1 - u.
@@ -87,7 +92,8 @@ Public Class RandomTests
         Assert.Equal(1 - u(1), CDbl(r(1, 2)), 12)
     End Sub
 
-    ' 2000 draws from N((1, -1), [[1, 0.5], [0.5, 2]]): sample means and covariances within about 4 standard errors.
+    ' 2000 draws from N((1, -1), [[1, 0.5], [0.5, 2]]): sample means and covariances within about 4 standard errors; so are
+    ' those of 1000 negative-binomial draws (3 successes, p = 0.4): mean 3 * 0.6 / 0.4 = 4.5, variance 4.5 / 0.4 = 11.25.
     <Fact>
     Public Sub MultivariateNormalSample()
         F.Fill("AA44", {New Object() {1, 1, 0.5}, New Object() {-1, 0.5, 2}})
@@ -99,6 +105,10 @@ Public Class RandomTests
         Assert.InRange(x.Select(Function(v) (v - mx) ^ 2).Average(), 0.87, 1.13)
         Assert.InRange(y.Select(Function(v) (v - my) ^ 2).Average(), 1.75, 2.25)
         Assert.InRange(x.Zip(y, Function(a, b) (a - mx) * (b - my)).Average(), 0.35, 0.65)
+        F.Sheet.Range("AF100:AF1099").Formula = "=sRAND_NegativeBinomial(3,0.4)"
+        Dim nb = CType(F.Sheet.Range("AF100:AF1099").Value2, Object(,)).Cast(Of Object)().Select(Function(v) CDbl(v)).ToArray(), m = nb.Average()
+        Assert.InRange(m, 4.08, 4.92)
+        Assert.InRange(nb.Select(Function(v) (v - m) ^ 2).Average(), 8.3, 14.2)
     End Sub
 
     ' A covariance that is not square is refused with #VALUE!.

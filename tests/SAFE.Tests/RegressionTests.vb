@@ -50,20 +50,26 @@ Public Class RegressionTests
     End Sub
 
     ' With one 0/1 regressor the fit reproduces the group means m0, m1: C = g(m0), X = g(m1) - g(m0) for the link g:
-    ' logit ln(m/(1-m)), probit Phi^-1(m), cloglog ln(-ln(1-m)), log, reciprocal 1/m, reciprocal squared 1/m^2.
+    ' logit ln(m/(1-m)), probit Phi^-1(m), cloglog ln(-ln(1-m)), log, reciprocal 1/m, reciprocal squared 1/m^2. The negative
+    ' binomial takes its fixed k (here 0.5, variance m + k m^2): ln L is the sum of its log probabilities at those means.
     <Theory>
     <InlineData("sLogisticRegression_Model", "BA60:BB67", -1.09861228867, 2.19722457734)>
     <InlineData("sGeneralizedLinearRegression_BinomialLogit_Model", "BA60:BB67", -1.09861228867, 2.19722457734)>
     <InlineData("sGeneralizedLinearRegression_BinomialProbit_Model", "BA60:BB67", -0.674489750196, 1.34897950039)>
     <InlineData("sGeneralizedLinearRegression_BinomialComplementaryLogLog_Model", "BA60:BB67", -1.24589932371, 1.57253358369)>
     <InlineData("sGeneralizedLinearRegression_PoissonLog_Model", "BC60:BD67", 0.405465108108, 0.69314718056)>
-    <InlineData("sGeneralizedLinearRegression_NegativeBinomialLog_Model", "BC60:BD67", 0.405465108108, 0.69314718056)>
+    <InlineData("sGeneralizedLinearRegression_NegativeBinomialLog_Model", "BC60:BD67", 0.405465108108, 0.69314718056, ",0.5", -13.9567889442)>
     <InlineData("sGeneralizedLinearRegression_GammaReciprocal_Model", "BC60:BD67", 0.666666666667, -0.333333333333)>
     <InlineData("sGeneralizedLinearRegression_InverseGaussianReciprocalSquared_Model", "BC60:BD67", 0.444444444444, -0.333333333333)>
-    Public Sub GeneralizedLinearModels(fn As String, data As String, c As Double, x As Double)
-        Dim r = F.CalcArray("BL60:BP73", "=" & fn & "(" & data & ",BD50:BD51)")
+    Public Sub GeneralizedLinearModels(fn As String, data As String, c As Double, x As Double, Optional k As String = "", Optional logLik As Double = 0)
+        Dim r = F.CalcArray("BL60:BP73", "=" & fn & "(" & data & ",BD50:BD51" & k & ")")
         Assert.Equal(c, CDbl(r(7, 2)), 5)
         Assert.Equal(x, CDbl(r(8, 2)), 5)
+        ' The model comparison's BIC slot (4) takes the table's Bayesian inf. criterion.
+        Dim bic = (From i In Enumerable.Range(1, 14) From j In Enumerable.Range(1, 4) Where "Bayesian inf. criterion".Equals(r(i, j)) Select r(i, j + 1)).Single()
+        Assert.Equal(CDbl(bic), CDbl(SAFE.SAFEEconometricsGlobals.globalModelComparisonVector(4)), 9)
+        ' The log-likelihood sits in row 13 (summary 5, coefficients 4, statistics 4), column 5.
+        If k <> "" Then Assert.Equal(logLik, CDbl(r(13, 5)), 9)
     End Sub
 
     ' Predicted values are the group means in sample (rows 1 and 8), then for the out-of-sample x = 1, 0.
@@ -73,7 +79,7 @@ Public Class RegressionTests
     <InlineData("sGeneralizedLinearRegression_BinomialProbit_Predicted", "BA60:BB67", 0.25, 0.75)>
     <InlineData("sGeneralizedLinearRegression_BinomialComplementaryLogLog_Predicted", "BA60:BB67", 0.25, 0.75)>
     <InlineData("sGeneralizedLinearRegression_PoissonLog_Predicted", "BC60:BD67", 1.5, 3)>
-    <InlineData("sGeneralizedLinearRegression_NegativeBinomialLog_Predicted", "BC60:BD67", 1.5, 3)>
+    <InlineData("sGeneralizedLinearRegression_NegativeBinomialLog_Predicted", "BC60:BD67,0.5", 1.5, 3)>
     <InlineData("sGeneralizedLinearRegression_GammaReciprocal_Predicted", "BC60:BD67", 1.5, 3)>
     <InlineData("sGeneralizedLinearRegression_InverseGaussianReciprocalSquared_Predicted", "BC60:BD67", 1.5, 3)>
     Public Sub GeneralizedLinearPredicted(fn As String, data As String, m0 As Double, m1 As Double)

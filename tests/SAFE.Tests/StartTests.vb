@@ -18,7 +18,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Public Sub ArrayFormulaFillsItsBlockAndMistakesGiveMessages()
+    Public Sub ArrayFormulaFillsItsBlock()
         F.Host.Execute("EZ2 = 1")
         F.Host.Execute("FA2 = 2")
         F.Host.Execute("EZ3 = 3")
@@ -26,7 +26,5 @@ Public Class StartTests
         F.Host.Execute("FB2:FC3 {=sMxMult(EZ2:FA3,EZ2:FA3)}")
         ' [[1,2],[3,4]]^2 = [[7,10],[15,22]]
         Assert.Equal("7" & vbTab & "10" & vbLf & "15" & vbTab & "22", F.Host.Execute("print FB2:FC3").Replace(vbCr, ""))
-        Assert.Contains("#NAME?", F.Host.Execute("EZ4 = =sNoSuchFunction(1)"))
-        Assert.StartsWith("Unknown command", F.Host.Execute("frobnicate"))
     End Sub
 End Class

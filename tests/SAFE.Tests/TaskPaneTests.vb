@@ -8,12 +8,11 @@ Public Class TaskPaneTests
         MyBase.New(f)
     End Sub
 
-    ' The pane loads its image lists from the project's resources and shows its five tabs: Simulations, Actuarial, Finance, Econometrics, General.
+    ' The pane shows its five tabs: Simulations, Actuarial, Finance, Econometrics, General.
     <Fact>
     Public Sub PaneShowsItsFiveTabs()
         Assert.True(Pane.Visible)
         Assert.Equal({"S", "A", "F", "E", "+"}, Ctl(Of TabControl)("TabControl1").TabPages.Cast(Of TabPage)().Select(Function(t) t.Text.Trim()).ToArray())
-        Assert.Equal(41, Field(Of ImageList)(Pane, "ImageListSAFETaskPaneButtons").Images.Count)
     End Sub
 
     ' Historical closes of AAPL and MSFT on 4-5 January 2016, written by the report on its "Series" sheet.

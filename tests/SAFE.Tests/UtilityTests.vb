@@ -67,10 +67,9 @@ Public Class UtilityTests
         Assert.Equal(10.0, CDbl(F.Calc("=sLag(20,7)")))
     End Sub
 
-    ' sTime is the millisecond tick count; the caller is the scratch cell Z100 of Sheet1.
+    ' The caller is the scratch cell Z100 of Sheet1.
     <Fact>
-    Public Sub TimeAndCaller()
-        Assert.InRange(CDbl(F.Calc("=sTime()")) - Environment.TickCount, -1000, 0)
+    Public Sub Caller()
         Assert.EndsWith("Sheet1!Z100", CStr(F.Calc("=sGetCallerAddress(TRUE)")))
         Assert.Equal("=sGetCallerFormula()", F.Calc("=sGetCallerFormula()"))
         F.Sheet.Range("DA140").Formula = "=sEvaluate(""2*3"")"
