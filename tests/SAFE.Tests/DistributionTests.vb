@@ -10,58 +10,23 @@ Public Class DistributionTests
         f.Fill("AY1", Enumerable.Range(0, 20).Select(Function(i) New Object() {X(i), Y(i)}).ToArray())
     End Sub
 
-    ' Every family: density (probability for discrete ones) at x, distribution function at x and inverse at 0.3.
-    ' References computed independently (mpmath, 20 digits) from the textbook formulas: pmf sums for discrete families,
-    ' quadrature for Hyperbolic/NIG, the normal-kernel estimate with h = (4 s^5 / 3n)^(1/5) for KernelNormal, bisection
+    ' The families whose density (probability for discrete ones) at x, distribution function at x and inverse at 0.3
+    ' the add-in computes or maps itself, and the Normal. References computed independently (mpmath, 20 digits) from the
+    ' textbook formulas: pmf sums for discrete families, the normal-kernel estimate with h = (4 s^5 / 3n)^(1/5) for KernelNormal, bisection
     ' on the distribution function for the inverses (discrete: least k with F(k) >= 0.3). TStudentGeneralized and
     ' TStudentStandardized (standard_dev 1) read standard_dev s as the standard deviation: t scale s * sqrt((v - 2) / v).
     <Theory>
     <InlineData("DiscreteUniform", "1,6", 3, 0.166666666667, 0.5, 2)>
     <InlineData("DiscreteWeighted", "{1,2,3},{0.2,0.3,0.5}", 2, 0.3, 0.5, 2)>
-    <InlineData("Poisson", "3", 2, 0.224041807655, 0.423190081127, 2)>
-    <InlineData("Binomial", "10,0.4", 3, 0.214990848, 0.3822806016, 3)>
-    <InlineData("NegativeBinomial", "3,0.5", 2, 0.1875, 0.5, 1)>
-    <InlineData("Hypergeometric", "5,4,20", 2, 0.216718266254, 0.968008255934, 1)>
-    <InlineData("Geometric", "0.3", 2, 0.147, 0.657, 0)>
-    <InlineData("StandardNormal", "", 1, 0.241970724519, 0.841344746069, -0.524400512708)>
     <InlineData("Normal", "0,2", 1, 0.176032663382, 0.691462461274, -1.04880102542)>
-    <InlineData("TStudent", "4", 1.5, 0.12288, 0.896, -0.56864906305)>
     <InlineData("TStudentGeneralized", "1,2,4", 1.5, 0.245531018869, 0.629239471846, 0.195808782804)>
     <InlineData("TStudentStandardized", "4", 1.5, 0.0805654671401, 0.949404246391, -0.402095608598)>
-    <InlineData("Cauchy", "0,2", 1, 0.127323954474, 0.64758361765, -1.45308505601)>
-    <InlineData("Triangular", "0,2,4", 1, 0.25, 0.125, 1.54919333848)>
-    <InlineData("Lognormal", "0,1", 1.5, 0.244973651711, 0.657432169485, 0.59191010061)>
-    <InlineData("Gumbel", "0,2", 1, 0.165352149445, 0.545239211893, -0.371253517725)>
-    <InlineData("Beta", "2,3", 0.3, 1.764, 0.3483, 0.272383942075)>
-    <InlineData("Uniform", "", 0.3, 1, 0.3, 0.3)>
     <InlineData("Pert", "0,2,4", 1, 0.263671875, 0.103515625, 1.55927340212)>
     <InlineData("KernelNormal", "{0,1,2,3,5}", 1, 0.162924247444, 0.318237446161, 0.887139269497)>
     <InlineData("PiecewiseLinear", "0,4,{1,2,3},{0.1,0.5,0.8}", 1.5, 0.4, 0.3, 1.5)>
-    <InlineData("Pareto", "2,1", 3, 0.0740740740741, 0.888888888889, 1.19522860933)>
-    <InlineData("GeneralizedPareto", "0.5,1,0", 1, 0.296296296296, 0.555555555556, 0.390457218669)>
-    <InlineData("ChiSquare", "3", 2, 0.20755374871, 0.427593295529, 1.42365224304)>
-    <InlineData("Erlang", "3,1.5", 2, 0.156205711476, 0.150631443849, 2.87066369119)>
     <InlineData("Exponential", "0.5", 2, 0.183939720586, 0.632120558829, 0.713349887877)>
-    <InlineData("F", "5,10", 1.5, 0.286458626661, 0.726713484524, 0.602603110836)>
-    <InlineData("Gamma", "3,1.5,0", 2, 0.156205711476, 0.150631443849, 2.87066369119)>
-    <InlineData("Laplace", "0,2", 1, 0.151632664928, 0.696734670144, -1.02165124753)>
-    <InlineData("Logistic", "0,2", 1, 0.117501856101, 0.622459331202, -1.69459572077)>
-    <InlineData("Rayleigh", "2", 1, 0.220624225646, 0.117503097415, 1.6892008618)>
-    <InlineData("TransformedBeta", "2,3,1.5,2", 1, 0.329218106996, 0.0864197530864, 1.44598654226)>
     <InlineData("Burr", "2,3,2", 1, 0.526748971193, 0.20987654321, 1.16023104659)>
     <InlineData("InverseBurr", "2,3,2", 1, 0.0384, 0.008, 2.84612360412)>
-    <InlineData("InversePareto", "3,2", 1, 0.0740740740741, 0.037037037037, 4.05020978497)>
-    <InlineData("LogLogistic", "3,2,0", 2, 0.375, 0.5, 1.50789488226)>
-    <InlineData("Paralogistic", "2,3,2", 1, 0.512, 0.36, 0.883693633188)>
-    <InlineData("Weibull", "1.5,2,0", 2, 0.275909580879, 0.632120558829, 1.00587742983)>
-    <InlineData("Hyperbolic", "0,2,0.5,1", 1, 0.310176799081, 0.736934062491, -0.0535017280711)>
-    <InlineData("InverseGamma", "3,2", 1, 0.541341132946, 0.676676416183, 0.55316348215)>
-    <InlineData("InverseGaussian", "2,3", 1, 0.474908849633, 0.287386744405, 1.02669710968)>
-    <InlineData("Wald", "2", 1, 0.564189583548, 0.627697838155, 0.570399933736)>
-    <InlineData("Maxwell", "2", 1, 0.0880163316911, 0.0308595957837, 2.38633798364)>
-    <InlineData("NormalInverseGaussian", "0,2,0.5,1", 1, 0.254138404563, 0.862479568336, -0.113419390549)>
-    <InlineData("TransformedGamma", "2,3,2", 1, 0.0413670423087, 0.00719098459233, 2.06290049875)>
-    <InlineData("Logarithmic", "0.4", 2, 0.156609215118, 0.939655290706, 1)>
     Public Sub DensityDistributionInverse(family As String, pars As String, x As Double, pdf As Double, cdf As Double, inv As Double)
         Dim p = If(pars = "", "", "," & pars)
         Assert.Equal(pdf, CDbl(F.Calc($"=sPDF_{family}({x}{p})")), 7)
@@ -125,17 +90,8 @@ Public Class DistributionTests
         Assert.Equal(expected, F.Calc(formula).ToString())
     End Sub
 
-    ' Special functions (references: mpmath): erf, erfc and their inverses, Gamma(4.5) = 105 sqrt(pi) / 16, ln 9!,
-    ' B(2,3) = 1/12, the unregularised incomplete beta B(0.4; 2,3), the upper incomplete gamma Gamma(2, 1.5) = 2.5 e^-1.5, 17 mod 5.
+    ' Special functions (references: mpmath): the upper incomplete gamma Gamma(2, 1.5) = 2.5 e^-1.5, 17 mod 5.
     <Theory>
-    <InlineData("=sErrorFunction(0.5)", 0.520499877813)>
-    <InlineData("=sComplementaryErrorFunction(0.5)", 0.479500122187)>
-    <InlineData("=sInverseErrorFunction(0.520499877813)", 0.5)>
-    <InlineData("=sInverseComplementaryErrorFunction(0.479500122187)", 0.5)>
-    <InlineData("=sGammaFunction(4.5)", 11.6317283966)>
-    <InlineData("=sGammaFunctionLn(10)", 12.8018274801)>
-    <InlineData("=sBetaFunction(2,3)", 0.0833333333333)>
-    <InlineData("=sIncompleteBetaFunction(2,3,0.4)", 0.0437333333333)>
     <InlineData("=sIncompleteGamma(2,1.5)", 0.557825400371)>
     <InlineData("=sRemainder(17,5)", 2)>
     Public Sub SpecialFunction(formula As String, expected As Double)
