@@ -5,7 +5,7 @@ Imports Excel = Microsoft.Office.Interop.Excel
 
 Public MustInherit Class PaneDriver
     Implements IDisposable
-    Const Any = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
+    Protected Const Any = BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.Instance
     Protected ReadOnly F As HostFixture
     Protected ReadOnly Sheet As Excel.Worksheet
     Private ReadOnly _before As Excel.Worksheet, _sheets As List(Of Excel.Worksheet), _forms As List(Of Form)

@@ -25,7 +25,6 @@ Public Class SimulationTests
         Return slot
     End Function
 
-    Const Any = BindingFlags.NonPublic Or BindingFlags.Instance
     Private Declare Function XOpenDisplay Lib "libX11" (name As IntPtr) As IntPtr
     Private Declare Function XSetInputFocus Lib "libX11" (d As IntPtr, w As IntPtr, revertTo As Integer, time As IntPtr) As Integer
     Private Declare Function XSync Lib "libX11" (d As IntPtr, discard As Boolean) As Integer
