@@ -64,9 +64,14 @@ Partial Friend Class XLLContainer
             ' The month offset is 3 * (i - 1), always counted from ReferenceDate rather than from
             ' the previous result, so the first element comes from the reference date itself and
             ' the fourth is nine months on.
-            ExcelRef = _Module.CallWorksheetFunction(ADXExcelWorksheetFunction.ExcelWorksheetFunction_EDATE, ExcelOffset, (-3 + (i * 3))) + 1
+            ' A reference date at a month end keeps each later date at its own month end.
+            If _Module.CallWorksheetFunction(ADXExcelWorksheetFunction.ExcelWorksheetFunction_EOMONTH, ExcelOffset, 0) = ExcelOffset Then
+                ExcelRef = _Module.CallWorksheetFunction(ADXExcelWorksheetFunction.ExcelWorksheetFunction_EOMONTH, ExcelOffset, (-3 + (i * 3))) + 1
+            Else
+                ExcelRef = _Module.CallWorksheetFunction(ADXExcelWorksheetFunction.ExcelWorksheetFunction_EDATE, ExcelOffset, (-3 + (i * 3))) + 1
+            End If
 
-            ' Stepping one day forward and then back one business day gives the EDATE date itself
+            ' Stepping one day forward and then back one business day gives the shifted date itself
             ' when it is a business day, or the nearest earlier one. Without the +1 the result
             ' would always move back a day. Weekends and the dates in
             ' TargetCalendarWeekDayHolidays are skipped.

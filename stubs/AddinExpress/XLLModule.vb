@@ -31,6 +31,7 @@ Namespace AddinExpress.MSO
         Negbinomdist
         Hypgeomdist
         ExcelWorksheetFunction_EDATE
+        ExcelWorksheetFunction_EOMONTH
         ExcelWorksheetFunction_WORKDAY
         XlFunction_LinEst
         XlFunction_IRR

@@ -36,6 +36,7 @@ Public Class CalendarTests
     <InlineData("sSequenceOfLastBusinessDayInMonth(45292,3)", 45322, 45351, 45379)>
     <InlineData("sSequenceOfFirstBusinessDayInQuarter(45292,2)", 45293, 45384, Nothing)>
     <InlineData("sSequenceOfLastBusinessDayInQuarter(45382,2)", 45379, 45471, Nothing)>
+    <InlineData("sSequenceOfLastBusinessDayInQuarter(45473,3)", 45471, 45565, 45657)>
     <InlineData("sSequenceOfFirstBusinessDayInYear(45292,2)", 45293, 45659, Nothing)>
     <InlineData("sSequenceOfLastBusinessDayInYear(45657,2)", 45657, 46022, Nothing)>
     <InlineData("sSequenceOfFirstBusinessDayOnOrAfterDayN(45292,3,30)", 45321, 45352, 45384)>
