@@ -448,7 +448,8 @@ Partial Public Class AddinModule
 
             End Select
 
-        Catch
+        Catch ex As Exception
+            If OutputRangeAddress <> "" Then MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
         Finally
 
