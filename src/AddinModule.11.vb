@@ -47,8 +47,8 @@ Partial Public Class AddinModule
 
         Dim cFormula As String
 
-        ' Any error ends the example part-way, and the catch block is empty. Cells written before
-        ' the error stay on the sheet, and no message is shown.
+        ' Any error ends the example part-way, and the catch block shows the error message unless
+        ' no destination was given. Cells written before the error stay on the sheet.
         Try
 
             '--------------- Reset ---------------
@@ -675,6 +675,8 @@ Partial Public Class AddinModule
             End Select
 
         Catch ex As Exception
+
+            If OutputRangeAddress <> "" Then MsgBox(ex.Message, MsgBoxStyle.Exclamation)
 
         Finally
 
