@@ -82,8 +82,8 @@ Partial Public Class AddinModule
 
         Dim beginCol As String
 
-        ' Any error ends the layout at the step where it happened. The empty Catch discards it, so
-        ' the caller sees no exception, and cells already written stay on the sheet.
+        ' Any error ends the layout at the step where it happened. The Catch passes it on to the
+        ' caller, and cells already written stay on the sheet.
         Try
             ' Every offset below is counted from this anchor, so the layout moves with the chosen
             ' cell. Only the top-left cell of a multi-cell selection or array is used.
@@ -918,6 +918,7 @@ Partial Public Class AddinModule
             End Select
 
         Catch
+            Throw
         Finally
 
             ' This releases the COM wrapper each variable holds when the method ends, so the
