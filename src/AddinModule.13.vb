@@ -274,6 +274,10 @@ Partial Public Class AddinModule
                     rOutputRangeFullAddress.Select()
                     cMultipleValuesFormula()
 
+                Case Else
+
+                    Exit Sub
+
             End Select
 
 
@@ -294,8 +298,9 @@ Partial Public Class AddinModule
 
 
         Catch
+            Throw
         Finally
-            ' Any exception ends the operation without reaching the caller. Both ranges are still
+            ' Any exception ends the operation and is passed on to the caller. Both ranges are still
             ' released here.
             If Not IsNothing(rResult) Then
                 Marshal.ReleaseComObject(rResult)
