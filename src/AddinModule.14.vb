@@ -44,6 +44,7 @@ Partial Public Class AddinModule
 
             nArea = rSelection.Areas.Count
             For i As Integer = 1 To nArea Step 1
+                If Not IsNothing(rTemp) Then Marshal.ReleaseComObject(rTemp)
                 rTemp = rSelection.Areas.Item(i)
                 nRows = rTemp.Rows.Count
                 nCols = rTemp.Columns.Count
