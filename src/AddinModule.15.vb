@@ -39,7 +39,8 @@ Partial Public Class AddinModule
 
             ' From here XlRg is the top-left cell and every write is an Offset from it. Cells
             ' outside the chosen pattern keep their contents.
-            XlRg = XlRg.Cells(1, 1)
+            XlRg_tmp = XlRg
+            XlRg = XlRg_tmp.Cells(1, 1)
 
 
             Select Case SelectedItem
@@ -51,7 +52,8 @@ Partial Public Class AddinModule
                 Case "ones (secondary diagonal)"
                     ' The secondary diagonal starts at the top-right cell and steps down and left.
                     ' In a 3 x 4 selection it fills columns 4, 3 and 2 of rows 1 to 3.
-                    XlRg = XlRg.Cells(1, maxColumn + 1)
+                    Marshal.ReleaseComObject(XlRg)
+                    XlRg = XlRg_tmp.Cells(1, maxColumn + 1)
                     For m = 0 To Math.Min(maxRow, maxColumn)
                         XlRg.Offset(m, -m).Value = 1
                     Next m
@@ -104,7 +106,8 @@ Partial Public Class AddinModule
                         XlRg.Offset(m, m).Value = 0
                     Next m
                 Case "zeros (secondary diagonal)"
-                    XlRg = XlRg.Cells(1, maxColumn + 1)
+                    Marshal.ReleaseComObject(XlRg)
+                    XlRg = XlRg_tmp.Cells(1, maxColumn + 1)
                     For m = 0 To Math.Min(maxRow, maxColumn)
                         XlRg.Offset(m, -m).Value = 0
                     Next m
