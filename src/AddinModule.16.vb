@@ -31,22 +31,26 @@ Partial Public Class AddinModule
                 Exit Sub
             End If
             ' All later offsets are measured from the top-left cell of the selection.
-            r1 = r1.Cells(1, 1)
+            Dim rSel As Excel.Range = r1
+            r1 = rSel.Cells(1, 1)
+            Marshal.ReleaseComObject(rSel)
 
             Select Case SelectedItem
                 Case "main diagonal"
                     r = r1.Offset(0, 0)
                     For k = 1 To Math.Min(nrow, ncol) Step 1
-                        r = Me.ExcelApp.Union(r, r1.Offset(k, k))
+                        r = cUnionRelease(r, r1.Offset(k, k))
                     Next
 
                 Case "secondary diagonal"
                     ' Secondary patterns start from the top-right cell and use negative column
                     ' offsets, which mirrors each main pattern from right to left.
-                    r1 = r1.Cells(1, ncol + 1)
+                    rSel = r1
+                    r1 = rSel.Cells(1, ncol + 1)
+                    Marshal.ReleaseComObject(rSel)
                     r = r1.Offset(0, 0)
                     For k = 1 To Math.Min(nrow, ncol) Step 1
-                        r = Me.ExcelApp.Union(r, r1.Offset(k, -k))
+                        r = cUnionRelease(r, r1.Offset(k, -k))
                     Next
 
 
@@ -58,7 +62,7 @@ Partial Public Class AddinModule
                     r = r1.Offset(0, 0)
                     For i = 0 To nrow
                         For j = 0 To ncol
-                            If i >= j And (i + j) <> 0 Then r = Me.ExcelApp.Union(r, r1.Offset(i, j))
+                            If i >= j And (i + j) <> 0 Then r = cUnionRelease(r, r1.Offset(i, j))
                         Next j
                     Next i
 
@@ -67,7 +71,7 @@ Partial Public Class AddinModule
                     r = r1.Offset(0, 0)
                     For i = 0 To nrow
                         For j = 0 To ncol
-                            If i <= j And (i + j) <> 0 Then r = Me.ExcelApp.Union(r, r1.Offset(i, j))
+                            If i <= j And (i + j) <> 0 Then r = cUnionRelease(r, r1.Offset(i, j))
                         Next j
                     Next i
 
@@ -77,7 +81,7 @@ Partial Public Class AddinModule
                             ' (1,0) is the first cell where i > j can be true, so the range
                             ' starts there before any Union is made.
                             If i = 1 And j = 0 Then r = r1.Offset(i, j)
-                            If i > j Then r = Me.ExcelApp.Union(r, r1.Offset(i, j))
+                            If i > j Then r = cUnionRelease(r, r1.Offset(i, j))
                         Next j
                     Next i
 
@@ -85,7 +89,7 @@ Partial Public Class AddinModule
                     For i = 0 To nrow
                         For j = 0 To ncol
                             If i = 0 And j = 1 Then r = r1.Offset(i, j)
-                            If i < j Then r = Me.ExcelApp.Union(r, r1.Offset(i, j))
+                            If i < j Then r = cUnionRelease(r, r1.Offset(i, j))
                         Next j
                     Next i
 
@@ -96,7 +100,7 @@ Partial Public Class AddinModule
                             ' Offset (0,0) starts the range. It also belongs to the first row
                             ' or column that gets added.
                             If m = 0 And n = 0 Then r = r1.Offset(m, n)
-                            If XLLModule1.XLLContainer.sRemainder(m, 2) = 0 Then r = Me.ExcelApp.Union(r, r1.Offset(m, n))
+                            If XLLModule1.XLLContainer.sRemainder(m, 2) = 0 Then r = cUnionRelease(r, r1.Offset(m, n))
                         Next n
                     Next m
 
@@ -105,7 +109,7 @@ Partial Public Class AddinModule
                     For m = 0 To nrow
                         For n = 0 To ncol
                             If m = 0 And n = 0 Then r = r1.Offset(m, n)
-                            If XLLModule1.XLLContainer.sRemainder(n, 2) = 0 Then r = Me.ExcelApp.Union(r, r1.Offset(m, n))
+                            If XLLModule1.XLLContainer.sRemainder(n, 2) = 0 Then r = cUnionRelease(r, r1.Offset(m, n))
                         Next n
                     Next m
 
@@ -116,14 +120,14 @@ Partial Public Class AddinModule
                         For k = 0 To ncol
                             ' In a 3x3 selection this picks (0,0), (0,1), (1,1), (1,2) and
                             ' (2,2).
-                            If (i = k Or k = i + 1) And (i + k) <> 0 Then r = Me.ExcelApp.Union(r, r1.Offset(i, k))
+                            If (i = k Or k = i + 1) And (i + k) <> 0 Then r = cUnionRelease(r, r1.Offset(i, k))
                         Next k
                     Next i
                 Case "lower bidiagonal"
                     r = r1.Offset(0, 0)
                     For j = 0 To nrow
                         For k = 0 To ncol
-                            If (j = k Or j = k + 1) And (j + k) <> 0 Then r = Me.ExcelApp.Union(r, r1.Offset(j, k))
+                            If (j = k Or j = k + 1) And (j + k) <> 0 Then r = cUnionRelease(r, r1.Offset(j, k))
                         Next k
                     Next j
 
@@ -133,34 +137,40 @@ Partial Public Class AddinModule
                         For j = 0 To ncol
                             ' This adds the main diagonal and the diagonals just above and
                             ' below it.
-                            If (i = j Or i = j + 1 Or j = i + 1) And (i + j) <> 0 Then r = Me.ExcelApp.Union(r, r1.Offset(i, j))
+                            If (i = j Or i = j + 1 Or j = i + 1) And (i + j) <> 0 Then r = cUnionRelease(r, r1.Offset(i, j))
                         Next j
                     Next i
 
                 Case "secondary upper bidiagonal"
-                    r1 = r1.Cells(1, ncol + 1)
+                    rSel = r1
+                    r1 = rSel.Cells(1, ncol + 1)
+                    Marshal.ReleaseComObject(rSel)
                     r = r1.Offset(0, 0)
                     For i = 0 To nrow
                         For k = 0 To ncol
-                            If (i = k Or k = i + 1) And (i + k) <> 0 Then r = Me.ExcelApp.Union(r, r1.Offset(i, -k))
+                            If (i = k Or k = i + 1) And (i + k) <> 0 Then r = cUnionRelease(r, r1.Offset(i, -k))
                         Next k
                     Next i
 
                 Case "secondary lower bidiagonal"
-                    r1 = r1.Cells(1, ncol + 1)
+                    rSel = r1
+                    r1 = rSel.Cells(1, ncol + 1)
+                    Marshal.ReleaseComObject(rSel)
                     r = r1.Offset(0, 0)
                     For j = 0 To nrow
                         For k = 0 To ncol
-                            If (j = k Or j = k + 1) And (j + k) <> 0 Then r = Me.ExcelApp.Union(r, r1.Offset(j, -k))
+                            If (j = k Or j = k + 1) And (j + k) <> 0 Then r = cUnionRelease(r, r1.Offset(j, -k))
                         Next k
                     Next j
 
                 Case "secondary tridiagonal"
-                    r1 = r1.Cells(1, ncol + 1)
+                    rSel = r1
+                    r1 = rSel.Cells(1, ncol + 1)
+                    Marshal.ReleaseComObject(rSel)
                     r = r1.Offset(0, 0)
                     For i = 0 To nrow
                         For j = 0 To ncol
-                            If (i = j Or i = j + 1 Or j = i + 1) And (i + j) <> 0 Then r = Me.ExcelApp.Union(r, r1.Offset(i, -j))
+                            If (i = j Or i = j + 1 Or j = i + 1) And (i + j) <> 0 Then r = cUnionRelease(r, r1.Offset(i, -j))
                         Next j
                     Next i
 
@@ -183,5 +193,12 @@ Partial Public Class AddinModule
         End Try
 
     End Sub
+
+    Private Function cUnionRelease(ByVal r As Excel.Range, ByVal cell As Excel.Range) As Excel.Range
+        Dim u As Excel.Range = Me.ExcelApp.Union(r, cell)
+        Marshal.ReleaseComObject(r)
+        Marshal.ReleaseComObject(cell)
+        Return u
+    End Function
 
 End Class
