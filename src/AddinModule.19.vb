@@ -18,7 +18,7 @@ Partial Public Class AddinModule
     ''' fits or forecasts. It then stores the result in the econometrics globals and fills whichever
     ''' charts and grids were passed. InSampleMinInSampleMaxForecastPercentual needs three entries:
     ''' window start, estimation end and forecast end, each a percent of the last row index. Every
-    ''' exception inside the Try is caught without a message, so a failing step ends the run before
+    ''' exception inside the Try is caught and its message shown, so a failing step ends the run before
     ''' the plotting calls.
     ''' </summary>
     Sub cRunEconometricsQuickAnalysis(ByVal GetSeriesFromSpreadsheat As Boolean, ByVal ProcessTransformationText As Boolean, ByVal QuickAnalysisNumber As Integer, ByVal InSampleMinInSampleMaxForecastPercentual() As Double, Optional ByVal TransformationString As String = Nothing, Optional ByVal TypeRegression As String = Nothing, Optional ByVal ChartEconometricsLine1 As Chart = Nothing, Optional ByVal ChartEconometricsHistogram1 As Chart = Nothing, Optional ByVal ChartEconometricsCorrelogram1 As Chart = Nothing, Optional ByVal ChartEcometricsBoxPlot1 As Chart = Nothing, Optional ByVal DataGridViewEconometricsSummary1 As DataGridView = Nothing, Optional ByVal DataGridViewEconometricModelComparison1 As DataGridView = Nothing, Optional ByVal DataGridViewEconometricsModelTable1 As DataGridView = Nothing)
@@ -850,7 +850,8 @@ RegressionTypeSelected:
             ' last-value, historical-mean and moving-average branches.
             cEconometrics_QuickAnalysisModelTable(newModel, DataGridViewEconometricsModelTable1)
 
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
             If Not IsNothing(rng) Then
                 ' This decrements the wrapper's reference count at once instead of waiting for
