@@ -107,8 +107,8 @@ Partial Public Class AddinModule
 
             ' This keeps the global selection in step with the plotted column, because the colour
             ' step below reads the global.
-            If seriesToPlot = 1 Then
-                SAFEEconometricsGlobals.globalEconometricsSeriesToPlot_Histogram = "yi"
+            If seriesToPlot >= 1 Then
+                SAFEEconometricsGlobals.globalEconometricsSeriesToPlot_Histogram = New String() {"yi", "pi", "ei", "yo", "po", "eo"}(seriesToPlot - 1)
             End If
 
             'Create the correct series parameter

@@ -71,10 +71,10 @@ Partial Public Class AddinModule
             ' "yo" maps to 4 and is cut to 3. An unrecognised name keeps 0 from the empty Case
             ' Else and stays 0.
             SerieToPlotHisto = Math.Min(SerieToPlotHisto, UBound(SAFEEconometricsGlobals.globalEconometricsSeriesValues, 2) + 1)
-            ' When the cap is 1, every choice collapses to 1. The global is then rewritten so
-            ' later readers see the series that is actually drawn.
-            If SerieToPlotHisto = 1 Then ' the regression has more observations than the y's
-                SAFEEconometricsGlobals.globalEconometricsSeriesToPlot_Histogram = "yi"
+            ' The global is rewritten to the capped column so later readers see the series that
+            ' is actually drawn.
+            If SerieToPlotHisto >= 1 Then ' the regression has more observations than the y's
+                SAFEEconometricsGlobals.globalEconometricsSeriesToPlot_Histogram = New String() {"yi", "pi", "ei", "yo", "po", "eo"}(SerieToPlotHisto - 1)
             End If
             ' Get the series to plot
             Dim ts As Object(,) = XLLModule1.XLLContainer.sMxGetCol(SAFEEconometricsGlobals.globalEconometricsSeriesValues, SerieToPlotHisto)

@@ -40,9 +40,8 @@ Partial Public Class AddinModule
             ' to that last index.
             seriesToInspect = Min(seriesToInspect, UBound(globalEconometricsSeriesValues, 2) + 1)
 
-            ' When the pick ends up on column 1, the code is reset to "yi" so the colour lookup
-            ' below matches the column plotted.
-            If seriesToInspect = 1 Then globalEconometricsSeriesToPlot_Correlogram = "yi"
+            ' The code is set to the column plotted, so the colour lookup below matches it.
+            If seriesToInspect >= 1 Then globalEconometricsSeriesToPlot_Correlogram = New String() {"yi", "pi", "ei", "yo", "po", "eo"}(seriesToInspect - 1)
 
             Dim serie As Object(,)
             serie = XLLModule1.XLLContainer.sMxGetCol(globalEconometricsSeriesValues, seriesToInspect)

@@ -27,11 +27,10 @@ Partial Public Class AddinModule
             ' columns (UBound 2) becomes Min(6, 3) = 3. A name that matched no Case left
             ' seriesIndex at 0, and Min keeps it at 0.
             seriesIndex = Math.Min(seriesIndex, UBound(SAFEEconometricsGlobals.globalEconometricsSeriesValues, 2) + 1)
-            ' Only a result of 1 rewrites the stored choice to "yi", so the name passed to the
-            ' color setter below names column 1. A clamp to any other column keeps the stored name
-            ' as it was.
-            If (seriesIndex = 1) Then
-                SAFEEconometricsGlobals.globalEconometricsSeriesToPlot_BoxPlot = "yi"
+            ' The stored choice is rewritten to the capped column, so the name passed to the
+            ' color setter below names the column plotted.
+            If (seriesIndex >= 1) Then
+                SAFEEconometricsGlobals.globalEconometricsSeriesToPlot_BoxPlot = New String() {"yi", "pi", "ei", "yo", "po", "eo"}(seriesIndex - 1)
             End If
             ' CType throws if the returned object is not a 2-D Object array, and the Catch then
             ' clears the chart.
