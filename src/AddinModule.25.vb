@@ -31,7 +31,7 @@ Partial Public Class AddinModule
         Dim FromCol As Integer = 1, UpToCol As Integer = 1, RowOffset As Integer = 0, ColumnOffset As Integer = 0
 
         ' Any exception ends the build where it happens. The part of the sheet written so far
-        ' stays in place, nothing is reported to the user, and the Finally block still runs.
+        ' stays in place, the error message is shown to the user, and the Finally block still runs.
         Try
             ' Model must match one of the Case strings exactly, for example "Nelson and Siegel"
             ' rather than the sheet name "NelsonSiegel". There is no Case Else, so any other value
@@ -4078,6 +4078,7 @@ Partial Public Class AddinModule
             FromRng.Select()
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         Finally
             ' Releases the wrappers for the COM objects these variables still hold when the method
             ' ends. Each one is checked for Nothing because a non-matching Model or an early
