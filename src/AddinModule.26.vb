@@ -275,7 +275,7 @@ Partial Public Class AddinModule
             ReportRow = 0
             ReportColumn = 0
             ExtraRows = 1
-            ExtraColumns = 1
+            ExtraColumns = NExplanatoryIndex + 1
             ToCellRange = ExcelApp.Cells(ExtraRows, ExtraColumns)
             LocalRange = LocalRange.Offset(ReportRow, ReportColumn)
             LocalRange = LocalRange.Range(FromCellRange, ToCellRange)
@@ -358,8 +358,9 @@ Partial Public Class AddinModule
             LocalRange = ExcelApp.Range("C2")
             LocalRange.Select()
 
-        Catch
+        Catch ex As Exception
             ' An unexpected error occurred.
+            MsgBox("An unexpected error occurred while building the report: " & ex.Message, MsgBoxStyle.Exclamation)
         Finally
             'Release the COM references created and acquired by the code.
             If (Not IsNothing(LocalRange)) Then Marshal.ReleaseComObject(LocalRange)
@@ -640,8 +641,9 @@ Partial Public Class AddinModule
             LocalRange.Formula = "=sCAPM_ExpectedReturn(" & RiskFreeRateAddress & "," & MarketExpectedReturnAddress & ",sMxGetElement(" & ParametersBetaAddress & "," & AssetSelectionAddress & "+1,2))"
             cFormatRange_ParameterValue1(True)
 
-        Catch
+        Catch ex As Exception
             ' An unexpected error occurred.
+            MsgBox("An unexpected error occurred while building the report: " & ex.Message, MsgBoxStyle.Exclamation)
         Finally
             'Release the COM references created and acquired by the code.
             If (Not IsNothing(LocalRange)) Then Marshal.ReleaseComObject(LocalRange)

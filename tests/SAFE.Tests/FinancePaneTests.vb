@@ -57,7 +57,7 @@ Public Class FinancePaneTests
     End Sub
 
     ' Excess returns made exactly as beta x market excess (rf = 0.001): CAPM betas 0.5 and 2 (a line through the origin); the expected
-    ' return of the first is rf + 0.5 (0.1 - rf). Fewer names than return columns gives #VALUE!.
+    ' return of the first is rf + 0.5 (0.1 - rf). Fewer names than return columns gives #VALUE!, and the build stops with a message.
     <Theory>
     <InlineData("B2:C2", "0.5")>
     <InlineData("B2:B2", "#VALUE!")>
@@ -65,7 +65,7 @@ Public Class FinancePaneTests
         Dim ws = OnNewSheet("FinCapm" & beta.Length, Sub(a)
                                                           F.Fill("B2", {New Object() {"Low", "High", "Market"}})
                                                           F.Fill("B3", Enumerable.Range(0, 12).Select(Function(k) Math.Sin(k) / 20).Select(Function(m) New Object() {0.001 + 0.5 * (m - 0.001), 0.001 + 2 * (m - 0.001), m}).ToArray())
-                                                          Run(New SAFE.FormCAPM(), "Run", "TextBoxAssetNames", names, "TextBoxAssetReturns", "B3:C14", "TextBoxMarketReturns", "D3:D14", "TextBoxRiskFreeRate", "0.001")
+                                                          Messages(Sub() Run(New SAFE.FormCAPM(), "Run", "TextBoxAssetNames", names, "TextBoxAssetReturns", "B3:C14", "TextBoxMarketReturns", "D3:D14", "TextBoxRiskFreeRate", "0.001"))
                                                       End Sub)
         Assert.Equal(beta, Host.Show(ws.Range("D17").Value2))
         If beta = "#VALUE!" Then Return
