@@ -104,6 +104,7 @@ Partial Public Class AddinModule
             cFormatRange_ParameterValue1(True)
 
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         Finally
 
@@ -326,6 +327,7 @@ Partial Public Class AddinModule
             range.FormulaArray = "=sGetYahooHistoricalQuotes(" & tickers & "," & startdatestring & "," & enddatestring & "," & frequency & "," & fieldstring & ")"
 
         Catch ex As Exception
+            MsgBox(ex.Message)
 
         Finally
 
