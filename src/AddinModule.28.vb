@@ -206,7 +206,7 @@ Partial Public Class AddinModule
             mySelection = mySelection.Offset(ro, co)
             mySelection = mySelection.Range(myStartCell, myEndCell)
             mySelection.Select()
-            mySelection.FormulaArray = VarianceMatrix
+            mySelection.Value = VarianceMatrix
             mySelection.NumberFormat = "0.0%"
             cFormatRange_ParameterValue1(True)
             myVarianceMatrix = mySelection.Address
