@@ -564,7 +564,8 @@ Partial Public Class AddinModule
             ' Called after the chart is built, which leaves its plot area selected.
             Call cFormatGraphPlotAreaGrey()
 
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message)
         Finally
             ' Runs whether or not a step above threw, dropping the Excel references the variables
             ' hold at that point.
@@ -736,6 +737,11 @@ Partial Public Class AddinModule
             If Not IsNothing(axis_Y_2) Then Marshal.ReleaseComObject(axis_Y_2)
             If Not IsNothing(chartTitle) Then Marshal.ReleaseComObject(chartTitle)
             If Not IsNothing(chart) Then Marshal.ReleaseComObject(chart)
+            If Not IsNothing(seriesCollection) Then Marshal.ReleaseComObject(seriesCollection)
+            If Not IsNothing(ch) Then Marshal.ReleaseComObject(ch)
+            If Not IsNothing(chartobjects) Then Marshal.ReleaseComObject(chartobjects)
+            If Not IsNothing(ws) Then Marshal.ReleaseComObject(ws)
+            If Not IsNothing(r) Then Marshal.ReleaseComObject(r)
         End Try
 
     End Sub
