@@ -26,8 +26,8 @@ Partial Public Class AddinModule
             ' method does nothing.
             xlRng = ExcelApp.Selection
             ' The icon goes one column left of the selection. If the selection starts in column A
-            ' this offset throws, the catch swallows it, and nothing is formatted, not even the
-            ' selection itself.
+            ' there is no such column, so only the selection itself is formatted.
+            If xlRng.Column > 1 Then
             xlIcon = xlRng.Offset(0, -1)
             xlFont = xlIcon.Font
             With xlFont
@@ -38,6 +38,9 @@ Partial Public Class AddinModule
             ' This character is drawn with the Wingdings font set just above, so the font must be
             ' applied before the value for the icon to look right.
             xlIcon.Value = ChrW(216)
+                Marshal.ReleaseComObject(xlFont)
+                xlFont = Nothing
+            End If
             xlFont = xlRng.Font
             With xlFont
                 .Size = 11
@@ -54,8 +57,8 @@ Partial Public Class AddinModule
             End If
             If Not IsNothing(xlBorder) Then
                 Marshal.ReleaseComObject(xlBorder)
-                If Not IsNothing(xlFont) Then Marshal.ReleaseComObject(xlFont)
             End If
+            If Not IsNothing(xlFont) Then Marshal.ReleaseComObject(xlFont)
         End Try
     End Sub
     Public Sub cFormatRange_Heading2()
@@ -441,7 +444,7 @@ Partial Public Class AddinModule
 
     ''' <summary>
     ''' Adds a sheet after the active one, named sheetname followed by one more than the number of
-    ''' sheets whose names start with sheetname.
+    ''' sheets whose names start with sheetname, raised further while that name is already taken.
     ''' </summary>
     Public Sub cNewWorksheetWithName(ByVal sheetname As String)
         Dim xlwbs As Excel.Workbooks = Nothing
@@ -472,6 +475,9 @@ Partial Public Class AddinModule
                     totsheets2 += 1
                 End If
             Next
+            Do While cSheetNameExists(xlSheets, sheetname & (totsheets2 + 1))
+                totsheets2 += 1
+            Loop
             ' add new worksheet
             xlSheet = ExcelApp.ActiveSheet
             ' Sheets.Add makes the new sheet active, which is why ActiveSheet is read again on the
@@ -479,9 +485,9 @@ Partial Public Class AddinModule
             xlSheets.Add(After:=xlSheet)
             If Not IsNothing(xlSheet) Then Marshal.ReleaseComObject(xlSheet)
             xlSheet = ExcelApp.ActiveSheet
-            ' With two matches the new name is sheetname & 3, for example "Calc3". Counting can
-            ' collide with an existing name: if only "Calc2" exists, the count is 1 and the rename
-            ' to "Calc2" fails. The catch then leaves the new sheet with Excel's default name.
+            ' With two matches the new name is sheetname & 3, for example "Calc3". If the counted
+            ' name is already in use, for example only "Calc2" exists and the count is 1, the
+            ' number was raised above until the name is free.
             xlSheet.Name = sheetname & (totsheets2 + 1)
         Catch
         Finally
@@ -492,6 +498,12 @@ Partial Public Class AddinModule
             If Not IsNothing(xlRng) Then Marshal.ReleaseComObject(xlRng)
         End Try
     End Sub
+    Private Function cSheetNameExists(ByVal xlSheets As Excel.Sheets, ByVal name As String) As Boolean
+        For lSheet = 1 To xlSheets.Count
+            If String.Compare(xlSheets(lSheet).Name, name, True) = 0 Then Return True
+        Next
+        Return False
+    End Function
 #End Region
 
 End Class
