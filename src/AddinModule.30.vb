@@ -51,8 +51,8 @@ Partial Public Class AddinModule
             rngRow = ExcelApp.Cells(EndRow, EndCol)
 
             ' The header starts one column right of A1, leaving column A free for timestamps.
-            rngData = rngData.Offset(StartRow, StartCol)
-            rngData = rngData.Range(rngCol, rngRow)
+            rngData = cReleaseAndReplace(rngData, rngData.Offset(StartRow, StartCol))
+            rngData = cReleaseAndReplace(rngData, rngData.Range(rngCol, rngRow))
             rngData.Select()
 
             rngData.Value = SeriesNames
@@ -63,12 +63,12 @@ Partial Public Class AddinModule
             EndRow = SeriesLength
             EndCol = SeriesEndCol
 
-            rngRow = ExcelApp.Cells(EndRow, EndCol)
+            rngRow = cReleaseAndReplace(rngRow, ExcelApp.Cells(EndRow, EndCol))
 
             ' The data block starts one row below the header and spans SeriesLength rows by
             ' SeriesEndCol columns.
-            rngData = rngData.Offset(StartRow, StartCol)
-            rngData = rngData.Range(rngCol, rngRow)
+            rngData = cReleaseAndReplace(rngData, rngData.Offset(StartRow, StartCol))
+            rngData = cReleaseAndReplace(rngData, rngData.Range(rngCol, rngRow))
             rngData.Select()
 
             If Not (IsNothing(SeriesData)) Then
@@ -90,11 +90,11 @@ Partial Public Class AddinModule
                 EndRow = SeriesLength
                 EndCol = 1
 
-                rngRow = ExcelApp.Cells(EndRow, EndCol)
+                rngRow = cReleaseAndReplace(rngRow, ExcelApp.Cells(EndRow, EndCol))
 
                 ' Step back one column into A, one column wide, on the same rows as the data.
-                rngData = rngData.Offset(StartRow, StartCol)
-                rngData = rngData.Range(rngCol, rngRow)
+                rngData = cReleaseAndReplace(rngData, rngData.Offset(StartRow, StartCol))
+                rngData = cReleaseAndReplace(rngData, rngData.Range(rngCol, rngRow))
                 rngData.Select()
 
                 rngData.Value = SeriesTimeStamp
@@ -105,6 +105,7 @@ Partial Public Class AddinModule
             End If
 
         Catch ex As Exception
+            Throw
         Finally
             ' Release the COM references so they no longer hold Excel objects after the call.
             If Not IsNothing(rngData) Then Marshal.ReleaseComObject(rngData)
@@ -115,5 +116,10 @@ Partial Public Class AddinModule
         End Try
 
     End Sub
+
+    Private Function cReleaseAndReplace(ByVal OldRange As Excel.Range, ByVal NewRange As Excel.Range) As Excel.Range
+        If Not IsNothing(OldRange) Then Marshal.ReleaseComObject(OldRange)
+        Return NewRange
+    End Function
 
 End Class
