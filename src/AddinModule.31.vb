@@ -120,8 +120,9 @@ Partial Public Class AddinModule
         Dim SampleSizeInputAddress As String = Nothing
 
 
-        ' Any error from here on ends the layout at the step where it happened. The Catch is
-        ' empty, so the partly built sheet stays and nothing is raised to the caller.
+        ' Any error from here on ends the layout at the step where it happened. The Catch clears
+        ' the copy mode and raises the error again, so the partly built sheet stays and the
+        ' caller sees the failure.
         Try
 
             'Makes workbook active
@@ -700,7 +701,7 @@ Partial Public Class AddinModule
 
             ' The block is N by N, so HistoricalCovarianceMatrix must be square with one row and
             ' column per asset, in AssetNames order.
-            OffsetCell.FormulaArray = HistoricalCovarianceMatrix
+            OffsetCell.Value = HistoricalCovarianceMatrix
             OffsetCell.NumberFormat = "0.0%"
             cFormatRange_ParameterValue1()
 
@@ -894,7 +895,7 @@ Partial Public Class AddinModule
 
                 OffsetCell.Select()
 
-                OffsetCell.FormulaArray = AbsoluteViews
+                OffsetCell.Value = AbsoluteViews
                 cFormatRange_InputValue1()
 
                 AbsoluteViewsInputAddress = OffsetCell.Address(ReferenceStyle:=Excel.XlReferenceStyle.xlA1)
@@ -940,7 +941,7 @@ Partial Public Class AddinModule
 
                 OffsetCell.Select()
 
-                OffsetCell.FormulaArray = RelativeViews
+                OffsetCell.Value = RelativeViews
                 cFormatRange_InputValue1()
 
                 RelativeViewsInputAddress = OffsetCell.Address(ReferenceStyle:=Excel.XlReferenceStyle.xlA1)
@@ -1829,10 +1830,13 @@ Partial Public Class AddinModule
 
         Catch ex As Exception
 
+            ExcelApp.CutCopyMode = 0
+            Throw
+
         Finally
 
             ' Releases only the COM objects these variables still hold at the end. The Finally
-            ' runs on both normal completion and on the swallowed error path.
+            ' runs on both normal completion and on the error path.
             If Not IsNothing(OffsetCell) Then Marshal.ReleaseComObject(OffsetCell)
 
             If Not IsNothing(rng) Then Marshal.ReleaseComObject(rng)
