@@ -13,12 +13,14 @@ Partial Public Class AddinModule
     Public Sub cEfficientFrontierChart(FrontierStdAddress As String, FrontierMeanAddress As String, SpecialPortfolioStdAddress As String, SpecialPortfolioMeanAddress As String, riskfreeaddress As String,
                                      stdassetsaddress As String, meanassetsaddress As String, assetnames() As String)
 
-        Dim WS As Excel.Worksheet
+        Dim WS As Excel.Worksheet = Nothing
         Dim key As Excel.Axis, val As Excel.Axis
         Dim WSChart As Excel.Chart
-        Dim WSChartObj As Excel.ChartObject
-        Dim WSChartObjs As Excel.ChartObjects
-        Dim SerColl As Excel.SeriesCollection
+        Dim WSChartObj As Excel.ChartObject = Nothing
+        Dim WSChartObjs As Excel.ChartObjects = Nothing
+        Dim SerColl As Excel.SeriesCollection = Nothing
+        Dim ser As Excel.Series = Nothing
+        Dim pt As Excel.Point = Nothing
         Dim ChartTitle As Excel.ChartTitle
 
 
@@ -67,10 +69,9 @@ Partial Public Class AddinModule
             WSChart.ChartType = Excel.XlChartType.xlXYScatterSmooth
             SerColl = WSChart.SeriesCollection
 
-            Dim ser As Excel.Series
             Dim env As String
             SerColl.NewSeries()
-            env = WS.Name
+            env = WS.Name.Replace("'", "''")
             ser = SerColl.Item(1)
 
             With ser
@@ -88,6 +89,7 @@ Partial Public Class AddinModule
 
             SerColl.NewSeries()
 
+            Marshal.ReleaseComObject(ser)
             ser = SerColl.Item(2)
 
             With ser
@@ -111,6 +113,7 @@ Partial Public Class AddinModule
 
             End With
 
+            Marshal.ReleaseComObject(ser)
             ser = Nothing
 
             SerColl.NewSeries()
@@ -133,6 +136,7 @@ Partial Public Class AddinModule
                 .Format.Line.Visible = MsoTriState.msoFalse
 
             End With
+            Marshal.ReleaseComObject(ser)
             ser = Nothing
             SerColl.NewSeries()
 
@@ -157,12 +161,12 @@ Partial Public Class AddinModule
                 .Format.Line.Visible = MsoTriState.msoFalse
 
             End With
+            Marshal.ReleaseComObject(ser)
             ser = Nothing
 
             WSChart.PlotVisibleOnly = True
             WSChart.PlotVisibleOnly = False
 
-            Dim pt As Excel.Point
             pt = Nothing
 
             ' Labels assume the special-portfolio range holds at least four points in the
@@ -173,20 +177,24 @@ Partial Public Class AddinModule
                 pt.DataLabel.Text = "My portfolio"
                 pt.DataLabel.Format.TextFrame2.TextRange.Font.Fill.ForeColor.RGB = PortfolioColor
 
+                If Not IsNothing(pt) Then Marshal.ReleaseComObject(pt) : pt = Nothing
                 pt = SerColl.Item(2).Points(2)
                 pt.DataLabel.Text = "MVP"
                 pt.DataLabel.Format.TextFrame2.TextRange.Font.Fill.ForeColor.RGB = PortfolioColor
 
+                If Not IsNothing(pt) Then Marshal.ReleaseComObject(pt) : pt = Nothing
                 pt = SerColl.Item(2).Points(3)
                 pt.DataLabel.Text = "Tangency"
                 pt.DataLabel.Format.TextFrame2.TextRange.Font.Fill.ForeColor.RGB = PortfolioColor
 
 
+                If Not IsNothing(pt) Then Marshal.ReleaseComObject(pt) : pt = Nothing
                 pt = SerColl.Item(2).Points(4)
                 pt.DataLabel.Text = "EWP"
                 pt.DataLabel.Format.TextFrame2.TextRange.Font.Fill.ForeColor.RGB = PortfolioColor
 
 
+                If Not IsNothing(pt) Then Marshal.ReleaseComObject(pt) : pt = Nothing
                 pt = SerColl.Item(4).Points(1)
                 pt.DataLabel.Text = "Risk Free"
                 pt.DataLabel.Format.TextFrame2.TextRange.Font.Fill.ForeColor.RGB = PortfolioColor
@@ -197,6 +205,7 @@ Partial Public Class AddinModule
                 ' points, the loop stops at the first missing point and keeps the earlier
                 ' labels.
                 For i = 0 To UBound(assetnames)
+                    If Not IsNothing(pt) Then Marshal.ReleaseComObject(pt) : pt = Nothing
                     pt = SerColl.Item(3).Points(i + 1)
                     pt.DataLabel.Text = assetnames(i)
                     pt.DataLabel.Format.TextFrame2.TextRange.Font.Fill.ForeColor.RGB = AssetColor
@@ -250,10 +259,17 @@ Partial Public Class AddinModule
         Finally
 
             ' Runs even if a step above throws, so these COM references are always released.
+            If Not IsNothing(pt) Then Marshal.ReleaseComObject(pt)
+            If Not IsNothing(ser) Then Marshal.ReleaseComObject(ser)
+            If Not IsNothing(SerColl) Then Marshal.ReleaseComObject(SerColl)
             If Not IsNothing(key) Then Marshal.ReleaseComObject(key)
             If Not IsNothing(val) Then Marshal.ReleaseComObject(val)
             If Not IsNothing(ChartTitle) Then Marshal.ReleaseComObject(ChartTitle)
             If Not IsNothing(WSChart) Then Marshal.ReleaseComObject(WSChart)
+            If Not IsNothing(WSChartObj) Then Marshal.ReleaseComObject(WSChartObj)
+            If Not IsNothing(WSChartObjs) Then Marshal.ReleaseComObject(WSChartObjs)
+            If Not IsNothing(WS) Then Marshal.ReleaseComObject(WS)
+            If Not IsNothing(RNG) Then Marshal.ReleaseComObject(RNG)
         End Try
 
 
