@@ -61,7 +61,7 @@ Partial Public Class AddinModule
         End If
 
         ' An exception anywhere in the layout stops it at that step. Cells already written stay on
-        ' the sheet, the Catch below discards the exception and the caller receives no signal. The
+        ' the sheet, and the Catch below passes the exception on to the caller. The
         ' Finally block still releases the COM references.
         Try
             ' Application.Cells refers to the active sheet, so this fails when no worksheet is
@@ -1584,6 +1584,7 @@ Partial Public Class AddinModule
             End Select
 
         Catch ex As Exception
+            Throw
 
         Finally
             ' ReleaseComObject throws on Nothing, hence the checks. Releasing the wrappers held in
