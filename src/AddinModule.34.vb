@@ -50,7 +50,8 @@ Partial Public Class AddinModule
             If LeftButtonState Then
                 Global.SAFE.SAFETaskPane.aTimer.Enabled = False
                 Global.SAFE.SAFETaskPane.aTimer.Stop()
-                PreviousCaixaDeTexto.Delete()
+                If Not IsNothing(PreviousCaixaDeTexto) Then PreviousCaixaDeTexto.Delete()
+                PreviousCaixaDeTexto = Nothing
                 SetExcelCalculationToPrevious()
             End If
         Catch
