@@ -172,11 +172,11 @@ Partial Public Class AddinModule
                                 ' colorindex is an Integer, so the Double result is rounded to
                                 ' nearest even, not truncated. For example, min 10, max 20 and
                                 ' value 15 give 0.5 * 49 = 24.5, which becomes 24.
-                                colorindex = (f - xlMinValue) / (xlMaxValue - xlMinValue) * (NumberOfColorsInPalette - 1)
+                                colorindex = If(xlMaxValue = xlMinValue, 0.0, (f - xlMinValue) / (xlMaxValue - xlMinValue) * (NumberOfColorsInPalette - 1))
                             End If
 
                             If FormatString = "centered standard normal" And SequenceOrQualitativeOrDivergent <> "Divergent" Then
-                                Dim f As Double = Math.Abs((CurrentCellValue - xlAvValue) / xlSvValue)
+                                Dim f As Double = If(xlMaxValue = xlMinValue, 0.0, Math.Abs((CurrentCellValue - xlAvValue) / xlSvValue))
                                 Dim f3 As Double = f / 3
                                 ' Maps 0 to 3 standard deviations from the mean onto the palette,
                                 ' ignoring sign. For example, 1.5 SD gives 0.5 * 50 = 25. Anything
@@ -191,13 +191,13 @@ Partial Public Class AddinModule
                                 ' mean 2 give f2 = 8. A value of 10 gives 50, which is clamped to
                                 ' 49.
                                 Dim f2 As Double = Math.Max(xlMaxValue - xlAvValue, xlAvValue - xlMinValue)
-                                Dim f3 As Double = f / f2
+                                Dim f3 As Double = If(xlMaxValue = xlMinValue, 0.0, f / f2)
                                 colorindex = f3 * NumberOfColorsInPalette
                             End If
 
                             If FormatString = "centered standard normal" And SequenceOrQualitativeOrDivergent = "Divergent" Then
                                 If CurrentCellValue - xlAvValue >= 0 Then
-                                    Dim f As Double = Math.Abs((CurrentCellValue - xlAvValue) / xlSvValue)
+                                    Dim f As Double = If(xlMaxValue = xlMinValue, 0.0, Math.Abs((CurrentCellValue - xlAvValue) / xlSvValue))
                                     Dim f3 As Double = f / 3
                                     ' In Divergent mode the palette is split at its middle entry
                                     ' 25. Values at or above the mean go up from 25 and values
@@ -206,7 +206,7 @@ Partial Public Class AddinModule
                                     ' 12.5, which rounds to 12.
                                     colorindex = f3 * (NumberOfColorsInPalette / 2) + (NumberOfColorsInPalette / 2)
                                 Else
-                                    Dim f As Double = Math.Abs((CurrentCellValue - xlAvValue) / xlSvValue)
+                                    Dim f As Double = If(xlMaxValue = xlMinValue, 0.0, Math.Abs((CurrentCellValue - xlAvValue) / xlSvValue))
                                     Dim f3 As Double = f / 3
                                     colorindex = (NumberOfColorsInPalette / 2) - (f3 * (NumberOfColorsInPalette / 2))
                                 End If
@@ -216,12 +216,12 @@ Partial Public Class AddinModule
                                 If CurrentCellValue - xlAvValue >= 0 Then
                                     Dim f As Double = Math.Abs(CurrentCellValue - xlAvValue)
                                     Dim f2 As Double = Math.Max(xlMaxValue - xlAvValue, xlAvValue - xlMinValue)
-                                    Dim f3 As Double = f / f2
+                                    Dim f3 As Double = If(xlMaxValue = xlMinValue, 0.0, f / f2)
                                     colorindex = f3 * (NumberOfColorsInPalette / 2) + (NumberOfColorsInPalette / 2)
                                 Else
                                     Dim f As Double = Math.Abs(CurrentCellValue - xlAvValue)
                                     Dim f2 As Double = Math.Max(xlMaxValue - xlAvValue, xlAvValue - xlMinValue)
-                                    Dim f3 As Double = f / f2
+                                    Dim f3 As Double = If(xlMaxValue = xlMinValue, 0.0, f / f2)
                                     colorindex = ((NumberOfColorsInPalette / 2) - (f3 * (NumberOfColorsInPalette / 2)))
                                 End If
                             End If
@@ -277,6 +277,10 @@ Partial Public Class AddinModule
                 lineFormat = SeriesFormat.Line
                 colorFormat = lineFormat.ForeColor
                 colorFormat.RGB = RGB(colors(si - 1, 0), colors(si - 1, 1), colors(si - 1, 2))
+                Marshal.ReleaseComObject(colorFormat) : colorFormat = Nothing
+                Marshal.ReleaseComObject(lineFormat) : lineFormat = Nothing
+                Marshal.ReleaseComObject(SeriesFormat) : SeriesFormat = Nothing
+                Marshal.ReleaseComObject(SeriesObject) : SeriesObject = Nothing
             Next
 
 

@@ -131,6 +131,11 @@ Public Class GeneralToolsTests
         Choose("ComboBoxApplyFormat", "Selected cells (uniform)", "BtnApplyFormat")
         Assert.Equal(RGB(247, 251, 255), Sheet.Range("A1").Interior.Color)
         Assert.Equal(RGB(8, 48, 107), Sheet.Range("A3").Interior.Color)
+        ' Cells that all hold one value take the first colour.
+        Sheet.Range("H1:H2").Value = 7
+        Sheet.Range("H1:H2").Select()
+        Choose("ComboBoxApplyFormat", "Selected cells (uniform)", "BtnApplyFormat")
+        Assert.Equal(RGB(247, 251, 255), Sheet.Range("H2").Interior.Color)
     End Sub
 
     <Fact>
