@@ -39,6 +39,10 @@ Partial Public Class AddinModule
                 seriesfill = serieFormat.Fill
                 serieforecolor = seriesfill.ForeColor
                 serieforecolor.RGB = RGB(ColorsInPalette2(i - 1, 0), ColorsInPalette2(i - 1, 1), ColorsInPalette2(i - 1, 2))
+                If Not IsNothing(serieforecolor) Then Marshal.ReleaseComObject(serieforecolor) : serieforecolor = Nothing
+                If Not IsNothing(seriesfill) Then Marshal.ReleaseComObject(seriesfill) : seriesfill = Nothing
+                If Not IsNothing(serieFormat) Then Marshal.ReleaseComObject(serieFormat) : serieFormat = Nothing
+                If Not IsNothing(series) Then Marshal.ReleaseComObject(series) : series = Nothing
             Next
         Catch ex As Exception
         Finally
@@ -80,10 +84,10 @@ Partial Public Class AddinModule
         numberofcolorsInrange = 50
         c = ExcelApp.ActiveChart
         Try
-            ' The series number is read as the second character of the selection text, so only one
-            ' digit is taken.
+            ' The series number is read from the digits that follow the first character of the
+            ' selection text.
             rng = ExcelApp.ExecuteExcel4Macro("Selection()")
-            NbImmediateserie = Mid(rng, 2, 1)
+            NbImmediateserie = Val(Mid(rng, 2))
             sc = DirectCast(c.SeriesCollection(), Excel.SeriesCollection)
             Dim ColorsInPalette2 = XLLContainer.sGetColorPalette(SequenceOrQualitativeOrDivergent, PaletteName, numberofcolorsInrange)
             serie1 = 0
@@ -115,12 +119,11 @@ Partial Public Class AddinModule
                 numberofcolorsInrange = 50
                 For j = 1 To serie1
                     ' Maps min..max linearly onto 0..49, e.g. min 0, max 10, value 5 gives 24.5,
-                    ' which rounds to 24 when stored in the Integer. If all values are equal, 0/0
-                    ' gives NaN, the Integer assignment throws, and the outer Catch ends
-                    ' colouring.
-                    If FormatString = "uniform" Then serieColorindex = ((ar(j) - Minv) / (maxv - Minv)) * (numberofcolorsInrange - 1)
+                    ' which rounds to 24 when stored in the Integer. If all values are equal,
+                    ' every point takes the first colour.
+                    If FormatString = "uniform" Then serieColorindex = If(maxv = Minv, 0.0, ((ar(j) - Minv) / (maxv - Minv)) * (numberofcolorsInrange - 1))
                     If FormatString = "centered standard normal" And SequenceOrQualitativeOrDivergent <> "Divergent" Then
-                        Deviation = Math.Abs((ar(j) - MeanValue) / seriesValue)
+                        Deviation = If(maxv = Minv, 0.0, Math.Abs((ar(j) - MeanValue) / seriesValue))
                         ' Three standard deviations span the whole palette, e.g. z = 1.5 gives
                         ' index 25. Larger distances are clamped below.
                         serieColorindex = (Deviation / 3) * numberofcolorsInrange
@@ -130,17 +133,17 @@ Partial Public Class AddinModule
                         ' Scales by the larger distance from the mean to either end, so the
                         ' farthest value reaches the top of the palette.
                         tmp1 = Math.Max(maxv - MeanValue, MeanValue - Minv)
-                        serieColorindex = (Deviation / tmp1) * numberofcolorsInrange
+                        serieColorindex = If(maxv = Minv, 0.0, Deviation / tmp1) * numberofcolorsInrange
                     End If
                     If FormatString = "centered standard normal" And SequenceOrQualitativeOrDivergent = "Divergent" Then
                         tmp2 = ar(j)
                         If tmp2 - MeanValue >= 0 Then
-                            Deviation = Math.Abs((tmp2 - MeanValue) / seriesValue)
+                            Deviation = If(maxv = Minv, 0.0, Math.Abs((tmp2 - MeanValue) / seriesValue))
                             ' In divergent palettes the mean sits at index 25. Plus three
                             ' deviations reaches 50 (clamped to 49) and minus three reaches 0.
                             serieColorindex = (Deviation / 3) * (numberofcolorsInrange / 2) + (numberofcolorsInrange / 2)
                         Else
-                            Deviation = Math.Abs((tmp2 - MeanValue) / seriesValue)
+                            Deviation = If(maxv = Minv, 0.0, Math.Abs((tmp2 - MeanValue) / seriesValue))
                             serieColorindex = (numberofcolorsInrange / 2) - (Deviation / 3) * (numberofcolorsInrange / 2)
                         End If
                     End If
@@ -149,11 +152,11 @@ Partial Public Class AddinModule
                         If tmp2 - MeanValue >= 0 Then
                             Deviation = Math.Abs(tmp2 - MeanValue)
                             tmp1 = Math.Max(maxv - MeanValue, MeanValue - Minv)
-                            serieColorindex = (Deviation / tmp1) * (numberofcolorsInrange / 2) + (numberofcolorsInrange / 2)
+                            serieColorindex = If(maxv = Minv, 0.0, Deviation / tmp1) * (numberofcolorsInrange / 2) + (numberofcolorsInrange / 2)
                         Else
                             Deviation = Math.Abs(tmp2 - MeanValue)
                             tmp1 = Math.Max(maxv - MeanValue, MeanValue - Minv)
-                            serieColorindex = (numberofcolorsInrange / 2) - (Deviation / tmp1) * (numberofcolorsInrange / 2)
+                            serieColorindex = (numberofcolorsInrange / 2) - If(maxv = Minv, 0.0, Deviation / tmp1) * (numberofcolorsInrange / 2)
                         End If
                     End If
                     ' Keeps the index inside the 50 palette rows (0..49). Values past the scaled
