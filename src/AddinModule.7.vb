@@ -42,8 +42,7 @@ Partial Public Class AddinModule
         dependent_vars(2) = "Geometric mean reversion"
         dependent_vars(3) = "Geometric curve reversion"
 
-        ' Any exception is swallowed. Cells already written stay on the sheet, and the caller
-        ' gets no error.
+        ' Any exception is passed on to the caller. Cells already written stay on the sheet.
         Try
 
             ' Every later Offset is measured from the cell this resolves to.
@@ -528,6 +527,8 @@ Partial Public Class AddinModule
             End Select
 
         Catch
+
+            Throw
 
         Finally
 
