@@ -447,6 +447,11 @@ Partial Public Class AddinModule
             LabelSimulations2.Hide()
             LabelSimulationsTimer.Hide()
             LabelSimulations1.Text = "Aborted!"
+            For i = 0 To 99
+                If Not IsNothing(ArrayRange(i)) Then
+                    Marshal.ReleaseComObject(ArrayRange(i))
+                End If
+            Next
             Exit Sub
         End If
         For i = 0 To 99
@@ -481,12 +486,13 @@ ErrHandler:
         Dim histog As Double(,) = Nothing
         Dim x As Double, y As Double
         ' With no data passed in, the histogram is built from the stored run between FromSample
-        ' and ToSample. Errors are swallowed here.
+        ' and ToSample. An error there ends the plot and leaves the chart as it was.
         If IsNothing(HistogramData) Then
             Try
                 histog = cGetSimulationsHistogram(sim, row, col, FromSample, ToSample)
                 maxIndex = UBound(histog)
             Catch ex As Exception
+                Exit Sub
             End Try
         End If
         If Not IsNothing(HistogramData) Then
