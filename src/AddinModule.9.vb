@@ -56,7 +56,7 @@ Partial Public Class AddinModule
                 DataSize = UBound(SampleData2, 1)
 
             Catch ex As Exception
-
+                Throw
             End Try
 
 
@@ -88,7 +88,7 @@ Partial Public Class AddinModule
 
         ' Marker alpha falls as the sample count grows. With 1000 samples DataSize is 999, Log10
         ' rounds to 3, and alpha is 255 - 90 = 165.
-        Dim transparency As Integer = 255 - System.Math.Round(System.Math.Log10(DataSize), 0) * 30
+        Dim transparency As Integer = 255 - System.Math.Round(System.Math.Log10(System.Math.Max(DataSize, 1)), 0) * 30
         Graph.Series(0).MarkerStyle = DataVisualization.Charting.MarkerStyle.Circle
         Graph.Series(0).MarkerColor = Color.FromArgb(transparency, 0, 0, 0)
         Graph.Series(0).MarkerBorderColor = PointColor
@@ -138,7 +138,7 @@ Partial Public Class AddinModule
                 DataSize = UBound(SampleData2, 1)
 
             Catch ex As Exception
-
+                Throw
             End Try
 
 
@@ -226,7 +226,7 @@ Partial Public Class AddinModule
             DataSizeCol = UBound(SampleData2, 2)
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -284,7 +284,7 @@ Partial Public Class AddinModule
         Next
 
 
-        Dim transparency As Integer = 255 - System.Math.Round(System.Math.Log10(DataSizeRow), 0) * 30
+        Dim transparency As Integer = 255 - System.Math.Round(System.Math.Log10(System.Math.Max(DataSizeRow, 1)), 0) * 30
         Graph.Series(2).MarkerStyle = DataVisualization.Charting.MarkerStyle.Circle
         Graph.Series(2).MarkerColor = Color.FromArgb(transparency, 0, 0, 0)
         Graph.Series(2).MarkerBorderColor = PointColor
@@ -333,7 +333,7 @@ Partial Public Class AddinModule
                 DataSize = UBound(SampleData2, 1)
 
             Catch ex As Exception
-
+                Throw
             End Try
 
         End If
