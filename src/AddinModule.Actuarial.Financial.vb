@@ -661,9 +661,9 @@ Partial Public Class AddinModule
                     ' This must run after FormulaArray and on the same block. Replace edits the
                     ' formula as the user would type it, so the spliced arguments are joined with
                     ' the separator from the Excel options, not with commas. What includes the
-                    ' quotes, so they disappear with the placeholder. No LookAt or MatchCase is
-                    ' passed, so the settings of the last Find or Replace in the session apply.
-                    rngOutput.Replace(What:="""formulapartII""", _
+                    ' quotes, so they disappear with the placeholder. LookAt and MatchCase are
+                    ' passed, so the settings of the last Find or Replace in the session do not apply.
+                    rngOutput.Replace(What:="""formulapartII""", LookAt:=Excel.XlLookAt.xlPart, MatchCase:=False, _
                                       Replacement:=strTBNormLifeAddress _
                                                 & strformulaSeparator _
                                                 & strTBDisabledLifeAddress _
@@ -857,7 +857,7 @@ Partial Public Class AddinModule
                     ' This is the same splice as in the net salary case, with the extra worker
                     ' contribution placed before the conversion rate. The position of each address
                     ' in this list fixes which trailing parameter it fills.
-                    rngOutput.Replace(What:="""formulapartII""", _
+                    rngOutput.Replace(What:="""formulapartII""", LookAt:=Excel.XlLookAt.xlPart, MatchCase:=False, _
                                       Replacement:=strTBNormLifeAddress _
                                                 & strformulaSeparator _
                                                 & strTBDisabledLifeAddress _
