@@ -46,8 +46,8 @@ Partial Public Class AddinModule
             ' At alpha 50, the tint for the smallest and largest points is much fainter than the
             ' box plot color.
             Dim highlightColor As Color = Color.FromArgb(50, baseColor)
-            ' Both collections are emptied before rebuilding. The names "AREA", "DataSeries1" to
-            ' "DataSeries30" and "BoxPlotSeries" are added again below, and the chart collections
+            ' Both collections are emptied before rebuilding. The names "AREA", "DataSeries1"
+            ' onward and "BoxPlotSeries" are added again below, and the chart collections
             ' reject a second item with a name already present.
             Graph.ChartAreas.Clear()
             Graph.Series.Clear()
@@ -1226,7 +1226,7 @@ Partial Public Class AddinModule
                 End If
             End If
             ' Column 30: data from values column 29, points between 29.7 and 30.3. This is the
-            ' last column that gets points.
+            ' last unrolled column; any later columns run the same steps in the loop below.
             j1 = 30
             If (j1 <= valuesN2 + 1) Then
                 largeValIndex = 0
@@ -1264,6 +1264,42 @@ Partial Public Class AddinModule
                     dataSeriesToAdd.Points(largeValIndex).Color = highlightColor
                 End If
             End If
+            For j1 = 31 To valuesN2 + 1
+                largeValIndex = 0
+                largeValBV = Double.MinValue
+                smallValBV = Double.MaxValue
+                Dim dataSeriesToAdd As New Series("DataSeries" + CStr(j1))
+                dataSeriesToAdd.ChartType = DataVisualization.Charting.SeriesChartType.Point
+                dataSeriesToAdd.ChartArea = "AREA"
+                Graph.Series.Add(dataSeriesToAdd)
+                If (valuesN2Interval(j1 - 1)) Then
+                    t1 = 0
+                    Do While (t1 <= valuesN1)
+                        Dim xvalue As Double = j1 - 0.3 + 0.6 * Rnd()
+                        Dim yvalue As Object
+                        If (XLLModule1.XLLContainer.sIsExcelDefaultMissingValue(values(t1, j1 - 1))) Then
+                            yvalue = DBNull.Value
+                        Else
+                            yvalue = values(t1, j1 - 1)
+                            If (yvalue > largeValBV) Then
+                                largeValIndex = t1
+                                largeValBV = yvalue
+                            End If
+                            If (yvalue < smallValBV) Then
+                                smallValIndex = t1
+                                smallValBV = yvalue
+                            End If
+                        End If
+                        dataSeriesToAdd.Points.AddXY(xvalue, yvalue)
+                        t1 = t1 + 1
+                    Loop
+                    dataSeriesToAdd.Color = Color.White
+                    dataSeriesToAdd.MarkerSize = 4
+                    dataSeriesToAdd.MarkerStyle = DataVisualization.Charting.MarkerStyle.Circle
+                    dataSeriesToAdd.Points(smallValIndex).Color = highlightColor
+                    dataSeriesToAdd.Points(largeValIndex).Color = highlightColor
+                End If
+            Next
             ' The box plot adds no points of its own. It computes one box per series named in its
             ' "BoxPlotSeries" attribute and places them at x = 1, 2, and so on, in list order.
             ' That lines each box up with the point column at the same j1.
@@ -1275,7 +1311,7 @@ Partial Public Class AddinModule
             Graph.Series("BoxPlotSeries").Color = shadowColor
             ' valuesN2 + 1 is the number of season columns. The list always runs from DataSeries1
             ' to that count, including empty columns, because each of those series was added
-            ' above. Only counts 1 to 30 have a Case, which matches the 30 point blocks above.
+            ' above. Counts 1 to 30 have their own Case, and larger counts build the list in the last Case.
             Select Case valuesN2 + 1
                 ' The attribute key and the series name are both "BoxPlotSeries". The first index
                 ' picks the series and the second sets its custom attribute.
@@ -1309,6 +1345,12 @@ Partial Public Class AddinModule
                 Case 28 : Graph.Series("BoxPlotSeries")("BoxPlotSeries") = "DataSeries1;DataSeries2;DataSeries3;DataSeries4;DataSeries5;DataSeries6;DataSeries7;DataSeries8;DataSeries9;DataSeries10;DataSeries11;DataSeries12;DataSeries13;DataSeries14;DataSeries15;DataSeries16;DataSeries17;DataSeries18;DataSeries19;DataSeries20;DataSeries21;DataSeries22;DataSeries23;DataSeries24;DataSeries25;DataSeries26;DataSeries27;DataSeries28"
                 Case 29 : Graph.Series("BoxPlotSeries")("BoxPlotSeries") = "DataSeries1;DataSeries2;DataSeries3;DataSeries4;DataSeries5;DataSeries6;DataSeries7;DataSeries8;DataSeries9;DataSeries10;DataSeries11;DataSeries12;DataSeries13;DataSeries14;DataSeries15;DataSeries16;DataSeries17;DataSeries18;DataSeries19;DataSeries20;DataSeries21;DataSeries22;DataSeries23;DataSeries24;DataSeries25;DataSeries26;DataSeries27;DataSeries28;DataSeries29"
                 Case 30 : Graph.Series("BoxPlotSeries")("BoxPlotSeries") = "DataSeries1;DataSeries2;DataSeries3;DataSeries4;DataSeries5;DataSeries6;DataSeries7;DataSeries8;DataSeries9;DataSeries10;DataSeries11;DataSeries12;DataSeries13;DataSeries14;DataSeries15;DataSeries16;DataSeries17;DataSeries18;DataSeries19;DataSeries20;DataSeries21;DataSeries22;DataSeries23;DataSeries24;DataSeries25;DataSeries26;DataSeries27;DataSeries28;DataSeries29;DataSeries30"
+                Case Is > 30
+                    Dim boxPlotNames(valuesN2) As String
+                    For jb = 0 To valuesN2
+                        boxPlotNames(jb) = "DataSeries" + CStr(jb + 1)
+                    Next
+                    Graph.Series("BoxPlotSeries")("BoxPlotSeries") = String.Join(";", boxPlotNames)
             End Select
             ' With an interval of 1, one grid line and label fall on each whole x, which are the
             ' centres of the season columns.
