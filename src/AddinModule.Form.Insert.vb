@@ -31,7 +31,7 @@ Partial Public Class AddinModule
         Dim StrParameter1 As String = vbNullString, StrParameter2 As String = vbNullString, StrParameter3 As String = vbNullString, StrParameter4 As String = vbNullString
         Dim FinalCell As Range = Nothing, FinalCell2 As Range = Nothing
         ' Any exception stops the block at the failing step. Cells already written stay as they
-        ' are, and nothing is reported to the caller.
+        ' are, and the error message is shown to the user.
         Try
             WorkRange = cGetRangeFullAddress(Rangeaddress)
             ' Every offset below is taken from this single cell, so a multi-cell selection still
@@ -844,7 +844,7 @@ Partial Public Class AddinModule
 
                     WorkRange.Value = "Wald random:"
                     WorkRange = WorkRange.Offset(0, 1)
-                    WorkRange.Formula = "=sRAND_Wald(" & StrParameter1 & "," & StrParameter2 & ")"
+                    WorkRange.Formula = "=sRAND_Wald(" & StrParameter1 & ")"
                 ' The three-parameter pattern is the same as Gamma and Loglogistic: shape, scale,
                 ' location in rows 1 to 3.
                 Case "Weibull"
@@ -872,7 +872,8 @@ Partial Public Class AddinModule
 
 
             End Select
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
         Finally
             ' Each variable holds only the last range assigned to it, so these calls release the
             ' COM references still held at exit. They run whether the block completed or the Catch
