@@ -63,7 +63,7 @@ Partial Public Class AddinModule
                                      "Pension situation binary vectors",
                                      "Pension cash flows",
                                      "Pension liability"}
-        ' An exception stops the template part-way without a message. Cells already written stay
+        ' An exception stops the template part-way and is passed on to the caller. Cells already written stay
         ' on the sheet, and Finally still releases the ranges.
         Try
             ' Every template cell is placed by Offset from xRng, so all row and column numbers
@@ -767,7 +767,7 @@ Partial Public Class AddinModule
                                     xSecondChildAge & Separator & xThirdChildAge & Separator & xFourthChildAge & Separator &
                                     xFifthChildAge & Separator & xExtraWorkerContribution & Separator &
                                     xConversionFactorRetirement & Separator &
-                                    xConversionFactorDisabled)
+                                    xConversionFactorDisabled, LookAt:=Excel.XlLookAt.xlPart, MatchCase:=False)
                 Case "Pension (liability)"
 
                     RangeStart = ExcelApp.Cells(131, 13)
@@ -994,6 +994,7 @@ Partial Public Class AddinModule
             End Select
 
         Catch
+            Throw
         Finally
             ' Releases the COM wrappers still held in these variables, so Excel objects are not
             ' kept alive until garbage collection.
