@@ -349,13 +349,16 @@ Partial Public Class AddinModule
 
 
         ' This runs on every path, including the wrong path depth and swallowed errors. It
-        ' releases the anchor and whichever range vExcelRange refers to last.
+        ' releases the anchor and whichever range vExcelRange refers to last, then collects the
+        ' intermediate ranges and fonts that are no longer referenced.
         If Not IsNothing(vTxtRange) Then
             Marshal.ReleaseComObject(vTxtRange)
         End If
         If Not IsNothing(vExcelRange) Then
             Marshal.ReleaseComObject(vExcelRange)
         End If
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
 
     End Sub
 
