@@ -13,12 +13,13 @@ Partial Public Class XLLModule1
 #Region "Discrete Uniform"
 
         ''' <summary>
-        ''' Any x from min to max inclusive, whole or not, gets 1/(max - min + 1). With min 1 and
+        ''' Any whole x from min to max inclusive gets 1/(max - min + 1). With min 1 and
         ''' max 6 that is 1/6. "/" divides as Double, so integer bounds do not truncate this to 0.
         ''' </summary>
         Public Shared Function sPDF_DiscreteUniform(ByVal x As Double, ByVal min As Integer, ByVal max As Integer)
             If x < min Then Return 0
             If x > max Then Return 0
+            If x <> Math.Floor(x) Then Return 0
             Return 1 / (max - min + 1)
         End Function
 
@@ -32,9 +33,9 @@ Partial Public Class XLLModule1
 
         Public Shared Function sINV_DiscreteUniform(ByVal probability As Double, ByVal min As Integer, ByVal max As Integer)
             ' Each outcome covers a band of width 1/n in probability. With min 1 and max 6, a
-            ' probability of 0.5 gives Floor(0.5 * 6) + 1 = 4.
-            Dim Metric As Double = 1 / (max - min + 1)
-            Return Math.Floor(probability / Metric) + min
+            ' probability of 0.5 gives Ceiling(0.5 * 6) + 1 - 1 = 3.
+            Dim Metric As Double = max - min + 1
+            Return Math.Max(min, Math.Ceiling(probability * Metric) + min - 1)
         End Function
 
         Public Shared Function sRAND_DiscreteUniform(ByVal min As Integer, ByVal max As Integer, Optional ByVal UniformRandom As Object = &H73DC95AF5256BDD0L) As Object
