@@ -529,7 +529,7 @@ Partial Public Class XLLModule1
             End If
 
             'Compute mean increment
-            MeanIncrement = (LastPointMeanCalculated - MVPerformance) / NumberOfFrontierPoints
+            MeanIncrement = (LastPointMeanCalculated - MVPerformance) / NumberofPoints
 
             Dim EfficientFrontier(NumberofPoints, N) As Double
 
@@ -544,10 +544,10 @@ Partial Public Class XLLModule1
             TargetReturn = sPortfolio_Mean(Mean, MinimumVariancePortfolio)
             For i As Integer = 1 To NumberofPoints
 
-                ' The increment divides by NumberOfFrontierPoints, not by NumberofPoints, so the
-                ' last row stops one step short of LastPointMeanCalculated. For example, 50
-                ' points, a minimum-variance mean of 0.04 and a last mean of 0.14 give steps of
-                ' 0.002, and the last row targets 0.138.
+                ' The increment divides by NumberofPoints, the number of intervals, so the last
+                ' row reaches LastPointMeanCalculated. For example, 50 points, a minimum-variance
+                ' mean of 0.04 and a last mean of 0.14 give steps of 0.1 / 49, and the last row
+                ' targets 0.14.
                 TargetReturn = TargetReturn + MeanIncrement
 
                 MeanVariancePortfolio = (sPortfolio_Markowitz(TargetReturn, Mean, Covariance, LongOnly))

@@ -116,10 +116,9 @@ Partial Public Class XLLModule1
             End If
 
             Dim Increment As Double
-            ' Dividing by the point count, not the interval count, leaves the last row one
-            ' increment below the top. For example, 50 points from 0.01 to 0.06 give an increment
-            ' of 0.001 and a last target of 0.059.
-            Increment = CType((MaximumRiskReturn - MinimumRiskReturn) / NumberOfFrontierPoints, Double)
+            ' Dividing by the interval count lets the last row reach the top. For example, 50
+            ' points from 0.01 to 0.06 give an increment of 0.05 / 49 and a last target of 0.06.
+            Increment = CType((MaximumRiskReturn - MinimumRiskReturn) / NumberOfIntervals, Double)
 
             Dim result(,) As Double
 

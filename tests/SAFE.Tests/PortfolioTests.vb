@@ -25,6 +25,17 @@ Public Class PortfolioTests
         Assert.Equal(w2, CDbl(w(1, 2)), 0.000001)
     End Sub
 
+    ' Efficient frontier of three points from the minimum-variance mean 0.15 (w = (0.5, 0.5)) to the last mean 0.2: targets
+    ' 0.175 and 0.2 give w = 10 t (0.1, 0.2) + (1 - 20 t) = (0.25, 0.75) and (0, 1). Mean-CVaR frontier of three points from the
+    ' least-CVaR mean 0.01 (riskless) to 0.05: the mean 0.01 + 0.04 w2 gives w2 = 0, 0.5, 1.
+    <Fact>
+    Public Sub EfficientFrontier()
+        Dim e = F.CalcArray("DA13:DB15", "=sPortfolio_EfficientFrontierMarkowitz(DA1:DB1,DA2:DB3,FALSE,3,0.2)")
+        Assert.Equal({0.5, 0.5, 0.25, 0.75, 0.0, 1.0}, {e(1, 1), e(1, 2), e(2, 1), e(2, 2), e(3, 1), e(3, 2)}.Select(Function(x) Math.Round(CDbl(x), 9)))
+        Dim c = F.CalcArray("DA16:DB18", "=sPortfolio_EfficientFrontierMeanCVaR(0.05,DC1:DD4,TRUE,3,0.05)")
+        Assert.Equal({0.0, 0.5, 1.0}, {c(1, 2), c(2, 2), c(3, 2)}.Select(Function(x) Math.Round(CDbl(x), 9)))
+    End Sub
+
     ' S = diag(0.04, 0.09), w = (0.5, 0.5), tau = 1/10, delta = 2: Pi = delta S w = (0.04, 0.09). Absolute view r1 = 0.1 with
     ' Omega = tau S11: r1 = (0.04 + 0.1)/2 = 0.07, r2 unchanged. Relative view r1 - r2 = 0.05: Pi + tau S P' (0.05 - P Pi) / 0.026
     ' = (0.04 + 0.004 * 3.846, 0.09 - 0.009 * 3.846) = (0.0553846, 0.0553846).
@@ -36,13 +47,14 @@ Public Class PortfolioTests
         Assert.Equal({0.07, 0.09, 0.0553846, 0.0553846}, {a(1, 1), a(1, 2), r(1, 1), r(1, 2)}.Select(Function(x) Math.Round(CDbl(x), 7)))
     End Sub
 
-    ' -exp(-2.2) + exp(-2); 2^-2 / -2; ln(1 + 0.5); 0.5 - 2/2 * 0.5^2; -3 * 0.5^0.5.
+    ' -exp(-2.2) + exp(-2); 2^-2 / -2; ln(1 + 0.5); 0.5 - 2/2 * 0.5^2; -3 * 0.5^0.5; above the target 2 * 0.5^0.5.
     <Theory>
     <InlineData("sPortfolio_UtilityFunction_Exponential(0.1,""return"",2)", 0.0245321249)>
     <InlineData("sPortfolio_UtilityFunction_Power(2,""wealth"",3)", -0.125)>
     <InlineData("sPortfolio_UtilityFunction_GeneralizedLog(1,""wealth"",0.5)", 0.4054651081)>
     <InlineData("sPortfolio_UtilityFunction_QuadraticKinkedDownside(0.5,""wealth"",1,2)", 0.25)>
     <InlineData("sPortfolio_UtilityFunction_ProspectTheory(0.5,""wealth"",1,2,3,0.5,0.5)", -2.1213203436)>
+    <InlineData("sPortfolio_UtilityFunction_ProspectTheory(1.5,""wealth"",1,2,3,0.5,0.5)", 1.4142135624)>
     Public Sub Utility(formula As String, expected As Double)
         Assert.Equal(expected, CDbl(F.Calc("=" & formula)), 0.000000001)
     End Sub
