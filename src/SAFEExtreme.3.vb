@@ -17,11 +17,11 @@ Partial Module SAFEExtreme
         myOptimizer.ObjectiveFunction =
         Function(p)
             ' Non-positive degrees of freedom are never passed to the likelihood. The objective is
-            ' a flat 0 there.
+            ' a flat Single.MinValue there, the worst score.
             If p <= 0 Then
-                Return 0
+                Return Single.MinValue
             Else
-                Return -xLOGLIK_ChiSquare(data, p)
+                Return xLOGLIK_ChiSquare(data, p)
             End If
         End Function
         myOptimizer.ExtremumType = ExtremumType.Maximum
@@ -71,10 +71,9 @@ Partial Module SAFEExtreme
 
         If parameters(0) < 0 Then
             parameters(0) = parameters(0) * -1
-            ' A negative parameter is evaluated at its absolute value, and every log term is then
-            ' scaled by 1.1. When the log-densities are negative, this lowers the total, so a
-            ' mirrored point scores below its positive twin and the search is pushed back to
-            ' positive values.
+            ' A negative parameter is evaluated at its absolute value, and the total is then
+            ' lowered by a tenth of its size, so a mirrored point scores below its positive twin
+            ' and the search is pushed back to positive values.
             aux2 = 1.1
         End If
         If parameters(1) < 0 Then
@@ -93,13 +92,14 @@ Partial Module SAFEExtreme
                     xLOGLIK_Erlang = Single.MinValue
                     Exit Function
                 End If
-                soma = soma + (Math.Log(aux) * aux2)
+                soma = soma + Math.Log(aux)
             Catch
                 xLOGLIK_Erlang = Single.MinValue
                 Exit Function
             End Try
         Next
 
+        If aux2 <> 1 Then soma -= Math.Abs(soma) * (aux2 - 1)
         xLOGLIK_Erlang = soma
 
     End Function
@@ -191,9 +191,10 @@ Partial Module SAFEExtreme
                 xLOGLIK_Exponential = Single.MinValue
                 Exit Function
             End If
-            soma = soma + (Math.Log(aux) * aux2)
+            soma = soma + Math.Log(aux)
         Next
 
+        If aux2 <> 1 Then soma -= Math.Abs(soma) * (aux2 - 1)
         xLOGLIK_Exponential = soma
 
     End Function
@@ -220,13 +221,14 @@ Partial Module SAFEExtreme
                     xLOGLIK_F = Single.MinValue
                     Exit Function
                 End If
-                soma = soma + (Math.Log(aux) * aux2)
+                soma = soma + Math.Log(aux)
             Catch
                 xLOGLIK_F = Single.MinValue
                 Exit Function
             End Try
         Next
 
+        If aux2 <> 1 Then soma -= Math.Abs(soma) * (aux2 - 1)
         xLOGLIK_F = soma
 
     End Function
@@ -301,13 +303,14 @@ Partial Module SAFEExtreme
                     xLOGLIK_Laplace = Single.MinValue
                     Exit Function
                 End If
-                soma = soma + (Math.Log(aux) * aux2)
+                soma = soma + Math.Log(aux)
             Catch
                 xLOGLIK_Laplace = Single.MinValue
                 Exit Function
             End Try
         Next
 
+        If aux2 <> 1 Then soma -= Math.Abs(soma) * (aux2 - 1)
         xLOGLIK_Laplace = soma
 
     End Function
@@ -373,13 +376,14 @@ Partial Module SAFEExtreme
                     xLOGLIK_Logistic = Single.MinValue
                     Exit Function
                 End If
-                soma = soma + (Math.Log(aux) * aux2)
+                soma = soma + Math.Log(aux)
             Catch
                 xLOGLIK_Logistic = Single.MinValue
                 Exit Function
             End Try
         Next
 
+        If aux2 <> 1 Then soma -= Math.Abs(soma) * (aux2 - 1)
         xLOGLIK_Logistic = soma
 
     End Function
@@ -434,10 +438,9 @@ Partial Module SAFEExtreme
         Dim soma As Double = 0
         Dim aux As Double
 
-        If parameters(0) < 1 Then
-            ' This reflects about 1 as 2 − p. Example: 0.4 becomes 1.6, so the first parameter is
-            ' never below 1 when the density is evaluated.
-            parameters(0) = 1 - parameters(0) + 1
+        If parameters(0) < 0 Then
+            ' A negative shape is evaluated at its absolute value. Example: -0.4 becomes 0.4.
+            parameters(0) = -parameters(0)
             aux2 = 1.1
         End If
 
@@ -448,13 +451,14 @@ Partial Module SAFEExtreme
                     xLOGLIK_InversePareto = Single.MinValue
                     Exit Function
                 End If
-                soma = soma + (Math.Log(aux) * aux2)
+                soma = soma + Math.Log(aux)
             Catch
                 xLOGLIK_InversePareto = Single.MinValue
                 Exit Function
             End Try
         Next
 
+        If aux2 <> 1 Then soma -= Math.Abs(soma) * (aux2 - 1)
         xLOGLIK_InversePareto = soma
 
     End Function
@@ -507,11 +511,11 @@ Partial Module SAFEExtreme
         Dim soma As Double = 0
         Dim aux As Double
 
-        If parameters(0) < 1 Then
+        If parameters(0) < 0 Then
             parameters(0) = -parameters(0)
             aux2 = 1.1
         End If
-        If parameters(1) < 1 Then
+        If parameters(1) < 0 Then
             parameters(1) = -parameters(1)
             aux2 = 1.1
         End If
@@ -523,13 +527,14 @@ Partial Module SAFEExtreme
                     xLOGLIK_InverseGamma = Single.MinValue
                     Exit Function
                 End If
-                soma = soma + (Math.Log(aux) * aux2)
+                soma = soma + Math.Log(aux)
             Catch
                 xLOGLIK_InverseGamma = Single.MinValue
                 Exit Function
             End Try
         Next
 
+        If aux2 <> 1 Then soma -= Math.Abs(soma) * (aux2 - 1)
         xLOGLIK_InverseGamma = soma
 
     End Function

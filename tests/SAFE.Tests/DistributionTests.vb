@@ -8,6 +8,7 @@ Public Class DistributionTests
     Public Sub New(f As HostFixture)
         Me.F = f
         f.Fill("AY1", Enumerable.Range(0, 20).Select(Function(i) New Object() {X(i), Y(i)}).ToArray())
+        f.Fill("AU1", Enumerable.Range(0, 20).Select(Function(i) New Object() {CDbl(Y(i)) / 100}).ToArray())
     End Sub
 
     ' The families whose density (probability for discrete ones) at x, distribution function at x and inverse at 0.3
@@ -17,6 +18,7 @@ Public Class DistributionTests
     ' TStudentStandardized (standard_dev 1) read standard_dev s as the standard deviation: t scale s * sqrt((v - 2) / v).
     <Theory>
     <InlineData("DiscreteUniform", "1,6", 3, 0.166666666667, 0.5, 2)>
+    <InlineData("DiscreteUniform", "1,10", 2.5, 0, 0.2, 3)>
     <InlineData("DiscreteWeighted", "{1,2,3},{0.2,0.3,0.5}", 2, 0.3, 0.5, 2)>
     <InlineData("Normal", "0,2", 1, 0.176032663382, 0.691462461274, -1.04880102542)>
     <InlineData("TStudentGeneralized", "1,2,4", 1.5, 0.245531018869, 0.629239471846, 0.195808782804)>
@@ -43,13 +45,16 @@ Public Class DistributionTests
     <InlineData("Poisson", "AY1:AY20,3", -40.3398334946)>
     <InlineData("TStudentGeneralized", "AZ1:AZ20,2,1.5,5", -36.6762040938)>
     <InlineData("TStudentStandardized", "AZ1:AZ20,5", -86.3238442052)>
+    <InlineData("InverseGamma", "AZ1:AZ20,0.5,2", -49.9949981016)>
     Public Sub LogLikelihood(family As String, args As String, expected As Double)
         Assert.Equal(expected, CDbl(F.Calc($"=sLOGLIK_{family}({args})")), 7)
     End Sub
 
     ' Maximum-likelihood fits: normal mean and population sd (2.76, 1.37927517); lognormal the same on the logs;
     ' exponential rate 1/mean; inverse Gaussian mu = mean, lambda = n / sum(1/x - 1/mean); Gumbel solves
-    ' beta = mean - sum(x e^(-x/beta)) / sum(e^(-x/beta)), mu = -beta ln(mean(e^(-x/beta))); Poisson: the mean 3.5.
+    ' beta = mean - sum(x e^(-x/beta)) / sum(e^(-x/beta)), mu = -beta ln(mean(e^(-x/beta))); Poisson: the mean 3.5;
+    ' chi-square k solves digamma(k/2) = mean(ln x) - ln 2; Student t on the data / 100 (column AU): location and
+    ' standard deviation at the maximum of the log-likelihood (Nelder-Mead), 1/100 of those on the data.
     <Theory>
     <InlineData("Normal", "AZ", 2.76, 1.37927517197, 0.000001)>
     <InlineData("Lognormal", "AZ", 0.890246639777, 0.510742857408, 0.000001)>
@@ -57,6 +62,8 @@ Public Class DistributionTests
     <InlineData("Gumbel", "AZ", 2.13540550355, 1.04930208992, 0.00001)>
     <InlineData("Exponential", "AZ", 0.36231884058, 0.36231884058, 0.000001)>
     <InlineData("Poisson", "AY", 3.5, 3.5, 0.001)>
+    <InlineData("ChiSquare", "AZ", 3.37129280479, 3.37129280479, 0.000001)>
+    <InlineData("TStudentGeneralized", "AU", 0.0260777714321, 0.0140629106982, 0.000001)>
     Public Sub Fit(family As String, col As String, p1 As Double, p2 As Double, tol As Double)
         Dim r = F.CalcArray("AA30:AB30", $"=sFIT_{family}({col}1:{col}20)")
         Assert.InRange(CDbl(r(1, 1)), p1 - tol, p1 + tol)
