@@ -64,8 +64,8 @@ Partial Module SAFEExtreme
         ' mirrored point.
         If parameters(1) < 0 Then
             parameters(1) = parameters(1) * -1
-            ' The factor scales the whole log-likelihood sum. A negative sum is lowered by 10%, so
-            ' points reached with a negative parameter score worse than their mirror image.
+            ' The factor lowers the whole log-likelihood sum by a tenth of its size, so points
+            ' reached with a negative parameter score worse than their mirror image.
             weightmultiply = 1.1
         End If
         If parameters(3) < 0 Then
@@ -82,8 +82,9 @@ Partial Module SAFEExtreme
                 ' Math.Log(0) would give negative infinity. Returning Single.MinValue, about
                 ' -3.4E+38, gives the optimizer a finite, very low score instead.
                 If pdf = 0 Then Return Single.MinValue
-                dSum = dSum + Math.Log(pdf) * weightmultiply
+                dSum = dSum + Math.Log(pdf)
             Next
+            If weightmultiply <> 1 Then dSum -= Math.Abs(dSum) * (weightmultiply - 1)
             Return dSum
         Catch
             Return Single.MinValue
@@ -165,8 +166,9 @@ Partial Module SAFEExtreme
             For i = 0 To nCount
                 pdf = XLL.XLLContainer.sPDF_Hyperbolic(data.Item(i), parameters(0), parameters(1), parameters(2), parameters(3))
                 If pdf = 0 Then Return Single.MinValue
-                dSum = dSum + Math.Log(pdf) * weightmultiply
+                dSum = dSum + Math.Log(pdf)
             Next
+            If weightmultiply <> 1 Then dSum -= Math.Abs(dSum) * (weightmultiply - 1)
             Return dSum
         Catch
             Return Single.MinValue
@@ -252,8 +254,9 @@ Partial Module SAFEExtreme
             For i = 0 To nCount
                 pdf = XLL.XLLContainer.sPDF_TransformedBeta(data.Item(i), parameters(0), parameters(1), parameters(2), parameters(3))
                 If pdf = 0 Then Return Single.MinValue
-                dSum = dSum + Math.Log(pdf) * weightmultiply
+                dSum = dSum + Math.Log(pdf)
             Next
+            If weightmultiply <> 1 Then dSum -= Math.Abs(dSum) * (weightmultiply - 1)
             Return dSum
         Catch
             Return Single.MinValue
@@ -325,10 +328,10 @@ Partial Module SAFEExtreme
             parameters(1) = parameters(1) * -1
             weightmultiply = 1.1
         End If
-        ' This replaces any 1.1 weight set above. For example, p = 1.5 gives weight 1.1 * 0.5 =
-        ' 0.55, and the density is evaluated at p = 0.999.
+        ' This replaces any 1.1 weight set above. For example, p = 1.5 gives weight 1.1 * 1.5 =
+        ' 1.65, and the density is evaluated at p = 0.999.
         If parameters(1) > 1 Then
-            weightmultiply = 1.1 * (parameters(1) - 1)
+            weightmultiply = 1.1 * parameters(1)
             parameters(1) = 0.999
         End If
 
@@ -475,7 +478,7 @@ Partial Module SAFEExtreme
             weightmultiply = 1.1
         End If
         If parameters(1) > 1 Then
-            weightmultiply = 1.1 * (parameters(1) - 1)
+            weightmultiply = 1.1 * parameters(1)
             parameters(1) = 0.999
         End If
 
