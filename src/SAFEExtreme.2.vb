@@ -11,9 +11,8 @@ Imports XLLModule1.XLLContainer
 Partial Module SAFEExtreme
     ''' <summary>
     ''' Log-likelihood of a Student t with mean 0 and unit variance, where parameters is the degrees
-    ''' of freedom. A negative value is scored at its absolute value and the sum is scaled by 1.1,
-    ''' which lowers a negative log-likelihood so the maximizer is pushed back toward positive
-    ''' values.
+    ''' of freedom. A negative value is scored at its absolute value and the sum is lowered by a
+    ''' tenth of its size, so the maximizer is pushed back toward positive values.
     ''' </summary>
     Function xLOGLIK_TStudentStandardized(data As Vector, parameters As Double) As Double
         Dim dShape As Double = 1
@@ -34,8 +33,9 @@ Partial Module SAFEExtreme
 
         For i = 0 To n
             T = (1 + 1 / parameters * ((data(i) - 0) / sc) ^ 2) ^ (-((parameters + 1) / 2))
-            xLOGLIK_TStudentStandardized = xLOGLIK_TStudentStandardized + Log(c * T) * dShape
+            xLOGLIK_TStudentStandardized = xLOGLIK_TStudentStandardized + Log(c * T)
         Next
+        If dShape <> 1 Then xLOGLIK_TStudentStandardized -= Abs(xLOGLIK_TStudentStandardized) * (dShape - 1)
 
     End Function
 
@@ -107,11 +107,12 @@ Partial Module SAFEExtreme
             ' A zero density would make Log return negative infinity. Single.MinValue is returned
             ' instead as a finite worst score the optimizer can still compare.
             If lik = 0 Then Return Single.MinValue
-            logLik = logLik + Log(lik) * dShape
+            logLik = logLik + Log(lik)
 
 
         Next
 
+        If dShape <> 1 Then logLik -= Abs(logLik) * (dShape - 1)
         Return logLik
 
     End Function
@@ -194,11 +195,12 @@ Partial Module SAFEExtreme
 
             lik = sPDF_Gumbel(data(i), parameters(0), parameters(1))
             If lik = 0 Then Return Single.MinValue
-            logLik = logLik + Log(lik) * dShape
+            logLik = logLik + Log(lik)
 
 
         Next
 
+        If dShape <> 1 Then logLik -= Abs(logLik) * (dShape - 1)
         Return logLik
 
     End Function
@@ -275,11 +277,12 @@ Partial Module SAFEExtreme
 
             lik = sPDF_Beta(data(i), parameters(0), parameters(1))
             If lik = 0 Then Return Single.MinValue
-            logLik = logLik + Log(lik) * dShape
+            logLik = logLik + Log(lik)
 
 
         Next
 
+        If dShape <> 1 Then logLik -= Abs(logLik) * (dShape - 1)
         Return logLik
 
     End Function
@@ -390,7 +393,7 @@ Partial Module SAFEExtreme
 
                 lik = sPDF_Pareto(data(i), parameters(0), parameters(1))
                 If lik = 0 Then Return Single.MinValue
-                logLik = logLik + Log(lik) * dShape
+                logLik = logLik + Log(lik)
 
 
             Next
@@ -399,6 +402,7 @@ Partial Module SAFEExtreme
             Return Single.MinValue
         End Try
 
+        If dShape <> 1 Then logLik -= Abs(logLik) * (dShape - 1)
         Return logLik
 
     End Function
@@ -481,7 +485,7 @@ Partial Module SAFEExtreme
 
                 lik = sPDF_GeneralizedPareto(data(i), parameters(0), parameters(1), parameters(2))
                 If lik = 0 Then Return Single.MinValue
-                logLik = logLik + Log(lik) * dShape
+                logLik = logLik + Log(lik)
 
 
             Next
@@ -490,6 +494,7 @@ Partial Module SAFEExtreme
             Return Single.MinValue
         End Try
 
+        If dShape <> 1 Then logLik -= Abs(logLik) * (dShape - 1)
         Return logLik
 
     End Function
@@ -576,10 +581,11 @@ Partial Module SAFEExtreme
             lik = chi2Dist.ProbabilityDensityFunction(data(i))
             ' A zero density returns Single.MinValue before Log can produce negative infinity.
             If lik = 0 Then Return Single.MinValue
-            xLOGLIK_ChiSquare = xLOGLIK_ChiSquare + Log(lik) * dShape
+            xLOGLIK_ChiSquare = xLOGLIK_ChiSquare + Log(lik)
 
 
         Next
+        If dShape <> 1 Then xLOGLIK_ChiSquare -= Abs(xLOGLIK_ChiSquare) * (dShape - 1)
 
     End Function
 

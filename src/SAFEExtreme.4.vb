@@ -123,9 +123,9 @@ Partial Module SAFEExtreme
         Dim pdf_i As Double
         Dim ni As Double = 1
 
-        ' A negative parameter is mirrored to its absolute value and ni becomes 1.1, which scales
-        ' the whole sum. A log-likelihood of -100 at +θ is then reported as -110 at -θ, which
-        ' steers the solvers back to positive values without an explicit constraint.
+        ' A negative parameter is mirrored to its absolute value and ni becomes 1.1, which lowers
+        ' the sum by a tenth of its size. A log-likelihood of -100 at +θ is then reported as -110
+        ' at -θ, which steers the solvers back to positive values without an explicit constraint.
         If parameters(0) < 0 Then
 
             parameters(0) = (-1) * parameters(0)
@@ -161,7 +161,7 @@ Partial Module SAFEExtreme
                     Return Single.MinValue
                 End If
 
-                s += Log(pdf_i) * (ni)
+                s += Log(pdf_i)
 
             Next
 
@@ -170,6 +170,7 @@ Partial Module SAFEExtreme
 
         End Try
 
+        If ni <> 1 Then s -= Math.Abs(s) * (ni - 1)
         Return s
 
     End Function
@@ -301,10 +302,11 @@ Partial Module SAFEExtreme
 
             End If
 
-            s += Log(Dens) * ni
+            s += Log(Dens)
 
         Next
 
+        If ni <> 1 Then s -= Math.Abs(s) * (ni - 1)
         Return s
 
     End Function
@@ -400,10 +402,11 @@ Partial Module SAFEExtreme
 
             End If
 
-            s += Log(Dens) * ni
+            s += Log(Dens)
 
         Next
 
+        If ni <> 1 Then s -= Math.Abs(s) * (ni - 1)
         Return s
 
 
@@ -493,10 +496,11 @@ Partial Module SAFEExtreme
 
             End If
 
-            s += Log(Dens) * ni
+            s += Log(Dens)
 
         Next
 
+        If ni <> 1 Then s -= Math.Abs(s) * (ni - 1)
         Return s
 
 
@@ -895,7 +899,7 @@ Partial Module SAFEExtreme
                     Return Single.MinValue
                 End If
 
-                s += Log(pdf_i) * (ni)
+                s += Log(pdf_i)
 
             Next
 
@@ -904,6 +908,7 @@ Partial Module SAFEExtreme
 
         End Try
 
+        If ni <> 1 Then s -= Math.Abs(s) * (ni - 1)
         Return s
 
     End Function

@@ -129,8 +129,8 @@ Partial Module SAFEExtreme
 
         coeff = 1
         ' Negative parameters are written back as their absolute values into the vector passed in,
-        ' and each log term is then scaled by 1.1. When the sum is negative this lowers it, for
-        ' example -50 becomes -55, so a mirrored point scores below its positive twin.
+        ' and the sum is then lowered by a tenth of its size, for example -50 becomes -55 and 50
+        ' becomes 45, so a mirrored point scores below its positive twin.
         If (parameters(0) < 0) Then
             parameters(0) = parameters(0) * -1
             coeff = 1.1
@@ -156,11 +156,12 @@ Partial Module SAFEExtreme
                 If (theScale = 0) Then
                     Return Single.MinValue
                 End If
-                lik += Math.Log(theScale) * coeff
+                lik += Math.Log(theScale)
             Next
         Catch
             Return Single.MinValue
         End Try
+        If coeff <> 1 Then lik -= Math.Abs(lik) * (coeff - 1)
         Return lik
 
     End Function
@@ -255,8 +256,8 @@ Partial Module SAFEExtreme
 
     ''' <summary>
     ''' Same scheme as xLOGLIK_Burr. All three parameters are sign checked and written back, the sum
-    ''' is scaled by 1.1 after any flip, Single.MinValue is returned for a zero density or an
-    ''' exception, and empty data gives 0.
+    ''' is lowered by a tenth of its size after any flip, Single.MinValue is returned for a zero
+    ''' density or an exception, and empty data gives 0.
     ''' </summary>
     Function xLOGLIK_InverseBurr(data As Extreme.Mathematics.Vector, parameters As Extreme.Mathematics.Vector)
 
@@ -291,11 +292,12 @@ Partial Module SAFEExtreme
                 If (theScale = 0) Then
                     Return Single.MinValue
                 End If
-                lik += Math.Log(theScale) * coeff
+                lik += Math.Log(theScale)
             Next
         Catch
             Return Single.MinValue
         End Try
+        If coeff <> 1 Then lik -= Math.Abs(lik) * (coeff - 1)
         Return lik
 
     End Function
@@ -409,11 +411,12 @@ Partial Module SAFEExtreme
                 If (theScale = 0) Then
                     Return Single.MinValue
                 End If
-                lik += Math.Log(theScale) * coeff
+                lik += Math.Log(theScale)
             Next
         Catch
             Return Single.MinValue
         End Try
+        If coeff <> 1 Then lik -= Math.Abs(lik) * (coeff - 1)
         Return lik
 
     End Function
@@ -527,11 +530,12 @@ Partial Module SAFEExtreme
                 If (theScale = 0) Then
                     Return Single.MinValue
                 End If
-                lik += Math.Log(theScale) * coeff
+                lik += Math.Log(theScale)
             Next
         Catch
             Return Single.MinValue
         End Try
+        If coeff <> 1 Then lik -= Math.Abs(lik) * (coeff - 1)
         Return lik
 
     End Function
@@ -637,11 +641,12 @@ Partial Module SAFEExtreme
                 If (theScale = 0) Then
                     Return Single.MinValue
                 End If
-                lik += Math.Log(theScale) * coeff
+                lik += Math.Log(theScale)
             Next
         Catch
             Return Single.MinValue
         End Try
+        If coeff <> 1 Then lik -= Math.Abs(lik) * (coeff - 1)
         Return lik
 
     End Function
@@ -701,8 +706,8 @@ Partial Module SAFEExtreme
 #Region "Transformed Gamma Distribution"
     ''' <summary>
     ''' Same scheme as xLOGLIK_Burr. All three parameters are sign checked and written back, the sum
-    ''' is scaled by 1.1 after any flip, and Single.MinValue is returned for a zero density or an
-    ''' exception.
+    ''' is lowered by a tenth of its size after any flip, and Single.MinValue is returned for a zero
+    ''' density or an exception.
     ''' </summary>
     Function xLOGLIK_TransformedGamma(data As Extreme.Mathematics.Vector, parameters As Extreme.Mathematics.Vector)
         Dim theScale As Double
@@ -733,11 +738,12 @@ Partial Module SAFEExtreme
                 If (theScale = 0) Then
                     Return Single.MinValue
                 End If
-                lik += Math.Log(theScale) * coeff
+                lik += Math.Log(theScale)
             Next
         Catch
             Return Single.MinValue
         End Try
+        If coeff <> 1 Then lik -= Math.Abs(lik) * (coeff - 1)
         Return lik
     End Function
 

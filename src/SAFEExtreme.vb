@@ -552,8 +552,8 @@ Partial Module SAFEExtreme
             ' The sign flip writes into the parameters vector that was passed in, so the caller
             ' sees a positive sigma afterwards.
             parameters(1) = parameters(1) * -1
-            ' Scaling a negative total by 1.1 lowers it, for example -50 becomes -55. This makes
-            ' negative sigma score worse when maximising.
+            ' The total is then lowered by a tenth of its size, for example -50 becomes -55 and
+            ' 50 becomes 45. This makes negative sigma score worse when maximising.
             factor = 1.1
         End If
 
@@ -563,8 +563,9 @@ Partial Module SAFEExtreme
 
         For i As Integer = 0 To data.Length - 1
             ' A zero density gives Log = -Infinity for the whole sum.
-            xLOGLIK_Normal += System.Math.Log(dist.ProbabilityDensityFunction(data(i))) * factor
+            xLOGLIK_Normal += System.Math.Log(dist.ProbabilityDensityFunction(data(i)))
         Next
+        If factor <> 1 Then xLOGLIK_Normal -= System.Math.Abs(xLOGLIK_Normal) * (factor - 1)
 
     End Function
 
@@ -725,8 +726,9 @@ Partial Module SAFEExtreme
         For i As Integer = 0 To n
             ' Vi = (1 + z²/df)^(-(df+1)/2), where z = (x - location)/scale.
             Vi = (1 + (1 / df) * ((data(i) - parameters(0)) / Sqm) ^ 2) ^ (-(df + 1) / 2)
-            xLOGLIK_TStudentGeneralized += System.Math.Log(Ks * Vi) * factor ' log-likelihood function
+            xLOGLIK_TStudentGeneralized += System.Math.Log(Ks * Vi) ' log-likelihood function
         Next
+        If factor <> 1 Then xLOGLIK_TStudentGeneralized -= System.Math.Abs(xLOGLIK_TStudentGeneralized) * (factor - 1)
 
     End Function
     ''' <summary>
