@@ -146,8 +146,8 @@ Partial Public Class SAFETaskPane
         Dim ValueCategory As String = Nothing
         Dim ValueToFind As String = Nothing
         ' Declared As Object, so every member call on it is late-bound and resolved at run time; a
-        ' misnamed member shows up only as an exception, which the Catch below discards without
-        ' notice.
+        ' misnamed member shows up only as an exception, which the Catch below reports in a
+        ' message box.
         Dim AddinInstance As Object
 
         Try
@@ -161,6 +161,7 @@ Partial Public Class SAFETaskPane
             Call AddinInstance.cActuarialRefreshTableList(ComboBoxTablesList, ValueCategory, ValueToFind)
 
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         End Try
 
     End Sub
