@@ -453,7 +453,7 @@ ButtonGeneralIntegralToolTip.SetToolTip(Me.ButtonGeneralIntegral, "Calculates th
                     ' refreshing the preview while it is being torn down.
                     aTimer.Enabled = False
                     aTimer.Stop()
-                    SAFEGeneralGlobals.PreviousCaixaDeTexto.Delete()
+                    If SAFEGeneralGlobals.PreviousCaixaDeTexto IsNot Nothing Then SAFEGeneralGlobals.PreviousCaixaDeTexto.Delete()
                     ' Undoes the switch to manual calculation made on the left press.
                     AddinModule.SetExcelCalculationToPrevious()
                     AfterLeftClickIndicator = False
@@ -474,7 +474,7 @@ ButtonGeneralIntegralToolTip.SetToolTip(Me.ButtonGeneralIntegral, "Calculates th
                 If AfterLeftClickIndicator = True Then
                     aTimer.Enabled = False
                     aTimer.Stop()
-                    SAFEGeneralGlobals.PreviousCaixaDeTexto.Delete()
+                    If SAFEGeneralGlobals.PreviousCaixaDeTexto IsNot Nothing Then SAFEGeneralGlobals.PreviousCaixaDeTexto.Delete()
                     AddinModule.SetExcelCalculationToPrevious()
                     AfterLeftClickIndicator = False
                 End If
