@@ -72,11 +72,14 @@ Partial Public Class SAFETaskPane
         txtBoxEconometricsInSampleMax = TextBoxEconometricsInSampleMaxPercentual
         txtBoxEconometricsInSampleForecast = TextBoxEconometricsInSampleForecastPercentual
         ' Commas become dots before an invariant-culture parse, so "12,5" and "12.5" both give
-        ' 12.5. A thousands separator, as in "1,234.5", becomes "1.234.5" and throws. An empty or
-        ' non-numeric box also throws here, before the Try below.
-        inSamplePercentualArray(0) = Double.Parse(txtBoxEconometricsInSampleMin.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture)
-        inSamplePercentualArray(1) = Double.Parse(txtBoxEconometricsInSampleMax.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture)
-        inSamplePercentualArray(2) = Double.Parse(txtBoxEconometricsInSampleForecast.Text.Replace(",", "."), System.Globalization.CultureInfo.InvariantCulture)
+        ' 12.5. A thousands separator, as in "1,234.5", becomes "1.234.5" and is rejected. An empty or
+        ' non-numeric box is also rejected here with a message, before the Try below.
+        If Not Double.TryParse(txtBoxEconometricsInSampleMin.Text.Replace(",", "."), System.Globalization.NumberStyles.Float Or System.Globalization.NumberStyles.AllowThousands, System.Globalization.CultureInfo.InvariantCulture, inSamplePercentualArray(0)) _
+            OrElse Not Double.TryParse(txtBoxEconometricsInSampleMax.Text.Replace(",", "."), System.Globalization.NumberStyles.Float Or System.Globalization.NumberStyles.AllowThousands, System.Globalization.CultureInfo.InvariantCulture, inSamplePercentualArray(1)) _
+            OrElse Not Double.TryParse(txtBoxEconometricsInSampleForecast.Text.Replace(",", "."), System.Globalization.NumberStyles.Float Or System.Globalization.NumberStyles.AllowThousands, System.Globalization.CultureInfo.InvariantCulture, inSamplePercentualArray(2)) Then
+            MessageBox.Show("Please enter numeric sample percentages.")
+            Exit Sub
+        End If
 
         '-----------------------------------------------------------------------------------------------------
         '------------------------ backandforward
@@ -110,11 +113,12 @@ Partial Public Class SAFETaskPane
         Try
 
             ' All charts and grids are passed whatever tab is selected. Any exception is
-            ' swallowed, and focus moves to PictureBox4 whether the analysis succeeds or fails.
+            ' shown in a message, and focus moves to PictureBox4 whether the analysis succeeds or fails.
             Call AddinModule.cRunEconometricsQuickAnalysis(True, True, econometricsTab, inSamplePercentualArray, RichTextBoxText, econometricsModel, ChartEconometricsLine, ChartEconometricsHistogram, ChartEconometricsCorrelogram, ChartEconometricsBoxPlot, DataGridViewEconometricsSummary, DataGridViewEconometricModelComparison, DataGridViewEconometricsModelTable)
             PictureBox4.Select()
 
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
             PictureBox4.Select()
         End Try
 
@@ -265,10 +269,12 @@ Partial Public Class SAFETaskPane
             SimRangeHeight(SimAvailable - 1) = RangeHeight
             SimRangeWidth(SimAvailable - 1) = RangeWidth
         Catch ex As Exception
+            SimLoaded(SimAvailable - 1) = 0
+            LabelSimulations1.Text = "No range could be added."
+            Exit Sub
         Finally
             ' The COM reference to the selected range is released here even if reading its size
-            ' failed. In that case the stored height and width for this slot keep their previous
-            ' values.
+            ' failed. In that case the Catch has already freed the slot again.
             If Not IsNothing(TheRange) Then Marshal.ReleaseComObject(TheRange)
         End Try
 
@@ -318,6 +324,9 @@ Partial Public Class SAFETaskPane
                 SimRangeHeight(SimAvailable - 1) = RangeHeight
                 SimRangeWidth(SimAvailable - 1) = RangeWidth
             Catch ex As Exception
+                SimLoaded(SimAvailable - 1) = 0
+                LabelSimulations1.Text = "No range could be added."
+                Exit Sub
             Finally
                 If Not IsNothing(TheRange) Then Marshal.ReleaseComObject(TheRange)
             End Try

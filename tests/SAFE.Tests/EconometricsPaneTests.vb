@@ -80,6 +80,23 @@ Public Class EconometricsPaneTests
         Assert.Contains("2", Ctl(Of DataGridView)("DataGridViewEconometricModelComparison").Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(4).Value)))
     End Sub
 
+    ' An empty sample box stops the run with a message instead of throwing out of the click.
+    <Fact>
+    Public Sub EmptySampleBoxStopsTheRunWithAMessage()
+        Ctl(Of TextBox)("TextBoxEconometricsInSampleMinPercentual").Text = ""
+        Assert.Equal({"Please enter numeric sample percentages."}, Messages(Sub() Run("Y = C + X1")))
+    End Sub
+
+    ' Leaving a cleared sample box keeps the track bar as it was.
+    <Fact>
+    Public Sub LeavingAClearedSampleBoxKeepsTheTrackBar()
+        Dim bar = Ctl(Of Control)("TripleTrackBarEconometrics2"), box = Ctl(Of TextBox)("TextBoxEconometricsInSampleMaxPercentual")
+        Dim before = CallByName(bar, "ValueMiddle", CallType.Get)
+        box.Text = ""
+        GetType(Control).GetMethod("OnLostFocus", Any).Invoke(box, {EventArgs.Empty})
+        Assert.Equal(before, CallByName(bar, "ValueMiddle", CallType.Get))
+    End Sub
+
     <Fact>
     Public Sub ChartMenusReplotResidualsHistogramCorrelogramAndSeasonalBoxPlot()
         Run("Y = C + X1")
