@@ -24,6 +24,11 @@ Partial Public Class SAFETaskPane
 
             ' Only the value 1 counts as loaded. Anything else empties the scenario and indicator
             ' lists so that no stale choice stays selectable.
+            ComboBoxSimulations2.Items.Clear()
+            ComboBoxSimulations3.Items.Clear()
+            ComboBoxSimulations2.Text = Nothing
+            ComboBoxSimulations3.Text = Nothing
+
             If SimLoaded(LoadedSimNum) <> 1 Then
                 ComboBoxSimulations2.Items.Clear()
                 ComboBoxSimulations3.Items.Clear()
