@@ -26,12 +26,13 @@ Partial Public Class SAFETaskPane
             Me.ToolStripEconometricsBoxPlotyo.Checked = False
             Me.ToolStripEconometricsBoxPlotpo.Checked = False
             Me.ToolStripEconometricsBoxPloteo.Checked = False
-            ' Any exception from fetching the instance or from the redraw is swallowed. The new
+            ' Any exception from fetching the instance or from the redraw is shown in a message. The new
             ' code and tick stay in place even when the chart was not updated.
             Try
                 Dim MyInstance = AddinModule.CurrentInstance
                 MyInstance.cPlotRunEconometricsQuickAnalysis_BoxPlot(ChartEconometricsBoxPlot)
             Catch ex As System.Exception
+                System.Windows.Forms.MessageBox.Show(ex.Message)
             End Try
         Else
             ' With a single column the choice falls back to "yi" and ticks that item instead of
@@ -63,6 +64,7 @@ Partial Public Class SAFETaskPane
                 Dim MyInstance = AddinModule.CurrentInstance
                 MyInstance.cPlotRunEconometricsQuickAnalysis_BoxPlot(ChartEconometricsBoxPlot)
             Catch ex As System.Exception
+                System.Windows.Forms.MessageBox.Show(ex.Message)
             End Try
         Else
             globalEconometricsSeriesToPlot_BoxPlot = "yi"
@@ -90,6 +92,7 @@ Partial Public Class SAFETaskPane
                 Dim MyInstance = AddinModule.CurrentInstance
                 MyInstance.cPlotRunEconometricsQuickAnalysis_BoxPlot(ChartEconometricsBoxPlot)
             Catch ex As System.Exception
+                System.Windows.Forms.MessageBox.Show(ex.Message)
             End Try
         Else
             globalEconometricsSeriesToPlot_BoxPlot = "yi"
@@ -117,6 +120,7 @@ Partial Public Class SAFETaskPane
                 Dim MyInstance = AddinModule.CurrentInstance
                 MyInstance.cPlotRunEconometricsQuickAnalysis_BoxPlot(ChartEconometricsBoxPlot)
             Catch ex As System.Exception
+                System.Windows.Forms.MessageBox.Show(ex.Message)
             End Try
         Else
             globalEconometricsSeriesToPlot_BoxPlot = "yi"
@@ -148,6 +152,7 @@ Partial Public Class SAFETaskPane
             Dim MyInstance = AddinModule.CurrentInstance
             MyInstance.cPlotRunEconometricsQuickAnalysis_Histogram(ChartEconometricsHistogram)
         Catch ex As System.Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -167,6 +172,7 @@ Partial Public Class SAFETaskPane
                 Dim MyInstance = AddinModule.CurrentInstance
                 MyInstance.cPlotRunEconometricsQuickAnalysis_Histogram(ChartEconometricsHistogram)
             Catch ex As System.Exception
+                System.Windows.Forms.MessageBox.Show(ex.Message)
             End Try
         Else
             ' This fallback ticks "yi" but does not redraw, so the histogram is not refreshed when
@@ -196,6 +202,7 @@ Partial Public Class SAFETaskPane
                 Dim MyInstance = AddinModule.CurrentInstance
                 MyInstance.cPlotRunEconometricsQuickAnalysis_Histogram(ChartEconometricsHistogram)
             Catch ex As System.Exception
+                System.Windows.Forms.MessageBox.Show(ex.Message)
             End Try
         Else
             globalEconometricsSeriesToPlot_Histogram = "yi"
@@ -223,6 +230,7 @@ Partial Public Class SAFETaskPane
                 Dim MyInstance = AddinModule.CurrentInstance
                 MyInstance.cPlotRunEconometricsQuickAnalysis_Histogram(ChartEconometricsHistogram)
             Catch ex As System.Exception
+                System.Windows.Forms.MessageBox.Show(ex.Message)
             End Try
         Else
             globalEconometricsSeriesToPlot_Histogram = "yi"
@@ -250,6 +258,7 @@ Partial Public Class SAFETaskPane
                 Dim MyInstance = AddinModule.CurrentInstance
                 MyInstance.cPlotRunEconometricsQuickAnalysis_Histogram(ChartEconometricsHistogram)
             Catch ex As System.Exception
+                System.Windows.Forms.MessageBox.Show(ex.Message)
             End Try
         Else
             globalEconometricsSeriesToPlot_Histogram = "yi"
@@ -277,6 +286,7 @@ Partial Public Class SAFETaskPane
                 Dim MyInstance = AddinModule.CurrentInstance
                 MyInstance.cPlotRunEconometricsQuickAnalysis_Histogram(ChartEconometricsHistogram)
             Catch ex As System.Exception
+                System.Windows.Forms.MessageBox.Show(ex.Message)
             End Try
         Else
             globalEconometricsSeriesToPlot_Histogram = "yi"
@@ -301,11 +311,12 @@ Partial Public Class SAFETaskPane
         Me.ToolStripEconometricsCorrelogramyo.Checked = False
         Me.ToolStripEconometricsCorrelogrampo.Checked = False
         Me.ToolStripEconometricsCorrelogrameo.Checked = False
-        ' A redraw failure is swallowed here too, and the tick stays on "yi".
+        ' A redraw failure is shown in a message here, and the tick stays on "yi".
         Try
             Dim MyInstance = AddinModule.CurrentInstance
             MyInstance.cPlotRunEconometricsQuickAnalysis_Correlogram(ChartEconometricsCorrelogram)
         Catch ex As System.Exception
+            System.Windows.Forms.MessageBox.Show(ex.Message)
         End Try
     End Sub
     ''' <summary>
@@ -325,6 +336,7 @@ Partial Public Class SAFETaskPane
                 Dim MyInstance = AddinModule.CurrentInstance
                 MyInstance.cPlotRunEconometricsQuickAnalysis_Correlogram(ChartEconometricsCorrelogram)
             Catch ex As System.Exception
+                System.Windows.Forms.MessageBox.Show(ex.Message)
             End Try
         Else
             ' With a single column the correlogram selection reverts to "yi" without a redraw,

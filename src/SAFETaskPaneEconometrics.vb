@@ -23,11 +23,12 @@ Partial Public Class SAFETaskPane
 
             Try
                 ' CObj forces late binding, so the method name below is looked up only at run
-                ' time. A rename or a wrong argument raises an exception that the empty Catch
-                ' swallows, and the chart is then simply not redrawn.
+                ' time. A rename or a wrong argument raises an exception that the Catch shows
+                ' in a message, and the chart is then not redrawn.
                 Dim currentInstance As Object = CObj(Me.AddinModule).CurrentInstance
                 currentInstance.cPlotRunEconometricsQuickAnalysis_Correlogram(ChartEconometricsCorrelogram)
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
 
         Else
@@ -64,6 +65,7 @@ Partial Public Class SAFETaskPane
                 Dim currentInstance As Object = CObj(Me.AddinModule).CurrentInstance
                 currentInstance.cPlotRunEconometricsQuickAnalysis_Correlogram(ChartEconometricsCorrelogram)
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
 
         Else
@@ -98,6 +100,7 @@ Partial Public Class SAFETaskPane
                 Dim currentInstance As Object = CObj(Me.AddinModule).CurrentInstance
                 currentInstance.cPlotRunEconometricsQuickAnalysis_Correlogram(ChartEconometricsCorrelogram)
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
 
         Else
@@ -132,6 +135,7 @@ Partial Public Class SAFETaskPane
                 Dim currentInstance As Object = CObj(Me.AddinModule).CurrentInstance
                 currentInstance.cPlotRunEconometricsQuickAnalysis_Correlogram(ChartEconometricsCorrelogram)
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
             End Try
 
         Else
