@@ -80,7 +80,7 @@ Partial Public Class SAFETaskPane
         Ch = ""
         voNome = ""
         nInicio = 0
-        Dim nPalavra As Integer = 0
+        Dim nPalavra As Integer = 1
 
         Dim vo_reserved_words() As String = {"Exp", "Log", "Sqrt", "Normalization", "Abs", "Lag", "SeasonalDifference", "1st_Difference", "2nd_Difference", "Returns", "LogReturns", "Square", "Series-Mean_Squared", "Power", _
              "FITTED_AR", "FITTED_MA", "FITTED_ARIMA", "EWMA", "FITTED_Garch", "ERROR"}
@@ -277,7 +277,9 @@ Partial Public Class SAFETaskPane
             ' The track bar counts in tenths of a percent: 100% is 1000 and the forecast limit of
             ' 150% is 1500. Typing "75" gives 750. The thumbs are kept in order Left <= Middle <=
             ' Right.
-            Dim value As Integer = CInt(TextBoxEconometricsInSampleMaxPercentual.Text) * 10
+            Dim parsed As Double
+            If Not Double.TryParse(TextBoxEconometricsInSampleMaxPercentual.Text, parsed) Then Exit Sub
+            Dim value As Integer = CInt(parsed) * 10
             If (value > 1000) Then
                 .ValueMiddle = 1000
                 Me.TextBoxEconometricsInSampleMaxPercentual.Text = 100
@@ -294,7 +296,9 @@ Partial Public Class SAFETaskPane
 
     Private Sub TextBoxEconometricsInSampleMinPercentual_LostFocus(sender As System.Object, e As System.EventArgs) Handles TextBoxEconometricsInSampleMinPercentual.LostFocus
         With Me.TripleTrackBarEconometrics2
-            Dim value As Integer = CInt(TextBoxEconometricsInSampleMinPercentual.Text) * 10
+            Dim parsed As Double
+            If Not Double.TryParse(TextBoxEconometricsInSampleMinPercentual.Text, parsed) Then Exit Sub
+            Dim value As Integer = CInt(parsed) * 10
             If (value >= .ValueMiddle) Then
                 .ValueLeft = .ValueMiddle
                 Me.TextBoxEconometricsInSampleMinPercentual.Text = CDbl(.ValueMiddle / 10)
@@ -310,7 +314,9 @@ Partial Public Class SAFETaskPane
 
     Private Sub TextBoxEconometricsForecastPercentual_LostFocus(sender As System.Object, e As System.EventArgs) Handles TextBoxEconometricsInSampleForecastPercentual.LostFocus
         With Me.TripleTrackBarEconometrics2
-            Dim value As Integer = CInt(TextBoxEconometricsInSampleForecastPercentual.Text) * 10
+            Dim parsed As Double
+            If Not Double.TryParse(TextBoxEconometricsInSampleForecastPercentual.Text, parsed) Then Exit Sub
+            Dim value As Integer = CInt(parsed) * 10
             ' Above 150% the thumb stays at 1500 and the "+" label shows that the typed value lies
             ' beyond the bar. The text is left as typed.
             If (value > 1500) Then
@@ -400,10 +406,11 @@ Partial Public Class SAFETaskPane
 
         Try
             ' The call is late-bound through Object and resolved at run time. Any error from the
-            ' redraw is swallowed, so the check mark changes even when the plot fails.
+            ' redraw is shown in a message, and the check mark changes even when the plot fails.
             Dim CurrentWorkBook As Object = AddinModule.CurrentInstance
             CurrentWorkBook.cPlotRunEconometricsQuickAnalysis_BoxPlot(ChartEconometricsBoxPlot)
         Catch ex As Exception
+            MessageBox.Show(ex.Message)
 
         End Try
 
@@ -426,6 +433,7 @@ Partial Public Class SAFETaskPane
                 Dim CurrentWorkBook As Object = AddinModule.CurrentInstance
                 CurrentWorkBook.cPlotRunEconometricsQuickAnalysis_BoxPlot(ChartEconometricsBoxPlot)
             Catch ex As Exception
+                MessageBox.Show(ex.Message)
 
             End Try
         Else
