@@ -165,7 +165,7 @@ Partial Public Class XLLModule1
                 ReDim oData(iNRows, iNCols)
 
                 ' With no rows the array has upper bound -1 and is returned empty. If the query
-                ' fails, Nothing is returned.
+                ' fails, the error is passed on to the caller.
                 If dTable.Rows.Count > 0 Then
 
                     For iRow = 0 To iNRows
@@ -185,6 +185,7 @@ Partial Public Class XLLModule1
                 End If
 
             Catch ex As System.Exception
+                Throw
 
             Finally
 
@@ -387,7 +388,7 @@ Partial Public Class XLLModule1
                 ' every vector function below.
                 ReDim oData(iNCols - 1, 0)
 
-                If dTable.Rows.Count >= 0 Then
+                If dTable.Rows.Count > 0 Then
 
                     oRow = dTable.Rows(0)
 
@@ -400,9 +401,13 @@ Partial Public Class XLLModule1
 
                     Next ix
 
+                Else
+                    sActuarialTableValues = ADXExcelError.xlErrorValue
+                    Exit Function
                 End If
 
             Catch ex As System.Exception
+                Throw
 
             Finally
 
