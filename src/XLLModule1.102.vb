@@ -230,8 +230,11 @@ Partial Public Class XLLModule1
 
                 RandomexValue = sActuarialRANDqxValue(qxVector, x)
 
-                ' Counts each simulated person at the age index returned for their death.
-                RandomexVectorPopulation(RandomexValue, 0) = RandomexVectorPopulation(RandomexValue, 0) + 1
+                ' Counts each simulated person at the age index returned for their death. A person
+                ' surviving every age of the table adds nothing.
+                If RandomexValue <= globalLastAgeIndex Then
+                    RandomexVectorPopulation(RandomexValue, 0) = RandomexVectorPopulation(RandomexValue, 0) + 1
+                End If
 
             Next i
 
@@ -288,7 +291,7 @@ Partial Public Class XLLModule1
 
             ProbExpafter = 0
 
-            If ai = bi And ai <> globalLastAgeIndex Then
+            If ai = bi And ai < globalLastAgeIndex Then
                 ' When healthy and disabled deaths fall on the same age, this clears that age's
                 ' flag in the disabled vector. Column 2 then holds one fewer 1, so the disabled
                 ' death age derived from it comes out one year later.

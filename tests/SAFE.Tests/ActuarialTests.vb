@@ -51,6 +51,29 @@ Public Class ActuarialTests
         Assert.Equal(expected, CDbl(F.Calc("=" & formula)), 9)
     End Sub
 
+    ' A table typed into CG60:CG190 with qx = 1% at every age, 130 included: a simulated person may outlive it and then
+    ' counts at no age, so 50 people give between 1 and 49 deaths (each outlives it with chance 0.99^131).
+    <Fact>
+    Public Sub RandomPopulationOutlivingTheTable()
+        F.Fill("CG60", Enumerable.Range(0, 131).Select(Function(x) New Object() {0.01}).ToArray())
+        Dim d = F.CalcArray("CH60:CH190", "=sActuarialRANDqxVectorPopulation(CG60:CG190,50,0)")
+        F.Sheet.Range("CH60:CH190").ClearContents()
+        Assert.InRange(Enumerable.Range(1, 131).Sum(Function(i) CDbl(d(i, 1))), 1.0, 49.0)
+    End Sub
+
+    ' Random pension cash flows with the extra contribution and the conversion factors left out take them as 0 and 1, as
+    ' sActuarialCashFlows does: every flow is a number, and the normal-life benefits (column 7) stay on the salary's scale.
+    <Fact>
+    Public Sub RandomCashFlowsWithoutOptionalFactors()
+        Dim cf = F.CalcArray("CI60:CU190", "=sActuarialRANDCashFlows(0.05,0,0.1,0.1,1000,30,65,sActuarialFlatRateVector(0.02),sActuarialFlatRateVector(0.01)," &
+                             "sMxElemMult(sActuarialqxVector(1),sActuarialDummyVector(65,1)),1,1,300,sActuarialFlatRateVector(0.01),TRUE,sActuarialFlatRateVector(0.03),1,0.02,0.5)")
+        F.Sheet.Range("CI60:CU190").ClearContents()
+        For i = 1 To 131
+            Assert.IsType(Of Double)(cf(i, 1))
+            Assert.InRange(CDbl(cf(i, 7)), -10000.0, 0.0)
+        Next
+    End Sub
+
     ' A table name that is not stored, and a range one age short of a table: #VALUE!.
     <Theory>
     <InlineData("sActuarialqxValue(""no such table"",60)")>
