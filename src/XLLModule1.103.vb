@@ -53,7 +53,7 @@ Partial Public Class XLLModule1
             For qcolindex = 1 To globalLastAgeIndex * 2 + 1
                 For tx = 0 To globalLastAgeIndex
                     ' now the max factor is (ttoscale- tfromscale),  if you want 1970-20xxm +1972 to 20xx, change this line of code
-                    If qcolindex < MaxScaleDifference - 1 Then
+                    If qcolindex < MaxScaleDifference Then
                         Increase2dqxMatrix(tx, 0) *= (1 - Scale2dqxMatrix(tx, qcolindex - 1))
                     Else
                         Increase2dqxMatrix(tx, 0) *= (1 - Scale2dqxMatrix(tx, MaxScaleDifference - 1))
