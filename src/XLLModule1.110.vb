@@ -84,6 +84,8 @@ Partial Public Class XLLModule1
             ' A missing ConvD becomes 1, so columns 5 and 8 and the reserve division in column 12
             ' are left unscaled.
             If sIsMissing(ConvD) Then ConvD = 1
+            If sIsMissing(Conv) Then Conv = 1
+            If sIsMissing(lcExtra) Then lcExtra = 0
 
             'DEPS
             Dim cashFlows_Dependents As Object = sActuarialRANDqxDependentForecastVector(Become, NL, Disab, x, xR, isval, ForwardRate, xwedding, xchildlimit, xpartner, xchild1, xchild2, xchild3, xchild4, xchild5)
