@@ -503,7 +503,7 @@ Partial Public Class XLLModule1
             ' Needs mu > 0 and mu <> 1, since Log(mu) is a divisor, and LastPrice > 0. The rate is
             ' scaled by mu/Log(mu); for example, mu = 100 gives about 21.7 times Theta. Stdr only
             ' enters the drift correction, so the random part of the step is Salto alone.
-            sRAND_GeometricMeanReversionProcess = Math.Exp((Math.Log(mu) - ((Stdr ^ 2 / 2) * Theta * (mu / Math.Log(mu)))) * (1 - Math.Exp(-Theta * (mu / Math.Log(mu)) * dt)) + (Math.Log(LastPrice) * Math.Exp(-Theta * (mu / Math.Log(mu)) * dt)) + Salto)
+            sRAND_GeometricMeanReversionProcess = Math.Exp((Math.Log(mu) - ((Stdr ^ 2 / 2) / (Theta * (mu / Math.Log(mu))))) * (1 - Math.Exp(-Theta * (mu / Math.Log(mu)) * dt)) + (Math.Log(LastPrice) * Math.Exp(-Theta * (mu / Math.Log(mu)) * dt)) + Salto)
 
         End Function
 

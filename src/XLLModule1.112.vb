@@ -128,7 +128,7 @@ Partial Public Class XLLModule1
 
 
             'Using the Vasicek process for the Log of the process
-            LastSimulatedVar = Math.Exp((Math.Log(CurvePoint) - ((ReturnsVolatility ^ 2) / 2) * MeanReversionRate_b * (CurvePoint / Math.Log(CurvePoint))) _
+            LastSimulatedVar = Math.Exp((Math.Log(CurvePoint) - ((ReturnsVolatility ^ 2) / 2) / (MeanReversionRate_b * (CurvePoint / Math.Log(CurvePoint)))) _
                 * (1 - Math.Exp(-MeanReversionRate_b * (CurvePoint / Math.Log(CurvePoint)) * dtime)) _
                 + Math.Log(LastPrice) * Math.Exp(-MeanReversionRate_b * (CurvePoint / Math.Log(CurvePoint)) * dt) + dz2)
 

@@ -130,13 +130,15 @@ Public Class RandomTests
     ' Prices 100, 105, 102, 110, 108, 115. GBM: mean log return + s^2/2 and sample sd s of the log returns.
     ' Arithmetic reversion: OLS of the changes on the levels, A + B P: level -A/B, rate -ln(1 + B), residual se.
     ' Geometric reversion: OLS of log returns on log levels; level exp((A + se^2/(2 + B))/-B), rate -ln(1 + B) ln(level)/level,
-    ' sigma se sqrt(2 ln(1 + B) / ((1 + B)^2 - 1)), se. With no volatility the steps are 100 e^0.05 and 120 - 20 e^-0.5.
+    ' sigma se sqrt(2 ln(1 + B) / ((1 + B)^2 - 1)), se. With no volatility the steps are 100 e^0.05 and 120 - 20 e^-0.5;
+    ' the geometric step to 100 at rate 0.5 takes s^2/2 over the rate times 100/ln 100.
     <Theory>
     <InlineData("=sFIT_GeometricBrownianMotionProcess(AA50:AA55)", "0.0291144024598,0.0482081732656")>
     <InlineData("=sFIT_ArithmeticMeanReversionProcess(AA50:AA55)", "110.368421053,0.818310323514,5.31553402405")>
     <InlineData("=sFIT_GeometricMeanReversionProcess(AA50:AA55)", "110.462375064,0.0367021691563,0.0711316998052,0.0491109748317")>
     <InlineData("=sRAND_GeometricBrownianMotionProcess(100,0.05,0,1)", "105.127109638")>
     <InlineData("=sRAND_ArithmeticMeanReversionProcess(100,120,0.5,0,1)", "107.869386806")>
+    <InlineData("=sRAND_GeometricMeanReversionProcess(100,100,0.5,0.2,1,0)", "99.815966291")>
     Public Sub StochasticProcess(formula As String, expected As String)
         F.Fill("AA50", {New Object() {100}, New Object() {105}, New Object() {102}, New Object() {110}, New Object() {108}, New Object() {115}})
         Dim e = expected.Split(","c).Select(Function(s) Double.Parse(s, Globalization.CultureInfo.InvariantCulture)).ToArray()
