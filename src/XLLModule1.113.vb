@@ -249,7 +249,7 @@ Partial Public Class XLLModule1
                 Next
 
                 ' Drops the trailing "+" left by the loop.
-                OutputFormula = OutputFormula.Substring(0, OutputFormula.Length - 1)
+                OutputFormula = OutputFormula.TrimEnd("+"c)
 
                 Dim RegressorsOutOfSample1(,) As Object = Nothing
                 ' A column of ones is put at position 0 so the out-of-sample regressors keep the
@@ -473,7 +473,7 @@ Partial Public Class XLLModule1
                     OutputFormula = OutputFormula & RangeArray(i, 0) & "+"
                 Next
 
-                OutputFormula = OutputFormula.Substring(0, OutputFormula.Length - 1)
+                OutputFormula = OutputFormula.TrimEnd("+"c)
 
                 Dim RegressorsOutOfSample1(,) As Object = Nothing
                 ' The leading ones column keeps the regressor column positions aligned with the
