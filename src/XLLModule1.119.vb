@@ -39,7 +39,7 @@ Partial Public Class XLLModule1
         ' before "9". The output columns follow this order.
         categories = categoriesIncludingMisingValuesAsstr.Where(Function(s) (s <> globalExcelDefaultMissingValue)).Select(Function(s) s).Distinct.OrderBy(Function(o) o).ToArray
 
-        numCategories = UBound(categories) - 1
+        numCategories = UBound(categories)
 
         ' Row 0 holds the headers, so the output is one row longer than the input.
         ReDim TMP(numRows + 1, numCategories)
