@@ -33,7 +33,7 @@ Partial Friend Class XLLContainer
 
         Dim model As New ArimaModel(NewSeries, AR, 0, MA)
         model.Compute()
-        Dim TotalSampleLength As Integer = UBound(TimeSeries) - I
+        Dim TotalSampleLength As Integer = TimeSeries.Length - 1 - I
 
         ' Output
         ''''''''

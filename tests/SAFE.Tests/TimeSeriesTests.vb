@@ -60,6 +60,16 @@ Public Class TimeSeriesTests
         Assert.Equal(10.015625, CDbl(p(10, 1)), 4)
     End Sub
 
+    ' The same series typed across a row: sample size 8 and the same fit statistics as from the column.
+    <Fact>
+    Public Sub ArimaFromRow()
+        F.Fill("BA206", {New Object() {18, 14, 12, 11, 10.5, 10.25, 10.125, 10.0625}})
+        Dim c = F.CalcArray("BQ150:BU166", "=sTimeSeriesARIMA_Model(BD150:BD157,1,0,0)")
+        Dim r = F.CalcArray("BQ206:BU222", "=sTimeSeriesARIMA_Model(BA206:BH206,1,0,0)")
+        Assert.Equal(8, CDbl(r(4, 2)))
+        Assert.Equal(Enumerable.Range(10, 7).Select(Function(i) Math.Round(CDbl(c(i, 2)), 8)), Enumerable.Range(10, 7).Select(Function(i) Math.Round(CDbl(r(i, 2)), 8)))
+    End Sub
+
     ' Least squares on t = 1..4 for 10,12,14,16: exactly 8 + 2t, so the next value is 18.
     <Fact>
     Public Sub LinearTrend()
