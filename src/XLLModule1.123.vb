@@ -238,7 +238,7 @@ Partial Public Class XLLModule1
             ' its root leaves σ itself.
             Dim SigmaOnRootTwoK As Double = SteStem1 / Sqrt((kdt ^ 2 - 1) * dt / (2 * Math.Log(kdt)))
             Dim r() As Object = {Beta, AverageShortTermInterestRate, SigmaOnRootTwoK}
-            Dim s(0, 3) As Object
+            Dim s(0, 2) As Object
             '
             s(0, 0) = r(0)
             s(0, 1) = r(1)
@@ -428,9 +428,9 @@ Partial Public Class XLLModule1
             Dim Ratio(l - 1) As Double
 
             For i = 1 To l
-                ' The divisor is the later rate st1st0(i), while x1 and x2 at the same index
-                ' use the earlier rate st1st0(i − 1).
-                Ratio(i - 1) = (st1st0(i) - st1st0(i - 1)) / st1st0(i) ^ 0.5
+                ' The divisor is the earlier rate st1st0(i − 1), the same rate that x1 and x2
+                ' use at this index.
+                Ratio(i - 1) = (st1st0(i) - st1st0(i - 1)) / st1st0(i - 1) ^ 0.5
             Next
             '
             Dim TimeInstantProduct(l - 1) As Double
@@ -464,7 +464,7 @@ Partial Public Class XLLModule1
             ' ---
             Alfaforbeta0X1 = xlxw_LinearRegression_y_x1_x2.Parameters("x1").Value
             deltasigmaX2 = xlxw_LinearRegression_y_x1_x2.Parameters("x2").Value
-            ' Sigma is the regression's StandardError, taken directly.
+            ' The regression's StandardError is Sigma times the root of dt.
             deltat = xlxw_LinearRegression_y_x1_x2.StandardError
             '
             ' CIR - Result
@@ -474,10 +474,10 @@ Partial Public Class XLLModule1
             SpeedOfMeanReversion = -deltasigmaX2
             ' The long-term rate is (k·l)/k = −x1/x2. A zero x2 coefficient divides by zero.
             LongTermInterestRate = -Alfaforbeta0X1 / deltasigmaX2
-            Dim Sigma As Double = deltat
+            Dim Sigma As Double = deltat / Sqrt(TimeInterval)
             ' ---
             Dim r() As Object = {SpeedOfMeanReversion, LongTermInterestRate, Sigma}
-            Dim s(0, 3) As Object
+            Dim s(0, 2) As Object
             '
             s(0, 0) = r(0)
             s(0, 1) = r(1)
@@ -774,14 +774,16 @@ Partial Public Class XLLModule1
             ' writing into DriftStar here would change the caller's data.
             Dim DriftStar() As Double = CurrentForwardYieldCurve
             ' fT starts at the first point of the current curve and gains the first point of
-            ' each simulated curve. With n steps the sum holds n + 1 rates, each weighted by
-            ' dt in the exp(−fT·dt) below.
+            ' each simulated curve except the last. With n steps the sum holds n rates, each
+            ' weighted by dt in the exp(−fT·dt) below.
             Dim fT As Double = CurrentForwardYieldCurve(0)
             Dim ft0 As Double                                                           ' f(t, t)
+            Dim StepCount As Integer = 0
             '
-            While TimeProgress < TimeToMaturity
+            While StepCount * TimeInterval < TimeToMaturity
                 '
-                TimeProgress = TimeProgress + TimeInterval
+                StepCount = StepCount + 1
+                TimeProgress = StepCount * TimeInterval
                 '
                 DriftStar = sInterestRatesHJM_RAND(DriftAndVolatilitiesMatrix, _
                                                    TenorVector, _
@@ -795,11 +797,10 @@ Partial Public Class XLLModule1
                 ' rate for this step.
                 ft0 = DriftStar(0)
                 ' The loop runs until TimeProgress reaches TimeToMaturity, so a maturity that
-                ' is not a whole multiple of dt rounds up to the next step. Floating-point
-                ' sums can also add a step: ten additions of 0.1 give 0.9999999999999999, so T
-                ' = 1 with dt = 0.1 takes 11 steps. A zero or negative TimeInterval never ends
-                ' the loop.
-                fT = fT + ft0
+                ' is not a whole multiple of dt rounds up to the next step. TimeProgress is the
+                ' step count times dt, so T = 1 with dt = 0.1 takes 10 steps. A zero or
+                ' negative TimeInterval never ends the loop.
+                If TimeProgress < TimeToMaturity Then fT = fT + ft0
             End While
             '
             price = Math.Exp(-fT * TimeInterval)

@@ -29,6 +29,8 @@ Public Class InterestRateTests
     <InlineData("ForwardToSpot(CA1:CC1,CA2:CC2)", 0.01, 0.015, 0.0225)>
     <InlineData("SpotToForward(CA1:CC1,CA2:CC2)", 0.01, 0.03, 0.04)>
     <InlineData("SpotToForward(CA1:CC1,CA2:CC2,FALSE)", 0.01, 0.030099009901, 0.040098039216)>
+    <InlineData("ForwardToSpot(CA1:CC1,CA2:CC2,1)", 0.01, 0.015, 0.0225)>
+    <InlineData("SpotToForward(CA1:CC1,CA2:CC2,1)", 0.01, 0.03, 0.04)>
     <InlineData("SpotToForward(CA1:CC1)", 0.01, 0.03, 0.05)>
     <InlineData("SpotToDiscountFactor(CA1:CC1)", 0.990049833749, 0.960789439152, 0.913931185271)>
     <InlineData("ForwardToAccumulationFactor(CA1:CC1,CA2:CC2)", 1.010050167084, 1.030454533954, 1.094174283705)>
@@ -51,13 +53,18 @@ Public Class InterestRateTests
     End Sub
 
     ' Natural cubic spline through (1,2%), (2,2.5%), (3,2.7%), (5,3%), (7,3.1%): solving the tridiagonal system for the
-    ' second derivatives by hand gives S(4) = 0.028580357142857; at a knot the curve gives the knot's yield.
+    ' second derivatives by hand gives S(4) = 0.028580357142857; at a knot the curve gives the knot's yield; past the last knot
+    ' the curve stays at the last knot's yield. Quarterly knots: each interval keeps its own polynomial, so a knot gives its yield.
     <Fact>
     Public Sub CubicSplineCurve()
         F.Fill("CA11", {New Object() {0.02, 0.025, 0.027, 0.03, 0.031}, New Object() {1, 2, 3, 5, 7}})
         F.CalcArray("CA13:CF17", "=sInterestRatesCubicSpline_FIT(CA11:CE11,CA12:CE12)")
         Assert.Equal(0.028580357142857, CDbl(F.Calc("=sInterestRatesCubicSpline_SpotYield(4,CA13:CF17)")), 12)
         Assert.Equal(0.027, CDbl(F.Calc("=sInterestRatesCubicSpline_SpotYield(3,CA13:CF17)")), 12)
+        Assert.Equal(0.031, CDbl(F.Calc("=sInterestRatesCubicSpline_SpotYield(8,CA13:CF17)")), 12)
+        F.Fill("CG11", {New Object() {0.02, 0.025, 0.027, 0.03}, New Object() {0.25, 0.5, 0.75, 1}})
+        F.CalcArray("CG13:CL16", "=sInterestRatesCubicSpline_FIT(CG11:CJ11,CG12:CJ12)")
+        Assert.Equal(0.025, CDbl(F.Calc("=sInterestRatesCubicSpline_SpotYield(0.5,CG13:CL16)")), 12)
     End Sub
 
     ' Vasicek fit: least squares of r(t+1) on r(t) gives slope b = 0.485507246377, intercept a = 0.022956521739 and residual
@@ -67,6 +74,15 @@ Public Class InterestRateTests
         F.Fill("CA19", {New Object() {0.05, 0.047, 0.049, 0.046, 0.044, 0.045, 0.043, 0.044}})
         Dim r = F.CalcArray("CA20:CC20", "=sInterestRatesVasicek_FIT(CA19:CH19,0.25)")
         AssertRow({2.890244263065, 0.04461971831, 0.00498380063}, r, 10)
+    End Sub
+
+    ' CIR fit: least squares (with a constant) of (r(t+1)-r(t))/sqrt(r(t)) on dt/sqrt(r(t)) and dt*sqrt(r(t)) (mpmath): speed =
+    ' -x2, level = -x1/x2, sigma = residual standard error / sqrt(dt).
+    <Fact>
+    Public Sub CoxIngersollRossFit()
+        F.Fill("CA37", {New Object() {0.05, 0.047, 0.049, 0.046, 0.044, 0.045, 0.043, 0.044}})
+        Dim r = F.CalcArray("CA38:CC38", "=sInterestRatesCIR_FIT(CA37:CH37,0.25)")
+        AssertRow({19.3367985147, -0.03679057347834, 0.0187490909158}, r, 9)
     End Sub
 
     ' Zero-coupon prices made from Nelson-Siegel (4%, 2%, 1%, tau 0.2) give those parameters back. Prices made from Svensson
@@ -84,13 +100,15 @@ Public Class InterestRateTests
     End Sub
 
     ' HJM step with zero shocks: f_i + mu_i dt + slope dt in percent: 2 + 0.01*0.1 + (3-2)/1*0.1 = 2.101% and so on; the last
-    ' tenor takes the slope of the one before.
+    ' tenor takes the slope of the one before. A 1-year zero-coupon bond in steps of 0.1 discounts the first short rates of the
+    ' curves of steps 0 to 9 (mpmath): exp(-0.1 (f0 + ... + f9)) = 0.975742070035292.
     <Fact>
     Public Sub HeathJarrowMortonStep()
         F.Fill("CA30", {New Object() {0.01, 0.02, 0.03}, New Object() {0.1, 0.1, 0.1}, New Object() {0.2, 0.2, 0.2}, New Object() {0.3, 0.3, 0.3},
                         New Object() {1, 2, 3}, New Object() {0.02, 0.03, 0.04}})
         Dim r = F.CalcArray("CA36:CC36", "=sInterestRatesHJM_RAND(CA30:CC33,CA34:CC34,CA35:CC35,0.1,0.5,0.5,0.5)")
         AssertRow({0.02101, 0.03102, 0.04103}, r, 12)
+        Assert.Equal(0.975742070035292, CDbl(F.Calc("=sInterestRatesHJM_PriceZeroCouponBond(1,CA30:CC33,CA34:CC34,CA35:CC35,0.1)")), 12)
     End Sub
 
     ' A time matrix smaller than the cash-flow matrix: #VALUE!.
