@@ -393,10 +393,9 @@ Partial Public Class XLLModule1
             CubicSplineFittedParameters(0, 5) = "Time^3"
 
             For i = 0 To N - 1
-                ' The interval is found by probing at Tenor(i) + 0.5, so this returns the
-                ' polynomial for [Tenor(i), Tenor(i+1)] only when the gap to the next knot exceeds
-                ' 0.5.
-                Dim p As PolynomialBase = cs.GetIntervalPolynomial(Tenor(i) + 1 / 2)
+                ' The interval is found by probing at the midpoint of Tenor(i) and Tenor(i+1), so
+                ' this returns the polynomial for [Tenor(i), Tenor(i+1)].
+                Dim p As PolynomialBase = cs.GetIntervalPolynomial((Tenor(i) + Tenor(i + 1)) / 2)
                 Dim P_Params As Array = p.Parameters.ToArray
 
                 CubicSplineFittedParameters(i + 1, 0) = Tenor(i)
@@ -434,9 +433,17 @@ Partial Public Class XLLModule1
             Next
 
             ERR = Row = -1
-            ' A maturity outside every fitted interval gets the fixed value 15 instead of an
-            ' extrapolated yield, and the pricing functions discount with it as is.
-            If ERR Then Return 15
+            ' A maturity outside every fitted interval gets the yield at the nearest end knot,
+            ' so the curve is extrapolated flat on both sides.
+            If ERR Then
+                If TimeToMaturity < CubicSplineFittedParameters(1, 0) Then
+                    Row = 1
+                    TimeToMaturity = CubicSplineFittedParameters(1, 0)
+                Else
+                    Row = N
+                    TimeToMaturity = CubicSplineFittedParameters(N, 1)
+                End If
+            End If
 
             Dim Output As Double
 
@@ -630,9 +637,9 @@ Partial Public Class XLLModule1
             '**************************************************************************************
 
             Dim spotrate(n) As Double
-            ' True converts to -1 in this comparison, so only a Boolean TRUE or -1 takes the
-            ' continuous branch. A numeric 1 selects annual compounding.
-            If ContinuousCompoundedReturns = True Then
+            ' The flag is converted to Boolean, so TRUE or any nonzero number takes the
+            ' continuous branch, and FALSE or 0 selects annual compounding.
+            If CBool(ContinuousCompoundedReturns) Then
 
                 ' The first forward runs from 0 to Tenor(0), so in both branches the first spot
                 ' equals it.
@@ -719,9 +726,8 @@ Partial Public Class XLLModule1
             '**************************************************************************************
 
             Dim fwdrate(n) As Double
-            ' This is the same test as in ForwardToSpot: a numeric 1 falls into the compounding
-            ' branch.
-            If ContinuousCompoundedReturns = True Then
+            ' As in ForwardToSpot, TRUE or any nonzero number takes the continuous branch.
+            If CBool(ContinuousCompoundedReturns) Then
 
                 fwdrate(0) = sprate(0)
 

@@ -50,7 +50,7 @@ Partial Public Class XLLModule1
          ReDim GlobalValue1D(MaxCnt)
          ' Continuous compounding gives DF = e^(-s*t). For s = 0.05 and t = 2, DF = e^-0.1 =
          ' 0.9048.
-         If ContinuousCompoundedReturns = True Then
+         If CBool(ContinuousCompoundedReturns) Then
             For i = 0 To MaxCnt
                GlobalValue1D(i) = Math.Exp(-SpotVector(i) * LocalTenorVector(i))
             Next
@@ -88,7 +88,7 @@ Partial Public Class XLLModule1
          ' ReDim without Preserve allocates a new array. The caller's SpotYieldVector, still read
          ' in the loops below, is therefore never overwritten. Keep this ReDim ahead of the loops.
          ReDim GlobalValue1D(MaxCnt)
-         If ContinuousCompoundedReturns = True Then
+         If CBool(ContinuousCompoundedReturns) Then
             For i = 0 To MaxCnt
                GlobalValue1D(i) = Math.Exp(-SpotYieldVector(i) * LocalTenorVector(i))
             Next
@@ -130,7 +130,7 @@ Partial Public Class XLLModule1
          ' This inverts the spot-to-discount conversion, so s = ln(1/DF)/t. For DF = 0.9048 and t
          ' = 2, s = 0.05. A zero discount factor or a zero tenor yields Infinity or NaN rather
          ' than an exception.
-         If ContinuousCompoundedReturns = True Then
+         If CBool(ContinuousCompoundedReturns) Then
             For i As Integer = 0 To MaxCnt
                OutVector(i) = Math.Log(1 / InVector(i)) / LocalTenorVector(i)
             Next
