@@ -308,17 +308,20 @@ ByVal CostOfCarry As Double, ByVal Volatility As Double) As Double
 
             Dim n1 As Integer = 0
             Dim Sum As Double = 0
-            ' The series stops after 11 terms (n1 = 0 to 10), so it misses the Poisson weight of
-            ' more than 10 jumps. For Lambda*T = 5 the kept weights add up to about 0.986, and
-            ' larger Lambda*T lowers the price further.
-            Do While n1 <= 10
+            Dim w As Double = Exp(-Lambda * T)
+            Dim term As Double = 0
+            ' The series runs for at least 11 terms (n1 = 0 to 10) and goes on while a further
+            ' term still changes the sum, so the Poisson weight of many jumps is kept.
+            Do While n1 <= 10 Or Sum + term > Sum
                 ' Conditional on n1 jumps, n1*delta^2 of extra variance is spread over T, which
                 ' gives the per-year volatility for this term.
                 n = Sqrt(vstar ^ 2 + delta ^ 2 * (n1 / T))
                 ' The carry is passed as r, so the underlying is priced as a stock without
                 ' dividends, and CostOfCarry is not an input here. Each term is a Black-Scholes
                 ' value weighted by the Poisson probability of n1 jumps in T.
-                Sum += Exp(-Lambda * T) * (Lambda * T) ^ n1 / Special.Factorial(n1) * sOptions_GeneralizedBlackScholes(CallOrPut, S, X, T, r, r, n)
+                term = w * sOptions_GeneralizedBlackScholes(CallOrPut, S, X, T, r, r, n)
+                Sum += term
+                w *= Lambda * T / (n1 + 1)
                 n1 += 1
 
             Loop
@@ -604,7 +607,7 @@ ByVal CostOfCarry As Double, ByVal Volatility As Double) As Double
             RHS = sOptions_GeneralizedBlackScholes("c", Si, X, T, r, b, v) _
                      + (1 - Exp((b - r) * T) * sCDF_StandardNormal(d1)) * Si / Q21
             bi = Exp((b - r) * T) * sCDF_StandardNormal(d1) * (1 - 1 / Q21) _
-                    + (1 - Exp((b - r) * T) * sCDF_StandardNormal(d1) _
+                    + (1 - Exp((b - r) * T) * sPDF_StandardNormal(d1) _
                     / (v * Sqrt(T))) / Q21
             ContinueLoop = 0.000001
             ' The loop stops only once |LHS - RHS| is within 1e-6 of X. For X = 100 that means

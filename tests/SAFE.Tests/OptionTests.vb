@@ -23,6 +23,7 @@ Public Class OptionTests
     <InlineData("GeneralizedBlackScholesCarry(""p"",500,490,0.25,0.08,0.03,0.15)", -42.2254, 0.00006)>
     <InlineData("French(""c"",100,100,0.5,0.4,0.1,0.1,0.2)", 7.737296727, 0.00000001)>
     <InlineData("JumpDiffusion(""c"",45,55,0.25,0.1,0.25,3,0.4)", 0.2417462549, 0.00000001)>
+    <InlineData("JumpDiffusion(""c"",45,55,0.25,0.1,0.25,20,0.4)", 0.2256992034, 0.00000001)>
     <InlineData("RollGeskeWhaley(80,82,0.25,1/3,0.06,4,0.3)", 4.386, 0.00006)>
     <InlineData("BAWAmericanApprox(""c"",90,100,0.1,0.1,0,0.15)", 0.0206, 0.00006)>
     <InlineData("BSAmericanApprox(""c"",42,40,0.75,0.04,-0.04,0.35)", 5.2704, 0.00006)>
@@ -40,6 +41,7 @@ Public Class OptionTests
     <InlineData("FloatingStrikeLookback(""c"",120,100,120,0.5,0.1,0.06,0.3)", 26.2841595124, 0.00000001)>
     <InlineData("FixedStrikeLookback(""c"",100,100,100,105,0.5,0.1,0.1,0.3)", 15.8511990298, 0.00000001)>
     <InlineData("StandardBarrier(""cdo"",100,90,95,3,0.5,0.08,0.04,0.25)", 9.0246, 0.00006)>
+    <InlineData("StandardBarrier(""cdo"",100,95,95,0,0.5,0.08,0.04,0.25)", 5.6212083347, 0.00000001)>
     <InlineData("LevyAsian(""c"",6.8,6.8,6.9,0.75,0.5,0.07,-0.02,0.14)", 0.0522611311, 0.00000001)>
     <InlineData("ForeignEquityOptionInDomesticCurrency(""c"",1.5,100,160,0.5,0.08,0.05,0.2,0.12,0.45)", 8.3055722564, 0.00000001)>
     <InlineData("Quanto(""c"",1.5,100,105,0.5,0.08,0.05,0.04,0.2,0.1,0.3)", 5.3280339192, 0.00000001)>
