@@ -55,7 +55,7 @@ Partial Public Class XLLModule1
                 d1 = (Math.Log(Sstar / X) + (b + v ^ 2 / 2) * T) / (v * Math.Sqrt(T))
                 LHS = X - Sstar
                 RHS = sOptions_GeneralizedBlackScholes("p", Sstar, X, T, r, b, v) - (1 - Math.Exp((b - r) * T) * sCDF_StandardNormal(-d1)) * Sstar / q1
-                bv = -Math.Exp((b - r) * T) * sCDF_StandardNormal(-d1) * (1 - 1 / q1) - (1 + Math.Exp((b - r) * T) * sCDF_StandardNormal(-d1) / (v * Math.Sqrt(T))) / q1
+                bv = -Math.Exp((b - r) * T) * sCDF_StandardNormal(-d1) * (1 - 1 / q1) - (1 + Math.Exp((b - r) * T) * sPDF_StandardNormal(-d1) / (v * Math.Sqrt(T))) / q1
             Loop
 
             Kp = Sstar
