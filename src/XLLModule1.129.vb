@@ -208,7 +208,7 @@ Partial Public Class XLLModule1
             If LCase(TypeFlag) = "downandinput" Or LCase(TypeFlag) = "down-and-in put" Then TypeFlag = "pdi"
             If LCase(TypeFlag) = "upandinput" Or LCase(TypeFlag) = "up-and-in put" Then TypeFlag = "pui"
             If LCase(TypeFlag) = "downandoutcall" Or LCase(TypeFlag) = "down-and-out call" Then TypeFlag = "cdo"
-            If LCase(TypeFlag) = "up-and-outcall" Or LCase(TypeFlag) = "up-and-out call" Then TypeFlag = "cuo"
+            If LCase(TypeFlag) = "upandoutcall" Or LCase(TypeFlag) = "up-and-out call" Then TypeFlag = "cuo"
             If LCase(TypeFlag) = "downandoutput" Or LCase(TypeFlag) = "down-and-out put" Then TypeFlag = "pdo"
             If LCase(TypeFlag) = "upandoutput" Or LCase(TypeFlag) = "up-and-out put" Then TypeFlag = "puo"
 
@@ -252,8 +252,8 @@ Partial Public Class XLLModule1
             Dim Value2 As Double = k * ((L1 / l) ^ ((mu) + L2) * sCDF_StandardNormal(eta * z) + (L1 / l) ^ ((mu) - L2) * sCDF_StandardNormal(eta * z - 2 * eta * L2 * v * System.Math.Sqrt(T)))
 
             ' Strike above the barrier and strike below it use different sums of f1 to f4. A
-            ' strike exactly equal to the barrier matches neither branch, so the result stays 0.
-            If CDbl(x) > CDbl(L1) Then
+            ' strike exactly equal to the barrier takes the first branch.
+            If CDbl(x) >= CDbl(L1) Then
                 Select Case LCase(TypeFlag)
                     Case "cdi"
                         Result = f3 + value1
