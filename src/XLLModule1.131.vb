@@ -37,6 +37,7 @@ Partial Public Class XLLModule1
                                     ) As Object
 
             Dim CalendarNames(,) As Object = sCalendarNames()
+            If CalendarNames Is Nothing Then Return ADXExcelError.xlErrorValue
             Dim SelectedCalendarNumber As Integer = ZERO_INT
             Dim counter As Integer = Nothing
             For counter = 0 To UBound(CalendarNames)
@@ -93,6 +94,7 @@ Partial Public Class XLLModule1
                 Else
                 End If
             Catch vException As Exception
+                Return ADXExcelError.xlErrorValue
             Finally
                 vConnection.Close()
             End Try
@@ -166,14 +168,14 @@ Partial Public Class XLLModule1
             Dim Target1 As Integer = StartDate + Ref1
             Dim Target2 As Integer = EndDate + Ref1
 
-            ' NETWORKDAYS counts both ends, so one is taken off when StartDate is a business day.
+            ' NETWORKDAYS counts both ends, so its magnitude is reduced by one when StartDate is a business day.
             ' Monday to Friday of one week with no holidays gives 5 - 1 = 4.
             Workdays = _Module.CallWorksheetFunction(ADXExcelWorksheetFunction.Networkdays, Target1, Target2, TargetCalendarWeekDayHolidays)
 
             ' sIsBusinessDay applies the 1904 shift itself, so it must get the unshifted
             ' StartDate.
             Dim Day1isBusinessDay As Boolean = sIsBusinessDay(StartDate)
-            If Day1isBusinessDay Then Workdays -= 1
+            If Day1isBusinessDay Then Workdays -= If(EndDate < StartDate, -1, 1)
 
             Return Workdays
 
@@ -185,7 +187,7 @@ Partial Public Class XLLModule1
 
             If ExcelOptions_IsDate1904 Then
                 ToReturn = sRemainder(TargetDate, 7) + 6
-                If ToReturn > 7 Then ToReturn = ToReturn - 6
+                If ToReturn > 7 Then ToReturn = ToReturn - 7
             Else
                 ' In the 1900 system this matches WEEKDAY's default numbering, 1 = Sunday through
                 ' 7 = Saturday. A remainder of 0 is a Saturday and becomes 7.

@@ -19,10 +19,11 @@ Public Class CalendarTests
     End Sub
 
     ' Tue 26 Mar + 3 business days skips Good Friday, the weekend and Easter Monday: Tue 2 Apr. NETWORKDAYS(26 Mar, 2 Apr) = 4,
-    ' less the first day. Good Friday is not a business day.
+    ' less the first day; backwards from 2 Apr to 26 Mar NETWORKDAYS is -4, less the first day: -3. Good Friday is not a business day.
     <Theory>
     <InlineData("sBusinessDaysAfter(45377,3)", 45384)>
     <InlineData("sBusinessDaysBetween(45377,45384)", 3)>
+    <InlineData("sBusinessDaysBetween(45384,45377)", -3)>
     <InlineData("sIsBusinessDay(45380)", False)>
     Public Sub BusinessDays(formula As String, expected As Object)
         Assert.Equal(expected.ToString(), F.Calc("=" & formula).ToString())
