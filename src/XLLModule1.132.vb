@@ -362,7 +362,7 @@ Partial Public Class XLLModule1
                     excUtilFuncReport(5, 0) = "RRA(W)="
                     excUtilFuncReport(5, 1) = dblPowerConstant
                     excUtilFuncReport(6, 0) = "RRA'(W)="
-                    excUtilFuncReport(6, 1) = 1
+                    excUtilFuncReport(6, 1) = 0
 
                     Return excUtilFuncReport
                 End If
@@ -412,7 +412,8 @@ Partial Public Class XLLModule1
 
         ''' <summary>
         ''' Gains and losses each have their own multiplier and power. Both modes measure distance
-        ''' as T minus the value, and "return" uses the same formula as "wealth" with no shift.
+        ''' from T (value minus T for gains, T minus value for losses), and "return" uses the same
+        ''' formula as "wealth" with no shift.
         ''' </summary>
         Public Shared Function sPortfolio_UtilityFunction_ProspectTheory(ByVal WealthOrReturnValue As Double, ByVal WealthOrReturnOrWealthFullReportString As String, ByVal TargetWealthOrReturnValue As Double, ByVal MultiplierConstantUpside As Double, ByVal MultiplierConstantDownside As Double, ByVal PowerConstantUpside As Double, ByVal PowerConstantDownside As Double) As Object
             Dim dblTargetWealth As Double
@@ -439,11 +440,11 @@ Partial Public Class XLLModule1
             If WealthOrReturnValue >= TargetWealthOrReturnValue Then
                 If LCase(WealthOrReturnOrWealthFullReportString) = "wealth" Or LCase(WealthOrReturnOrWealthFullReportString) = "wealthfullreport" Then
                     dblWealthForReturn = WealthOrReturnValue
-                    dblUtility = ((dblTargetWealth - dblWealthForReturn) ^ (dblPowerConstantUpside)) * dblMultiplierConstantUpside
+                    dblUtility = ((dblWealthForReturn - dblTargetWealth) ^ (dblPowerConstantUpside)) * dblMultiplierConstantUpside
                 End If
                 If LCase(WealthOrReturnOrWealthFullReportString) = "return" Then
                     dblReturn = WealthOrReturnValue
-                    sPortfolio_UtilityFunction_ProspectTheory = ((dblTargetWealth - dblReturn) ^ (dblPowerConstantUpside)) * dblMultiplierConstantUpside
+                    sPortfolio_UtilityFunction_ProspectTheory = ((dblReturn - dblTargetWealth) ^ (dblPowerConstantUpside)) * dblMultiplierConstantUpside
                     Exit Function
                 End If
                 If LCase(WealthOrReturnOrWealthFullReportString) = "wealthfullreport" Then
@@ -451,9 +452,9 @@ Partial Public Class XLLModule1
                     excUtilFuncReport(0, 0) = "u(W)="
                     excUtilFuncReport(0, 1) = dblUtility
                     excUtilFuncReport(1, 0) = "u'(W)="
-                    excUtilFuncReport(1, 1) = -(dblTargetWealth - dblWealthForReturn) ^ (dblPowerConstantUpside - 1) * dblMultiplierConstantUpside * dblPowerConstantUpside
+                    excUtilFuncReport(1, 1) = (dblWealthForReturn - dblTargetWealth) ^ (dblPowerConstantUpside - 1) * dblMultiplierConstantUpside * dblPowerConstantUpside
                     excUtilFuncReport(2, 0) = "u''(W)="
-                    excUtilFuncReport(2, 1) = (dblTargetWealth - dblWealthForReturn) ^ (dblPowerConstantUpside - 2) * dblMultiplierConstantUpside * (dblPowerConstantUpside - 1) * dblPowerConstantUpside
+                    excUtilFuncReport(2, 1) = (dblWealthForReturn - dblTargetWealth) ^ (dblPowerConstantUpside - 2) * dblMultiplierConstantUpside * (dblPowerConstantUpside - 1) * dblPowerConstantUpside
                     excUtilFuncReport(3, 0) = "ARA(W)="
                     excUtilFuncReport(3, 1) = (dblPowerConstantUpside - 1) / (dblTargetWealth - dblWealthForReturn)
                     excUtilFuncReport(4, 0) = "ARA'(W)="
