@@ -433,6 +433,7 @@ Partial Public Class XLLModule1
 
             Dim xxx As String = Nothing
 
+            If KernelVectorOfParameters IsNot Nothing Then
             For xij = 0 To UBound(KernelVectorOfParameters)
                 Dim parSep As String
                 If xij = UBound(KernelVectorOfParameters) Then
@@ -441,6 +442,9 @@ Partial Public Class XLLModule1
                 End If
                 xxx = xxx & KernelVectorOfParameters(xij) & parSep
             Next
+            Else
+                xxx = ")"
+            End If
 
             ' Yields text such as KernelName(2,1) for the parameters {2, 1}.
             xTitlesHor(2, 1) = KernelName & "(" & xxx
