@@ -274,6 +274,7 @@ Partial Public Class XLLModule1
             Dim c1 As String
             c1 = Nothing
             Dim c2 As String
+            If KernelVectorOfParameters IsNot Nothing Then
             For i1 = 0 To UBound(KernelVectorOfParameters)
                 If i1 = UBound(KernelVectorOfParameters) Then
                     c2 = ")"
@@ -284,6 +285,9 @@ Partial Public Class XLLModule1
                 ' 0.5} gives "K(2,0.5)".
                 c1 = c1 & KernelVectorOfParameters(i1) & c2
             Next i1
+            Else
+                c1 = ")"
+            End If
             xMatrix2(2, 1) = KernelName & "(" & c1
             xMatrix2(3, 1) = CsAsString
             xMatrix2(4, 1) = NonPenalizedErrorSize
@@ -459,7 +463,7 @@ Partial Public Class XLLModule1
             Dim TempCounter As Integer = UBound(SupportVectorValues, 1)
             Dim i As Integer, j As Integer
             For i = 0 To TempCounter
-                DualVariablesVector(SupportVectorObservationNumber(i) - 1) = SupportVectorValues(i)
+                DualVariablesVector(SupportVectorObservationNumber(i) - 1) += SupportVectorValues(i)
             Next i
             '
             Dim ExplanatoryVariablesMatrixMx As Extreme.Mathematics.Matrix = Extreme.Mathematics.Matrix.Create(ExplanatoryVariablesMatrix)
