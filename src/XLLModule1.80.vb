@@ -1890,7 +1890,7 @@ Partial Public Class XLLModule1
         '
         'PramDesc_sActuarialTableNamen
         '
-        Me.PramDesc_sActuarialTableNamen.ParameterName = "n'OK"
+        Me.PramDesc_sActuarialTableNamen.ParameterName = "n"
         '
         'PramDesc_sActuarialqxVectorTableNumberOrNameOrRange
         '
