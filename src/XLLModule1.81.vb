@@ -769,7 +769,7 @@ Partial Public Class XLLModule1
         '
         'PramDesc_sTimeSeriesMissingValuesOmitTimeSeries
         '
-        PramDesc_sTimeSeriesMissingValuesOmitTimeSeries.ParameterName = "TimeSeries'"
+        PramDesc_sTimeSeriesMissingValuesOmitTimeSeries.ParameterName = "TimeSeries"
         '
         'PramDesc_sTimeSeriesMissingValuesOmitFirstRowIsHeader
         '
