@@ -171,6 +171,8 @@ Partial Public Class XLLModule1
                 End If
 
 
+            Catch ex As SqlException
+                Throw
             Catch ex As Exception
             Finally
                 dbConn.Close()
@@ -274,6 +276,7 @@ Partial Public Class XLLModule1
                 Else
                 End If
             Catch ex As Exception
+                Throw
             Finally
                 dbConn.Close()
             End Try
@@ -346,6 +349,8 @@ Partial Public Class XLLModule1
                     Next currCell
                 Else
                 End If
+            Catch ex As SqlException
+                Throw
             Catch ex As Exception
             Finally
                 dbConn.Close()
