@@ -80,7 +80,7 @@ Partial Public Class XLLModule1
             Dim NumberOfRows As Integer = sMxSize(TargetSet, sMissing)(0, 0)
             Dim NumberOfCols As Integer = sMxSize(TargetSet, sMissing)(0, 1)
             sBelongsTo = False
-            If NumberOfRows = 0 And NumberOfCols = 0 Then
+            If NumberOfRows = 0 And NumberOfCols = 0 And Not TypeOf TargetSet Is Object(,) Then
                 ' With no rows or columns, TargetSet is compared as one value. All comparisons
                 ' use ToString text, so 1 and "1" count as equal.
                 If element.ToString = TargetSet.ToString Then
@@ -113,6 +113,7 @@ Partial Public Class XLLModule1
             ' Leading delimiters are stripped first, restarting the scan after each removal,
             ' so no empty first entry appears.
             Do
+                If StringToEval.Length = 0 Then Exit Do
                 For i As Integer = 0 To LimitDelimiters
                     Dlimitador = delimiters(i)
                     If StringToEval.Substring(0, 1) = delimiters(i) Then
@@ -283,7 +284,7 @@ Partial Public Class XLLModule1
                         For Each Parameter As ADXExcelParameterDescriptor In Descriptor.ParameterDescriptors
                             ParameterNames += IIf(Parameter.ParameterName Is Nothing, "", Parameter.ParameterName) + ","
                         Next
-                        ParameterNames = ParameterNames.Substring(0, ParameterNames.Length - 1)
+                        If ParameterNames.Length > 0 Then ParameterNames = ParameterNames.Substring(0, ParameterNames.Length - 1)
                     End If
                 End If
             Next
@@ -304,7 +305,7 @@ Partial Public Class XLLModule1
                         For Each Parameter As ADXExcelParameterDescriptor In Descriptor.ParameterDescriptors
                             ParameterDescriptions += IIf(Parameter.Description Is Nothing, "", Parameter.Description) + ","
                         Next
-                        ParameterDescriptions = ParameterDescriptions.Substring(0, ParameterDescriptions.Length - 1)
+                        If ParameterDescriptions.Length > 0 Then ParameterDescriptions = ParameterDescriptions.Substring(0, ParameterDescriptions.Length - 1)
                     End If
                 End If
             Next
@@ -373,6 +374,8 @@ Partial Public Class XLLModule1
                 Address = "!R" & FirstRow.ToString & "C" & FirstColumn.ToString
                 If Not IsSingleCell Then Address = Address & ":R" & LastRow.ToString & "C" & LastColumn.ToString
             End If
+            ' A name with a space or other special character is quoted, as Excel writes it.
+            If System.Text.RegularExpressions.Regex.IsMatch(SheetName, "[^A-Za-z0-9_.\[\]]") Then SheetName = "'" & SheetName.Replace("'", "''") & "'"
             Return SheetName & Address
         End Function
 
