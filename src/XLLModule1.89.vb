@@ -62,7 +62,7 @@ Partial Public Class XLLModule1
             If sIsMissing(AsColumnVector) Then
                 AsColumnVector = True
             Else
-                AsColumnVector = False
+                AsColumnVector = CBool(AsColumnVector)
             End If
             ResultMatrix = VariantType.Null
             If AsColumnVector = True Then
@@ -211,6 +211,7 @@ Partial Public Class XLLModule1
             Else
                 Return ResultMatrix
             End If
+            Return ResultMatrix
 error_Handler:
             Return AddinExpress.MSO.ADXExcelError.xlErrorValue
         End Function
@@ -436,6 +437,7 @@ error_Handler:
             Else
                 Return ResultMatrix
             End If
+            Return ResultMatrix
 error_Handler:
             Return AddinExpress.MSO.ADXExcelError.xlErrorValue
         End Function

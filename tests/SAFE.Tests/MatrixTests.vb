@@ -13,6 +13,8 @@ Public Class MatrixTests
 
     ' Expected values by hand: inverse = adj(A)/43; products; pseudo-inverse (B'B)^-1 B'; sample
     ' covariance and correlation of the columns; log returns down the columns of B; sorting and ordering of v.
+    ' All ten arguments given: ten times B, and diag(1, 2)^10; an explicit TRUE sorts ascending; a descending range with
+    ' a negative step, and a decimal step that reaches the end point.
     <Theory>
     <InlineData("=sMxInv(AA60:AC62)", "AA66:AC68", "15,-5,-6,-5,16,2,-6,2,11", 43)>
     <InlineData("=sMxMult(AA60:AC62,AE60:AF62)", "AA66:AB68", "17,24,10,14,27,34", 1)>
@@ -30,6 +32,11 @@ Public Class MatrixTests
     <InlineData("=sMxRowApply(AA60:AC62,""SUM(x)"",""x"")", "AA66:AA68", "7,4,7", 1)>
     <InlineData("=sVecSort(AH60:AH64)", "AA66:AE66", "1,1,3,4,5", 1)>
     <InlineData("=sVecOrder(AH60:AH64)", "AA66:AE66", "3,1,4,1,5", 1)>
+    <InlineData("=sMxSum(AE60:AF62,AE60:AF62,AE60:AF62,AE60:AF62,AE60:AF62,AE60:AF62,AE60:AF62,AE60:AF62,AE60:AF62,AE60:AF62)", "AA66:AB68", "10,20,30,40,50,60", 1)>
+    <InlineData("=sMxMult({1,0;0,2},{1,0;0,2},{1,0;0,2},{1,0;0,2},{1,0;0,2},{1,0;0,2},{1,0;0,2},{1,0;0,2},{1,0;0,2},{1,0;0,2})", "AA66:AB67", "1,0,0,1024", 1)>
+    <InlineData("=sVecSort(AH60:AH64,TRUE)", "AA66:AE66", "1,1,3,4,5", 1)>
+    <InlineData("=sVecSequence(5,1,-2)", "AA66:AA68", "5,3,1", 1)>
+    <InlineData("=sVecSequence(0,0.3,0.1)", "AA66:AA69", "0,1,2,3", 10)>
     Public Sub ArrayResult(formula As String, block As String, expected As String, divisor As Double)
         Dim r = F.CalcArray(block, formula).Cast(Of Object)().Select(Function(x) CDbl(x)).ToArray()
         Dim e = expected.Split(","c).Select(Function(s) Double.Parse(s, Globalization.CultureInfo.InvariantCulture) / divisor).ToArray()
@@ -39,6 +46,7 @@ Public Class MatrixTests
         Next
     End Sub
 
+    ' [[1,0],[0,0]] has the eigenvalue 0: not positive definite.
     <Theory>
     <InlineData("=sMxSumElements(AA60:AC62)", 18.0)>
     <InlineData("=sMxCount(AA60:AC62)", 9.0)>
@@ -46,6 +54,7 @@ Public Class MatrixTests
     <InlineData("=sMxIsSymmetric(AA60:AC62)", True)>
     <InlineData("=sMxIsPositiveDefinite(AA60:AC62)", True)>
     <InlineData("=sMxIsPositiveDefinite(AE60:AF61)", False)>
+    <InlineData("=sMxIsPositiveDefinite({1,0;0,0})", False)>
     <InlineData("=sMxIsSingular(AA60:AC62)", False)>
     <InlineData("=sMxIsEqual(AA60:AC62,AA60:AC62)", True)>
     Public Sub ScalarResult(formula As String, expected As Object)
