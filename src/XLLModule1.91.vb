@@ -259,7 +259,7 @@ Partial Public Class XLLModule1
 
             ' A descending range needs a negative step.
             If from_number > to_number Then
-                step_number = -step_number
+                step_number = -Math.Abs(CDbl(step_number))
             End If
 
             ' Equal endpoints return a single value, not an array.
@@ -270,7 +270,7 @@ Partial Public Class XLLModule1
 
             ' The end point is included only when it is reached by whole steps. Example: 1 to 2
             ' with step 0.3 gives RowNum 3, so 1, 1.3, 1.6, 1.9.
-            Dim ThisOutputMatrix(,) As Object, RowNum As Integer = Math.Floor(Math.Abs((to_number - from_number) / step_number))
+            Dim ThisOutputMatrix(,) As Object, RowNum As Integer = Math.Floor(Math.Abs((CDec(to_number) - CDec(from_number)) / CDec(step_number)))
 
             ReDim ThisOutputMatrix(RowNum, 0)
 
@@ -364,7 +364,7 @@ Partial Public Class XLLModule1
             ' Ranks are looked up in the original order, so sorting works on a copy.
             Vector.CopyTo(SortedVector, 0)
 
-            If sIsMissing(Ascending) Then
+            If sIsMissing(Ascending) OrElse CBool(Ascending) Then
                 Array.Sort(SortedVector)
             Else
                 Array.Sort(SortedVector)
@@ -385,7 +385,7 @@ Partial Public Class XLLModule1
 
         Public Shared Function sVecSort(ByVal Vector() As Object, Optional ByVal Ascending As Object = sMissing) As Object
 
-            If sIsMissing(Ascending) Then
+            If sIsMissing(Ascending) OrElse CBool(Ascending) Then
                 ' Array.Sort reorders the passed array itself, and that same array is returned.
                 Array.Sort(Vector)
             Else
