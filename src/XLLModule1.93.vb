@@ -62,9 +62,9 @@ Partial Public Class XLLModule1
             ' Ar is a single column, one row per eigenvalue, so only column 0 is read below.
             Ar = SAFEExtreme.xFromVector(eigenv.RealEigenvalues.ToDenseVector)
             For i As Integer = 0 To UBound(Ar)
-                ' Only a negative real eigenvalue fails the test. A zero eigenvalue still gives
-                ' True, and imaginary parts are not looked at.
-                If Ar(i, 0) < 0 Then Return False
+                ' A negative or zero real eigenvalue fails the test. Imaginary parts are not
+                ' looked at.
+                If Ar(i, 0) <= 0 Then Return False
             Next
             Return True
 
