@@ -83,8 +83,15 @@ Partial Public Class XLLModule1
             'Finds nearest positive definite matrix starting from a repaired correlation matrix.
             'The correlation matrix is rescaled with the diagonal elements of the input matrix.
             Dim xlMatrixNear As Array
-            Dim MatrixSymmetric = xToSymmetricMatrix(Matrix)
-            ' The input itself, not a rescaled copy, goes to NearestCorrelationMatrix; the loop
+            Dim MatrixCorr(,) As Object = CType(Matrix.Clone, Object(,))
+            For i = 0 To UBound(Matrix, 1)
+                For j = 0 To UBound(Matrix, 1)
+                    ' A zero diagonal gives a unit diagonal and zero cross elements instead of 0 / 0.
+                    MatrixCorr(i, j) = If(Matrix(i, i) > 0 And Matrix(j, j) > 0, Matrix(i, j) / ((Matrix(i, i) ^ 0.5) * (Matrix(j, j) ^ 0.5)), If(i = j, 1, 0))
+                Next
+            Next
+            Dim MatrixSymmetric = xToSymmetricMatrix(MatrixCorr)
+            ' A copy rescaled to unit diagonal goes to NearestCorrelationMatrix; the loop
             ' below then scales the result by the input's diagonal.
             Dim cMatrixNear = Stats.NearestCorrelationMatrix(MatrixSymmetric)
             xlMatrixNear = xFromSymmetricMatrix(cMatrixNear)
@@ -183,6 +190,7 @@ Partial Public Class XLLModule1
             End Try
             Dim Str = "{"
             If ND = 0 And NS = 0 Then
+                If TypeOf Matrix Is Array AndAlso CType(Matrix, Array).Rank = 2 Then Matrix = Matrix(0, 0)
                 Try
                     ' Anything that converts to Double is written unquoted with a '.' decimal
                     ' point, including numeric text and Booleans (True becomes -1). Anything else
