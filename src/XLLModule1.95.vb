@@ -165,9 +165,13 @@ Partial Public Class XLLModule1
             SeedValue = 0
             If sIsMissing(Seed) Then
                 ' Rnd lies in [0, 1) and CInt rounds, so the drawn seed is between 1 and
-                ' 10001. A new seed is drawn on every call, so the generator is usually
-                ' rebuilt each time.
-                SeedValue = CInt(Rnd() * 10000) + 1
+                ' 10001. A seed is drawn only when the slot has no generator yet; otherwise
+                ' the slot's stored seed is kept so its stream continues.
+                If SAFESimulationsGlobals.SequenceRanLuxFastest(CInt(SequenceNumber - 1)) Is Nothing Then
+                    SeedValue = CInt(Rnd() * 10000) + 1
+                Else
+                    SeedValue = SAFESimulationsGlobals.SequenceRanLuxFastestSeed(CInt(SequenceNumber - 1))
+                End If
             Else
                 SeedValue = CInt(Seed)
             End If
@@ -198,7 +202,7 @@ Partial Public Class XLLModule1
             If sIsMissing(SequenceNumber) Then SequenceNumber = 1
             SeedValue = 0
             If sIsMissing(Seed) Then
-                SeedValue = CInt(Rnd() * 10000) + 1
+                SeedValue = If(SAFESimulationsGlobals.SequenceRanLuxBalanced(CInt(SequenceNumber - 1)) Is Nothing, CInt(Rnd() * 10000) + 1, SAFESimulationsGlobals.SequenceRanLuxBalancedSeed(CInt(SequenceNumber - 1)))
             Else
                 SeedValue = CInt(Seed)
             End If
@@ -225,7 +229,7 @@ Partial Public Class XLLModule1
             If sIsMissing(SequenceNumber) Then SequenceNumber = 1
             SeedValue = 0
             If sIsMissing(Seed) Then
-                SeedValue = CInt(Rnd() * 10000) + 1
+                SeedValue = If(SAFESimulationsGlobals.SequenceRanLuxHighQuality(CInt(SequenceNumber - 1)) Is Nothing, CInt(Rnd() * 10000) + 1, SAFESimulationsGlobals.SequenceRanLuxHighQualitySeed(CInt(SequenceNumber - 1)))
             Else
                 SeedValue = CInt(Seed)
             End If
@@ -252,7 +256,7 @@ Partial Public Class XLLModule1
             If sIsMissing(SequenceNumber) Then SequenceNumber = 1
             SeedValue = 0
             If sIsMissing(Seed) Then
-                SeedValue = CInt(Rnd() * 10000) + 1
+                SeedValue = If(SAFESimulationsGlobals.SequenceGFSR(CInt(SequenceNumber - 1)) Is Nothing, CInt(Rnd() * 10000) + 1, SAFESimulationsGlobals.SequenceGFSRSeed(CInt(SequenceNumber - 1)))
             Else
                 SeedValue = CInt(Seed)
             End If
@@ -336,7 +340,7 @@ Partial Public Class XLLModule1
             If sIsMissing(SequenceNumber) Then SequenceNumber = 1
             SeedValue = 0
             If sIsMissing(Seed) Then
-                SeedValue = CInt(Rnd() * 10000) + 1
+                SeedValue = If(SAFESimulationsGlobals.SequenceMersenneTwister(CInt(SequenceNumber - 1)) Is Nothing, CInt(Rnd() * 10000) + 1, SAFESimulationsGlobals.SequenceMersenneTwisterSeed(CInt(SequenceNumber - 1)))
             Else
                 SeedValue = CInt(Seed)
             End If
@@ -404,9 +408,13 @@ Partial Public Class XLLModule1
             If Not sIsMissing(Seed) Then
                 ' The stored key is Seed + SampleDimension, so changing either one reseeds.
                 ' Different pairs can give the same key: Seed 5 with dimension 3 and Seed 6
-                ' with dimension 2 both give 8, so switching between them does not reseed.
-                If Seed + SampleDimension <> SAFESimulationsGlobals.SequenceAntitheticSeed(SequenceIndex) Then
+                ' with dimension 2 both give 8, so a change in the stored sample's length also
+                ' reseeds.
+                If Seed + SampleDimension <> SAFESimulationsGlobals.SequenceAntitheticSeed(SequenceIndex) _
+                   OrElse SAFESimulationsGlobals.SequenceAntitheticPrevious(SequenceIndex) Is Nothing _
+                   OrElse UBound(SAFESimulationsGlobals.SequenceAntitheticPrevious(SequenceIndex)) <> SampleDimension - 1 Then
                     SAFESimulationsGlobals.SequenceAntithetic(SequenceIndex) = New Extreme.Statistics.Random.MersenneTwister(CInt(Seed))
+                    SAFESimulationsGlobals.SequenceAntitheticNewSample(SequenceIndex) = True
                     SAFESimulationsGlobals.SequenceAntitheticSeed(SequenceIndex) = CInt(Seed + SampleDimension)
                 End If
                 ' This also runs right after a reseed, because the line above has just stored

@@ -41,7 +41,8 @@ Public Class RandomTests
         Assert.Equal(b2, CDbl(r(1, 2)), 12)
     End Sub
 
-    ' A seeded generator restarts when its seed changes, so the same seed gives the same first draw again.
+    ' A seeded generator restarts when its seed changes, so the same seed gives the same first draw again; without a seed
+    ' the slot's generator goes on with its stream, so after seed 7's first draw comes its second.
     <Theory>
     <InlineData("sRAND_Uniform_MersenneTwister")>
     <InlineData("sRAND_Uniform_GFSR")>
@@ -53,6 +54,10 @@ Public Class RandomTests
         F.Calc($"={fn}(8,51)")
         Assert.Equal(first, CDbl(F.Calc($"={fn}(7,51)")))
         Assert.InRange(first, 0, 1)
+        Dim second = CDbl(F.Calc($"={fn}(,51)"))
+        F.Calc($"={fn}(8,51)")
+        F.Calc($"={fn}(7,51)")
+        Assert.Equal(CDbl(F.Calc($"={fn}(7,51)")), second)
     End Sub
 
     ' Draws without a given uniform are volatile: each recalculation gives a new value.
@@ -75,7 +80,8 @@ Public Class RandomTests
         Assert.Equal(0.592490982949, CDbl(u(1, 2)), 9)
     End Sub
 
-    ' Antithetic pairs: the draw after u is 1 - u.
+    ' Antithetic pairs: the draw after u is 1 - u. Seed 6 with dimension 2 after seed 5 with dimension 3 (the same sum)
+    ' starts seed 6's stream, as in an unused slot.
     <Fact>
     Public Sub AntitheticPairs()
         Dim r = F.CalcArray("AA43:AB43", "=sRAND_Uniform_Antithetic(2,5,53)")
@@ -83,6 +89,9 @@ Public Class RandomTests
         r = CType(Recalc("AA43:AB43"), Object(,))
         Assert.Equal(1 - u(0), CDbl(r(1, 1)), 12)
         Assert.Equal(1 - u(1), CDbl(r(1, 2)), 12)
+        F.Calc("=sRAND_Uniform_Antithetic(3,5,54)")
+        Dim a = CDbl(F.Calc("=sRAND_Uniform_Antithetic(2,6,54)"))
+        Assert.Equal(CDbl(F.Calc("=sRAND_Uniform_Antithetic(2,6,55)")), a)
     End Sub
 
     ' 2000 draws from N((1, -1), [[1, 0.5], [0.5, 2]]): sample means and covariances within about 4 standard errors; so are
@@ -104,11 +113,12 @@ Public Class RandomTests
         Assert.InRange(nb.Select(Function(v) (v - m) ^ 2).Average(), 8.3, 14.2)
     End Sub
 
-    ' A covariance that is not square is refused with #VALUE!.
+    ' A covariance that is not square is refused with #VALUE!; a PERT mode below the minimum with #NUM!.
     <Fact>
     Public Sub NonSquareCovarianceRefused()
         F.Fill("AA44", {New Object() {1, 1}, New Object() {-1, 0.5}})
         Assert.Equal("#VALUE!", F.Calc("=sRAND_MultivariateNormal(AA44:AA45,AB44:AB45)").ToString())
+        Assert.Equal("#NUM!", F.Calc("=sRAND_Pert(2,1,4,4,0.5)").ToString())
     End Sub
 
     ' A finished simulation in slot 99 watching a 2 x 1 range over 3 samples: element (1,1) took 1, 2, 3 and (2,1) took 4, 5, 6.
