@@ -147,7 +147,7 @@ Partial Public Class XLLModule1
             a = minimum
             b = maximum
 
-            Dim res As Double
+            Dim res As Object
             If sIsMissing(UniformRandom) Then
                 ' The parameter checks happen inside sINV_Pert, not here.
                 res = sINV_Pert(sRAND_Uniform(), a, m, b, lambda)
@@ -234,7 +234,7 @@ Partial Public Class XLLModule1
             ' evaluation runs a full numerical integration over all n data points, so one inverse
             ' costs many passes through the data.
             Dim solver As New Extreme.Mathematics.EquationSolvers.DekkerBrentSolver
-            solver.LowerBound = ArrayMath.Min(data) * 2
+            solver.LowerBound = ArrayMath.Min(data) - 2 * (ArrayMath.Max(data) - ArrayMath.Min(data))
             solver.UpperBound = ArrayMath.Max(data) * 2
             solver.TargetFunction = _
                     Function(t)
