@@ -782,9 +782,9 @@ Partial Public Class XLLModule1
 #Region "sPDF, sCDF, sINV and sRAND functions"
 
         Public Shared Function sPDF_InversePareto(ByVal x As Double, ByVal shape_c As Double, ByVal scale As Double) As Object
-            ' A shape_c below 1 returns #VALUE! before the distribution is built: 0.5 is rejected
-            ' and 1.0 is accepted. The first two shapes are both fixed at 1.0.
-            If shape_c < 1.0 Then Return ADXExcelError.xlErrorValue
+            ' A shape_c of 0 or below returns #VALUE! before the distribution is built: 0.5 and
+            ' 1.0 are accepted. The first two shapes are both fixed at 1.0.
+            If shape_c <= 0.0 Then Return ADXExcelError.xlErrorValue
             Dim PDF As Double
             Dim InversePareto As New Extreme.Statistics.Distributions.TransformedBetaDistribution(1.0, 1.0, shape_c, scale)
             PDF = InversePareto.ProbabilityDensityFunction(x)
@@ -794,7 +794,7 @@ Partial Public Class XLLModule1
         Public Shared Function sCDF_InversePareto(ByVal x As Double, ByVal shape_c As Double, ByVal scale As Double) As Object
             ' This uses the same lower bound as sPDF_InversePareto, so the density and the
             ' cumulative probability accept the same parameter range.
-            If shape_c < 1.0 Then Return ADXExcelError.xlErrorValue
+            If shape_c <= 0.0 Then Return ADXExcelError.xlErrorValue
             Dim CDF As Double
             Dim InversePareto As New Extreme.Statistics.Distributions.TransformedBetaDistribution(1.0, 1.0, shape_c, scale)
             CDF = InversePareto.LeftTailProbability(x)

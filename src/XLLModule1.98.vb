@@ -8,12 +8,12 @@ Partial Public Class XLLModule1
     Partial Friend Class XLLContainer
 
         ''' <summary>
-        ''' Returns Object so the cell can show either a Double or an Excel error. A shape_c below 1
-        ''' gives #VALUE!, so 0.5 is rejected and 1 is accepted. The probability is not
-        ''' range-checked here.
+        ''' Returns Object so the cell can show either a Double or an Excel error. A shape_c of 0 or
+        ''' below gives #VALUE!, so 0.5 and 1 are accepted. The probability is not range-checked
+        ''' here.
         ''' </summary>
         Public Shared Function sINV_InversePareto(ByVal probability As Double, ByVal shape_c As Double, ByVal scale As Double) As Object
-            If shape_c < 1 Then Return ADXExcelError.xlErrorValue
+            If shape_c <= 0 Then Return ADXExcelError.xlErrorValue
             Dim Inv As Double
             ' The inverse Pareto is built as a transformed beta with its first two parameters
             ' fixed at 1 and shape_c and scale in the last two slots. The same construction is
@@ -33,7 +33,7 @@ Partial Public Class XLLModule1
             'Return inverse Pareto random number
             _Module.CallWorksheetFunction(ADXExcelWorksheetFunction.Volatile)
             Dim Value As Double
-            If shape_c < 1 Then Return ADXExcelError.xlErrorValue
+            If shape_c <= 0 Then Return ADXExcelError.xlErrorValue
             Dim IP As New TransformedBetaDistribution(1, 1, shape_c, scale)
             If sIsMissing(UniformRandom) Then
                 Value = IP.Sample()
@@ -49,13 +49,13 @@ Partial Public Class XLLModule1
 
         ''' <summary>
         ''' Log-likelihood of the data under the given parameters. shape_c is packed first so that
-        ''' ParasVec(0) is the value checked, with the same lower bound of 1 as the other inverse
+        ''' ParasVec(0) is the value checked: it must be above 0, as in the other inverse
         ''' Pareto functions. The check runs before the data is converted, so bad parameters return
         ''' #VALUE! without touching the data.
         ''' </summary>
         Public Shared Function sLOGLIK_InversePareto(ByVal data As Double(), ByVal shape_c As Double, ByVal scale As Double) As Object
             Dim ParasVec As Vector = Vector.Create(New Double() {shape_c, scale})
-            If ParasVec(0) < 1 Then Return ADXExcelError.xlErrorValue
+            If ParasVec(0) <= 0 Then Return ADXExcelError.xlErrorValue
             Dim DataVec As Vector = SAFEExtreme.xToVector(data)
             Return SAFEExtreme.xLOGLIK_InversePareto(DataVec, ParasVec)
         End Function

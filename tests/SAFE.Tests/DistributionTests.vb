@@ -29,6 +29,7 @@ Public Class DistributionTests
     <InlineData("Exponential", "0.5", 2, 0.183939720586, 0.632120558829, 0.713349887877)>
     <InlineData("Burr", "2,3,2", 1, 0.526748971193, 0.20987654321, 1.16023104659)>
     <InlineData("InverseBurr", "2,3,2", 1, 0.0384, 0.008, 2.84612360412)>
+    <InlineData("InversePareto", "0.5,2", 1, 0.19245008973, 0.57735026919, 0.197802197802)>
     Public Sub DensityDistributionInverse(family As String, pars As String, x As Double, pdf As Double, cdf As Double, inv As Double)
         Dim p = If(pars = "", "", "," & pars)
         Assert.Equal(pdf, CDbl(F.Calc($"=sPDF_{family}({x}{p})")), 7)
