@@ -403,7 +403,7 @@ Partial Public Class XLLModule1
             SAFEEconometricsGlobals.globalModelComparisonVector(3) = RetArr_Reg_Results(3, 4)      'cAIC
             SAFEEconometricsGlobals.globalModelComparisonVector(4) = RetArr_Reg_Results(4, 4)      'BIC
             SAFEEconometricsGlobals.globalModelComparisonVector(5) = RetArr_Reg_Results(5, 4)      'HQIC
-            SAFEEconometricsGlobals.globalModelComparisonVector(6) = RetArr_Reg_Results(6, 1)      'DW
+            SAFEEconometricsGlobals.globalModelComparisonVector(6) = RetArr_Reg_Results(6, 1)      'F-test p-value
             SAFEEconometricsGlobals.globalModelComparisonVector(7) = maxStarPVal                   'PAR: Beta ("Coefficients") Max PValue
             SAFEEconometricsGlobals.globalModelComparisonVector(8) = m                             'PARC: Beta ("Coefficients") Count
             SAFEEconometricsGlobals.globalModelComparisonVector(9) = RetArr_Reg_Results(2, 1)      'SE

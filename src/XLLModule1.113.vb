@@ -184,7 +184,7 @@ Partial Public Class XLLModule1
 
             ' The comparison vector is cleared first so no slot keeps a value from a previous
             ' model. Slots 0 to 9 then hold R-squared, adjusted R-squared, AIC, corrected AIC,
-            ' BIC, Hannan-Quinn, Durbin-Watson, largest p-value, number of regressors and S.E. of
+            ' BIC, Hannan-Quinn, F-test p-value, largest p-value, number of regressors and S.E. of
             ' regression. The vector needs an upper bound of at least 9.
             For i As Integer = 0 To UBound(globalModelComparisonVector, 1)
                 globalModelComparisonVector(i) = Nothing
