@@ -19,7 +19,7 @@ Namespace Microsoft.Office.Interop.Excel
         xlPasteAll = -4104 : xlPasteFormats = -4122 : xlPasteFormulas = -4123 : xlPasteValues = -4163
     End Enum
     Public Enum XlLookAt
-        xlWhole = 1 : xlPart = 2
+        xlPart = 2
     End Enum
     Public Enum XlPasteSpecialOperation
         xlPasteSpecialOperationNone = -4142
