@@ -33,8 +33,6 @@ Partial Public Class AddinModule
         n = 0
         fxaddress_temp = Nothing
 
-        check = 0.000001
-
         ' Holds at most 251 inputs (indices 0 to 250). A write past that raises inside the inner
         ' Try, so that input is skipped.
         ReDim firstderivativearray(250), secondderivativearray(250), f0array(250), f0plus10array(250), firstderivarray(250)
@@ -77,6 +75,9 @@ Partial Public Class AddinModule
                         Try
 
                             xplus = fx.Cells(j, i).Value
+                            ' The step is 1e-4 of the input's size (at least 1e-4), so the second
+                            ' difference below stays well above the rounding of the result.
+                            check = 0.0001 * Max(1, Abs(xplus))
                             fx.Cells(j, i).value = xplus + check
 
                             ' Only the formula cell is recalculated, so it picks up the perturbed
@@ -90,12 +91,12 @@ Partial Public Class AddinModule
                             fminus = xrange.Value
 
 
-                            ' Central difference with step check. For f = x^2 at x = 3:
-                            ' (9.000006000001 - 8.999994000001) / 0.000002 = 6.
+                            ' Central difference with step check. For f = x^2 at x = 3 (step 0.0003):
+                            ' (9.00180009 - 8.99820009) / 0.0006 = 6.
                             firstderivative = (fplus - fminus) / (2 * check)
                             ' Central second difference around the unperturbed result x0 (the
                             ' formula's value, despite the name). For f = x^2 at x = 3 it gives
-                            ' (9.000006000001 - 18 + 8.999994000001) / 1e-12 = 2.
+                            ' (9.00180009 - 18 + 8.99820009) / 9e-8 = 2.
                             secondderivative = (fplus - (2 * x0) + fminus) / (check ^ 2)
                             firstderivativearray(n) = firstderivative
                             secondderivativearray(n) = secondderivative
@@ -119,13 +120,15 @@ Partial Public Class AddinModule
 
                             f0array(n) = fx.Cells(j, i).address
 
-                            ' Writing the saved formula back restores the input before the next
-                            ' one is perturbed. It also makes the next input's Value read reflect
-                            ' the original sheet.
-                            fx.Cells(j, i).formula = fxaddress_temp
                             n = n + 1
                         Catch ex As Exception
 
+                        Finally
+                            ' Writing the saved formula back restores the input before the next
+                            ' one is perturbed, also when a step above failed. It also makes the
+                            ' next input's Value read reflect the original sheet. A cell that was
+                            ' never changed (e.g. part of an array) is not written.
+                            If fx.Cells(j, i).formula <> fxaddress_temp Then fx.Cells(j, i).formula = fxaddress_temp
                         End Try
 
                     Next
@@ -316,10 +319,9 @@ Partial Public Class AddinModule
 
 
                     fx.Calculate()
-                    Dim text As String = fx.Text
-                    ' Excel shows error values with a leading "#". These are stored as the
-                    ' missing-value marker instead of the error value.
-                    If text.Substring(0, 1) = "#" Then
+                    ' A result that is not a number (an error value or text) is stored as the
+                    ' missing-value marker. The value is read, not the shown text.
+                    If Not TypeOf fx.Value2 Is Double Then
                         resultsmatrix(i, 0) = SAFEGeneralGlobals.globalExcelDefaultMissingValue
                     Else
                         resultsmatrix(i, 0) = fx.Value
@@ -489,10 +491,9 @@ Partial Public Class AddinModule
                     ' only the formula cell.
                     xcellrange.value = pointvector1(i)
                     fx.Calculate()
-                    Dim text As String = fx.Text
-                    ' Error results are stored as the missing-value marker so the chart can treat
-                    ' them separately.
-                    If text.Substring(0, 1) = "#" Then
+                    ' Results that are not numbers (error values or text) are stored as the
+                    ' missing-value marker so the chart can treat them separately.
+                    If Not TypeOf fx.Value2 Is Double Then
                         resultsmatrix(i, 0) = SAFEGeneralGlobals.globalExcelDefaultMissingValue
                     Else
                         resultsmatrix(i, 0) = fx.Value

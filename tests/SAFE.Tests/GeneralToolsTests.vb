@@ -83,6 +83,14 @@ Public Class GeneralToolsTests
         Assert.Equal({0.0, 1, 2, 3, 4}, pts.Select(Function(p) p.XValue))
         Assert.All(pts, Sub(p) Assert.Equal(p.XValue * p.XValue + 3, p.YValues(0), 9))
         Assert.Equal(2.0, Sheet.Range("A5").Value2)
+        ' Numbers shown with a leading "#" are plotted; empty text (x = 4) is a missing point.
+        Sheet.Range("C5").Formula = "=IF(A5>3,"""",A5*A5+3)"
+        Sheet.Range("C5").NumberFormat = """#""0"
+        Run(Opens(Of SAFE.FormGeneralSensitivityAnalisys)(Sub() Click("ButtonGeneralRunSensitivityAnalisys")), "Run", "TextBoxx", "$A$5", "TextBoxMinimum", "0", "TextBoxMaximum", "4", "TextBoxNumberOfPoints", "5")
+        Sheet.Range("C5").NumberFormat = "General"
+        pts = Ctl(Of Chart)("ChartGeneralSensitivityAnalisys").Series(0).Points
+        Assert.Equal({False, False, False, False, True}, pts.Select(Function(p) p.IsEmpty))
+        Assert.Equal(12.0, pts(3).YValues(0))
     End Sub
 
     <Fact>
@@ -94,6 +102,16 @@ Public Class GeneralToolsTests
         Assert.Equal("$A$5", CStr(row(0).Value))
         Assert.Equal({5, 0.84, 4, 2}, {1, 2, 3, 4}.Select(Function(j) Math.Round(CDbl(row(j).Value), 2)))
         Assert.Equal(2.0, Sheet.Range("A5").Value2)
+        ' At x = 100 (f = 10003): 201, 2100, 200, 2.
+        Sheet.Range("A5").Value2 = 100
+        Click("ButtonGeneralSensitivityJacobian")
+        row = Ctl(Of DataGridView)("DataGridViewGenericJacobian").Rows(0).Cells
+        Assert.Equal({201, 2100, 200, 2}, {1, 2, 3, 4}.Select(Function(j) Math.Round(CDbl(row(j).Value), 2)))
+        ' SQRT at x = 0 fails below 0: the input still gets its value back.
+        Sheet.Range("A5").Value2 = 0
+        Sheet.Range("C5").Formula = "=SQRT(A5)"
+        Click("ButtonGeneralSensitivityJacobian")
+        Assert.Equal(0.0, Sheet.Range("A5").Value2)
     End Sub
 
     <Fact>
@@ -103,6 +121,11 @@ Public Class GeneralToolsTests
         Dim grid = Ctl(Of DataGridView)("DataGridViewGeneralIntegral")
         ' Integral of x^2 + 3 over [0, 3] = 9 + 9.
         Assert.Equal(18, CDbl(grid.Rows(grid.Rows.Count - 1).Cells(4).Value), 3)
+        ' A result shown with a leading "#" is still a number: over [0, 6], 72 + 18.
+        Sheet.Range("C5").NumberFormat = """#""0"
+        Run(Opens(Of SAFE.FormGeneralIntegral)(Sub() Click("ButtonGeneralIntegral")), "Run", "TextBoxx", "$A$5", "TextBoxMinimum", "0", "TextBoxMaximum", "6", "TextBoxNumberOfPoints", "301")
+        Sheet.Range("C5").NumberFormat = "General"
+        Assert.Equal(90, CDbl(grid.Rows(grid.Rows.Count - 1).Cells(4).Value), 2)
     End Sub
 
     <Fact>
