@@ -22,23 +22,25 @@ Partial Public Class XLLModule1
         ''' <param name="PaymentsIntervals">The number of <c>FrequencyName</c> between one payment and the following one. Default is 1. </param>
         ''' <param name="PaymentGrowthRate">Only required for a Growing Payments Accumulation Scheme</param>
         Public Shared Function sAccumulationSchedule(AccumulationScheme As String, FutureValue As Double, InterestRate As Double, NumberOfPayments As Integer, FrequencyName As String, PaymentsIntervals As Integer, Optional PaymentGrowthRate As Object = 8348712389471288784) As Object
-            ' Substring(0, 3) needs at least three characters in AccumulationScheme.
+            ' A single letter is read as the documented code C, G, F, M or S of its scheme; other text
+            ' needs at least three characters for Substring(0, 3).
+            If Len(AccumulationScheme) = 1 Then AccumulationScheme = Split("constant,growing,french,mixed,single", ",")(InStr("CGFMS", UCase(AccumulationScheme)) - 1)
             AccumulationScheme = LCase(AccumulationScheme).Substring(0, 3)
             Dim TimeStep As Double = -1
             Select Case Left(LCase(FrequencyName), 4)
-                Case "weekly".Substring(0, 4)
+                Case "weekly".Substring(0, 4), "w"
                     TimeStep = 1 / 48
-                Case "biweekly".Substring(0, 4)
+                Case "biweekly".Substring(0, 4), "b"
                     TimeStep = 1 / 24
-                Case "monthly".Substring(0, 4)
+                Case "monthly".Substring(0, 4), "m"
                     TimeStep = 1 / 12
-                Case "bimonthly".Substring(0, 4)
+                Case "bimonthly".Substring(0, 4), "bi"
                     TimeStep = 1 / 6
-                Case "quarterly".Substring(0, 4)
+                Case "quarterly".Substring(0, 4), "q"
                     TimeStep = 1 / 4
-                Case "semi-annual".Substring(0, 4), "semester".Substring(0, 4)
+                Case "semi-annual".Substring(0, 4), "semester".Substring(0, 4), "s"
                     TimeStep = 1 / 2
-                Case "annual".Substring(0, 4)
+                Case "annual".Substring(0, 4), "a"
                     TimeStep = 1
             End Select
             ' Text that matches no frequency code is read as years per step with a '.' decimal
@@ -388,9 +390,9 @@ Partial Public Class XLLModule1
             Dim Rf As Double = ForeignRiskFreeRate
 
             ForwardPrice = 0.0#
-            ' Ratio of annually compounded domestic and foreign rates. E.g. 1.10 with 3% and 1%
-            ' gives 1.1218.
-            ForwardPrice = S * (1 + Rd) / (1 + Rf)
+            ' Ratio of annually compounded domestic and foreign rates over T years. E.g. 1.10 with 3%
+            ' and 1% gives 1.1218 for one year.
+            ForwardPrice = S * ((1 + Rd) / (1 + Rf)) ^ T
             Return ForwardPrice
         End Function
 
@@ -550,7 +552,7 @@ Partial Public Class XLLModule1
             ' The iteration cap bounds the loop when the day counts would otherwise never exceed
             ' TF.
             Do While iter * tC - t_next <= TF And iter < 10000
-                CFcontr = CFcontr + FVvalue * Math.Exp(-R * (tC - t_next) / 360)
+                CFcontr = CFcontr + FVvalue * Math.Exp(-R * (iter * tC - t_next) / 360)
                 iter = iter + 1
             Loop
 
@@ -586,7 +588,7 @@ Partial Public Class XLLModule1
             Dim CFcontr As Double = 0.0# 'smallest cash flow concurred
             iter = 1
             Do While iter * tC - t_next <= TF And iter < 10000
-                CFcontr = CFcontr + FVvalue * Math.Exp(-R * (tC - t_next) / 360)
+                CFcontr = CFcontr + FVvalue * Math.Exp(-R * (iter * tC - t_next) / 360)
                 iter = iter + 1
             Loop
 

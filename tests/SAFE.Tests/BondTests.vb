@@ -26,10 +26,12 @@ Public Class BondTests
     ' Cost of carry: 100e^0.05; 1.2 * 1.05/1.03; e^0.05 (100 - 3 + 2); 100e^(0.05-0.02); long forward 105 - 100e^-0.05 and the short
     ' side its negative; 105e^-0.02 - 100e^-0.05; (103-100)e^-0.05; 105 - 2 - 100e^-0.05; FRA 1e6 * 0.5% * 90/360 * e^-0.02;
     ' Eurodollar 2 contracts * 20 basis points * $25; T-bond (Hull): coupon 6.0667, full price 117, less the coupon in 122 days,
-    ' carried 270 days, less the accrued 148/182 of a coupon, over the conversion factor 1.5.
+    ' carried 270 days, less the accrued 148/182 of a coupon, over the conversion factor 1.5; over 2 years 1.2 * (1.05/1.03)^2;
+    ' a T-bond future 400 days out takes the coupons in 122 and 304 days, each discounted over its own days, less 70 agreed.
     <Theory>
     <InlineData("sFutures_ForwardPrice(100,0.05,1)", 105.1271096)>
     <InlineData("sFutures_CurrencyForwardPrice(1.2,0.05,0.03,1)", 1.223300971)>
+    <InlineData("sFutures_CurrencyForwardPrice(1.2,0.05,0.03,2)", 1.247054388)>
     <InlineData("sFutures_ForwardPriceIncomePresentValue(100,0.05,1,2,3)", 104.0758385)>
     <InlineData("sFutures_ForwardPriceIncomeYield(100,0.05,1,0.02)", 103.0454534)>
     <InlineData("sFutures_ForwardValuation(100,105,0.05,1)", 9.87705755)>
@@ -40,17 +42,20 @@ Public Class BondTests
     <InlineData("sFutures_ForwardRateAgreementValuation(1000000,0.05,0.055,90,180,0.04)", 1225.248342)>
     <InlineData("sFutures_EurodollarFutureProfit(2,0.05,0.048)", 1000)>
     <InlineData("sFutures_FuturesPriceTBond(270,0.1,1.5,60,122,182,115,0.12,100)", 76.5718937)>
+    <InlineData("sFutures_FuturesPriceTBond(400,0.1,1.5,60,122,182,115,0.12,100)", 76.51026585)>
+    <InlineData("sFutures_FuturesValuationTBond(70,400,0.1,1.5,60,122,182,115,0.12,100)", 6.51026585)>
     Public Sub ForwardsAndFutures(formula As String, expected As Double)
         Assert.Equal(expected, CDbl(F.Calc("=" & formula)), 0.000001)
     End Sub
 
     ' Sinking fund for 1000 at 5% in 3 yearly payments: 1000 * 0.05 / (1.05^3 - 1) = 317.2085646, the balance ending at 1000;
-    ' a frequency given as years (0.5) compounds 5% over half years: 1000 r / ((1+r)^3 - 1), r = 1.05^0.5 - 1.
+    ' a frequency given as years (0.5) compounds 5% over half years: 1000 r / ((1+r)^3 - 1), r = 1.05^0.5 - 1; the one-letter codes.
     <Theory>
-    <InlineData("""annual""", 317.2085646)>
-    <InlineData("0.5", 325.2355031)>
-    Public Sub AccumulationSchedule(frequency As String, payment As Double)
-        Dim r = F.CalcArray("CA45:CE48", "=sAccumulationSchedule(""French"",1000,0.05,3," & frequency & ",1)")
+    <InlineData("""French""", """annual""", 317.2085646)>
+    <InlineData("""French""", "0.5", 325.2355031)>
+    <InlineData("""F""", """A""", 317.2085646)>
+    Public Sub AccumulationSchedule(scheme As String, frequency As String, payment As Double)
+        Dim r = F.CalcArray("CA45:CE48", "=sAccumulationSchedule(" & scheme & ",1000,0.05,3," & frequency & ",1)")
         Assert.Equal({"Period", "Balance", "Interest", "Payment", "Accumulation"}, Enumerable.Range(1, 5).Select(Function(j) CStr(r(1, j))))
         Assert.Equal(payment, CDbl(r(2, 4)), 6)
         Assert.Equal(1000, CDbl(r(4, 2)), 6)
