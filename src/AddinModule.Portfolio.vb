@@ -352,7 +352,7 @@ Partial Public Class AddinModule
             'CVAR
 
             'Label
-            lRow_Offset = -1
+            lRow_Offset = 1
             lColumn_Offset = -1
             lRow_Page = 1
             lColumn_Page = 1

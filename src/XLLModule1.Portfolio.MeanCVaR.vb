@@ -341,6 +341,10 @@ Partial Public Class XLLModule1
 
             Dim MeanReturn As Double
             MeanReturn = sPortfolio_Mean(Mean, modifiedweight)
+            ' At or below the risk-free rate the risk-free column alone meets the target, so the
+            ' target moves halfway up to the highest asset mean; it stays at or below the rate only
+            ' when no asset beats the rate.
+            If MeanReturn <= RiskFreeRate Then MeanReturn = (RiskFreeRate + Mean.Max()) / 2
 
             Dim modifiedseries(m, n + 1) As Double
 
@@ -366,7 +370,8 @@ Partial Public Class XLLModule1
 
             ' All weights sum to 1, so risky weights sum to 1 - RiskFreeWeight, and dividing makes
             ' them sum to 1. For example, a risk-free weight of 0.4 with 0.3 and 0.3 gives 0.5 and
-            ' 0.5. A risk-free weight of exactly 1 divides by zero.
+            ' 0.5. A risk-free weight of exactly 1, left only when no asset's mean exceeds the
+            ' risk-free rate, divides by zero.
             For i = 0 To n
                 FinalResult(i) = result(i) / (1 - RiskFreeWeight) 'reduced all other weights by the risk free weight
             Next i
@@ -458,23 +463,25 @@ Partial Public Class XLLModule1
                         ' the one last evaluated.
                         If i <> nSteps Then
                             If CVaR > 0 Then
-                                ' Steps are multiplicative: successive positive results scale by
-                                ' 1.1, then 1.155, then 1.21275. A return of 0 never moves, and a
-                                ' negative return moves further below zero.
-                                MinimumRiskReturn = MinimumRiskReturn * spread * growthfactor ^ correctionstep
+                                ' Steps are relative to the return's size: successive positive
+                                ' results raise it by 10%, then 15.5%, then 21.275% of its absolute
+                                ' value, so a negative return rises too. A return of 0 takes epsilon
+                                ' as its size.
+                                MinimumRiskReturn = MinimumRiskReturn + If(MinimumRiskReturn = 0, epsilon, Math.Abs(MinimumRiskReturn)) * (spread * growthfactor ^ correctionstep - 1)
                                 correctionstep = correctionstep + 1
                             End If
                             If CVaR < 0 Then
-                                ' A negative result shrinks the return by 5% and resets the
-                                ' growth, so the next upward step is back to 1.1.
-                                MinimumRiskReturn = MinimumRiskReturn * contraction
+                                ' A negative result lowers the return by 5% of its absolute value
+                                ' and resets the growth, so the next upward step is back to 10%.
+                                MinimumRiskReturn = MinimumRiskReturn - Math.Abs(MinimumRiskReturn) * (1 - contraction)
                                 correctionstep = 0
                             End If
                         End If
                     End If
                 Catch ex As Exception
-                    ' A failed evaluation pulls the return 20% towards zero and retries.
-                    MinimumRiskReturn = MinimumRiskReturn * 0.8
+                    ' A failed evaluation lowers the return by 20% of its absolute value and
+                    ' retries.
+                    MinimumRiskReturn = MinimumRiskReturn - Math.Abs(MinimumRiskReturn) * 0.2
                 End Try
             Next
 

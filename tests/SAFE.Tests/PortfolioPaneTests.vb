@@ -36,7 +36,8 @@ Public Class PortfolioPaneTests
     End Sub
 
     ' A riskless asset (1% every period) and a risky one of the same mean: the least-CVaR portfolio holds only the riskless one.
-    ' At 5% and scale 2 the asset CVaRs are the tail means 2 x 0.01 and 2 x (0.01 - 0.02); half of each has its worst return, 0.
+    ' At 5% and scale 2 the asset CVaRs (under the names and means) are the tail means 2 x 0.01 and 2 x (0.01 - 0.02); half of
+    ' each has its worst return, 0.
     <Fact>
     Public Sub MeanCVaRReportAndFrontier()
         Dim ws = OnNewSheet("PfCvar", Sub(a)
@@ -44,8 +45,9 @@ Public Class PortfolioPaneTests
                                           F.Fill("B3", Enumerable.Range(0, 20).Select(Function(k) New Object() {0.01, 0.01 + 0.02 * Math.Sin(Math.PI * k / 10)}).ToArray())
                                           Run(New SAFE.FormCVaRFrontier(), "Run", "TextBoxAssetNames", "B2:C2", "TextBoxReturns", "B3:C22", "TextBoxScale", "2")
                                       End Sub)
-        Assert.Equal({1.0, 0.0}, {"D41", "E41"}.Select(Function(c) Math.Round(CDbl(ws.Range(c).Value2), 6)))
-        Assert.Equal({0.02, -0.02, 0.0}, {"D33", "E33", "F43"}.Select(Function(c) Math.Round(CDbl(ws.Range(c).Value2), 9)))
+        Assert.Equal({"Safe", "Risky"}, {"D33", "E33"}.Select(Function(c) CStr(ws.Range(c).Value2)))
+        Assert.Equal({1.0, 0.0}, {"D43", "E43"}.Select(Function(c) Math.Round(CDbl(ws.Range(c).Value2), 6)))
+        Assert.Equal({0.02, -0.02, 0.0}, {"D35", "E35", "F45"}.Select(Function(c) Math.Round(CDbl(ws.Range(c).Value2), 9)))
         Dim s = ChartSeries(ws)
         Assert.Equal(0.02, s("Assets")(0), 12)
         Assert.Equal(0.02, s("Efficient Frontier")(0), 6)

@@ -13,12 +13,18 @@ Public Class PortfolioTests
     ' Long only: min w1^2 + w2^2 with 0.1 w1 + 0.2 w2 >= 0.18 gives (0.2, 0.8). Tangency at rf 0.05: w ~ S^-1 (mu - rf) = (0.05, 0.15).
     ' Mean-CVaR at 5% over 4 samples: the CVaR is the worst loss 0.11 w2 - 0.01, the mean 0.01 + 0.04 w2 >= 0.03 needs w2 >= 0.5.
     ' Target CVaR 0.004: the search's first step, from the least-CVaR mean 0.01 to 0.011 (w2 = 0.025), has CVaR 0.00725, within 0.005 of it.
+    ' The same returns less 0.02 (least-CVaR mean -0.01) and target -0.016 step up to -0.009, the same w2; less 0.01 (mean 0) and
+    ' target -0.006 step up by a tenth of 0.005 (w2 = 0.0125, CVaR -0.001375). Tangency at rf 0.035, above the equal-weight mean
+    ' 0.03: (0.05 - 0.04 w1 - rf) / (0.1 - 0.11 w1 + rf) is largest at w1 = 0.
     <Theory>
     <InlineData("sPortfolio_Markowitz(0.3,DA1:DB1,DA2:DB3,FALSE)", -1, 2)>
     <InlineData("sPortfolio_Markowitz(0.18,DA1:DB1,DA2:DB3,TRUE)", 0.2, 0.8)>
     <InlineData("sPortfolio_MarkowitzTangency(0.05,DA1:DB1,DA2:DB3,FALSE)", 0.25, 0.75)>
     <InlineData("sPortfolio_MeanCVaR(0.03,0.05,DC1:DD4,TRUE)", 0.5, 0.5)>
     <InlineData("sPortfolio_MeanCVaR2(0.004,0.05,DC1:DD4,TRUE)", 0.975, 0.025)>
+    <InlineData("sPortfolio_MeanCVaR2(-0.016,0.05,{-0.01,0.18;-0.01,-0.12;-0.01,0.18;-0.01,-0.12},TRUE)", 0.975, 0.025)>
+    <InlineData("sPortfolio_MeanCVaR2(-0.006,0.05,{0,0.19;0,-0.11;0,0.19;0,-0.11},TRUE)", 0.9875, 0.0125)>
+    <InlineData("sPortfolio_MeanCVaRTangency(0.035,0.05,DC1:DD4,TRUE)", 0, 1)>
     Public Sub Weights(formula As String, w1 As Double, w2 As Double)
         Dim w = F.CalcArray("DA10:DB10", "=" & formula)
         Assert.Equal(w1, CDbl(w(1, 1)), 0.000001)
