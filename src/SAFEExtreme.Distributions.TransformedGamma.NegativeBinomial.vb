@@ -343,8 +343,10 @@ Partial Module SAFEExtreme
         ' There is no Try block here, so exceptions from the density call reach the caller. Empty
         ' data returns 0.
         For i = 0 To nCount
-            pdf = XLL.XLLContainer.sPDF_Binomial(data.Item(i), parameters(0), parameters(1))
-            If pdf = 0 Then Return Single.MinValue
+            ' An error value (e.g. #NUM! for a count above the trials) scores as a zero density.
+            Dim density As Object = XLL.XLLContainer.sPDF_Binomial(data.Item(i), parameters(0), parameters(1))
+            If Not TypeOf density Is Double OrElse density = 0 Then Return Single.MinValue
+            pdf = density
 
             dSum = dSum + Math.Log(pdf) * weightmultiply
         Next
@@ -488,8 +490,10 @@ Partial Module SAFEExtreme
 
         dSum = 0
         For i = 0 To nCount
-            pdf = XLL.XLLContainer.sPDF_NegativeBinomial(data.Item(i), parameters(0), parameters(1))
-            If pdf = 0 Then Return Single.MinValue
+            ' An error value (e.g. #NUM! for fewer than one success) scores as a zero density.
+            Dim density As Object = XLL.XLLContainer.sPDF_NegativeBinomial(data.Item(i), parameters(0), parameters(1))
+            If Not TypeOf density Is Double OrElse density = 0 Then Return Single.MinValue
+            pdf = density
 
             dSum = dSum + Math.Log(pdf) * weightmultiply
         Next

@@ -37,7 +37,8 @@ Public Class DistributionTests
         Assert.Equal(inv, CDbl(F.Calc($"=sINV_{family}(0.3{p})")), 7)
     End Sub
 
-    ' Sums of log densities over the 20 data points at the given parameters (references: mpmath).
+    ' Sums of log densities over the 20 data points at the given parameters (references: mpmath). A count above the
+    ' binomial's trials has zero density, so the sum is the worst score, Single.MinValue.
     <Theory>
     <InlineData("Normal", "AZ1:AZ20,2,1.5", -37.5102950485)>
     <InlineData("Exponential", "AZ1:AZ20,0.5", -41.4629436112)>
@@ -47,6 +48,7 @@ Public Class DistributionTests
     <InlineData("TStudentGeneralized", "AZ1:AZ20,2,1.5,5", -36.6762040938)>
     <InlineData("TStudentStandardized", "AZ1:AZ20,5", -86.3238442052)>
     <InlineData("InverseGamma", "AZ1:AZ20,0.5,2", -49.9949981016)>
+    <InlineData("Binomial", "{5,6,7,4,8,6,5,7,6,3},5,0.7125", -3.4028234663852886E+38)>
     Public Sub LogLikelihood(family As String, args As String, expected As Double)
         Assert.Equal(expected, CDbl(F.Calc($"=sLOGLIK_{family}({args})")), 7)
     End Sub
