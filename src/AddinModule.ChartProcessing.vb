@@ -191,9 +191,10 @@ Partial Public Class AddinModule
                     .Transparency = 0
                     .Weight = 1.5
                 End With
-                ' This turns on major and minor gridlines for the primary category axis; the later
-                ' call does the same for the value axis.
-                .SetElement(Microsoft.Office.Core.MsoChartElementType.msoElementPrimaryCategoryGridLinesMinorMajor)
+                ' This turns on major and minor gridlines for the primary value axis, so its minor
+                ' gridlines exist before they are formatted; the later call does the same for the
+                ' category axis.
+                .SetElement(Microsoft.Office.Core.MsoChartElementType.msoElementPrimaryValueGridLinesMinorMajor)
                 With .Axes(Microsoft.Office.Core.XlAxisType.xlValue, Excel.XlAxisGroup.xlPrimary).MinorGridlines.Format.Line
                     .Visible = msoTrue
                     .ForeColor.RGB = RGB(245, 245, 245)
@@ -212,7 +213,7 @@ Partial Public Class AddinModule
                     .Transparency = 0
                     .Weight = 1.5
                 End With
-                .SetElement(Microsoft.Office.Core.MsoChartElementType.msoElementPrimaryValueGridLinesMinorMajor)
+                .SetElement(Microsoft.Office.Core.MsoChartElementType.msoElementPrimaryCategoryGridLinesMinorMajor)
                 With .Axes(Microsoft.Office.Core.XlAxisType.xlCategory, Excel.XlAxisGroup.xlPrimary).MinorGridlines.Format.Line
                     .Visible = msoTrue
                     .ForeColor.RGB = RGB(245, 245, 245)

@@ -48,7 +48,7 @@ Partial Public Class AddinModule
                 .Transparency = 0
                 .Weight = 1.5
             End With
-            CurrentChart.SetElement(331)
+            CurrentChart.SetElement(335)
             With CurrentChart.Axes(Microsoft.Office.Core.XlAxisType.xlValue, Microsoft.Office.Interop.Excel.XlAxisGroup.xlPrimary).MinorGridlines.Format.Line
                 .Visible = MsoTriState.msoTrue
                 .ForeColor.ObjectThemeColor = MsoThemeColorIndex.msoThemeColorBackground1
@@ -66,7 +66,7 @@ Partial Public Class AddinModule
                 .Transparency = 0
                 .Weight = 1.5
             End With
-            CurrentChart.SetElement(335)
+            CurrentChart.SetElement(331)
             With CurrentChart.Axes(Microsoft.Office.Core.XlAxisType.xlCategory, Microsoft.Office.Interop.Excel.XlAxisGroup.xlPrimary).MinorGridlines.Format.Line
                 .Visible = MsoTriState.msoTrue
                 .ForeColor.ObjectThemeColor = MsoThemeColorIndex.msoThemeColorBackground1
