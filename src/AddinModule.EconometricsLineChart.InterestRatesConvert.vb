@@ -53,13 +53,14 @@ Partial Public Class AddinModule
         End Select
 
         ' Clamps the selection's rank to the column count of the series values, so a choice beyond
-        ' the available columns falls back to the last one. Only a result of 1 rewrites the stored
-        ' selection to "yi". That happens when the data has a single column or "yi" was already
-        ' chosen. An unmatched code leaves the rank at 0 and the selection unchanged.
+        ' the available columns falls back to the last one. A result of 1 to 5 rewrites the stored
+        ' selection to the code of that column, so no series below reads a missing column. A rank
+        ' of 6 keeps it: with all six columns the combined code still finds its four. An unmatched
+        ' code leaves the rank at 0 and the selection unchanged.
         SelectionIndex = Min(SelectionIndex, UBound(SAFEEconometricsGlobals.globalEconometricsSeriesValues, 2) + 1)
 
-        If SelectionIndex = 1 Then
-            SAFEEconometricsGlobals.globalEconometricsSeriesToPlot_LineChart = "yi"
+        If SelectionIndex >= 1 And SelectionIndex <= 5 Then
+            SAFEEconometricsGlobals.globalEconometricsSeriesToPlot_LineChart = New String() {"yi", "pi", "ei", "yo", "po"}(SelectionIndex - 1)
         End If
 
         ' Column layout: 0 actual, 1 predicted, 2 residual, then 3 to 5 the same three out of
@@ -513,7 +514,7 @@ Partial Public Class AddinModule
             tL.FormulaArray = Formula
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Exclamation)
         Finally
 
             ' Each range obtained here is released so Excel is not held by lingering COM

@@ -507,7 +507,7 @@ Partial Public Class AddinModule
                 TargetCell = cGetArrayTopLeftCell(TargetCell)
 
                 If TargetCell.Formula = "" Then
-                    Exit Sub
+                    Continue For
                 End If
 
                 If Not cIsNumericRange(TargetCell) Then
@@ -556,7 +556,7 @@ Partial Public Class AddinModule
 
                 If (TimeSeriesLength <= 0) Then
                     MsgBox(TimeSeriesLength)
-                    Exit Sub
+                    Continue For
                 End If
 
                 '*************************************

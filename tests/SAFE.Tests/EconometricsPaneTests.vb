@@ -122,6 +122,25 @@ Public Class EconometricsPaneTests
         Assert.Equal("DataSeries1;DataSeries2;DataSeries3;DataSeries4;DataSeries5", box.Series("BoxPlotSeries")("BoxPlotSeries"))
     End Sub
 
+    ' A table of the three in-sample columns only: an out-of-sample line choice falls back to the last column.
+    <Fact>
+    Public Sub LineChoicePastTheColumnsPlotsTheLastColumn()
+        SAFE.SAFEEconometricsGlobals.globalEconometricsSeriesValues = New Object(,) {{1.0, 1.5, -0.5}, {2.0, 1.5, 0.5}}
+        SAFE.SAFEEconometricsGlobals.globalEconometricsSeriesToPlot_LineChart = "yo"
+        AddIn.cPlotRunEconometricsQuickAnalysis_LineChart(Ctl(Of Chart)("ChartEconometricsLine"))
+        Assert.Equal({-0.5, 0.5}, Values("ChartEconometricsLine", "Residual"))
+    End Sub
+
+    ' A selected empty cell is skipped and the areas after it are still read; the run then stops with a message instead of
+    ' going on with the previous selection's table.
+    <Fact>
+    Public Sub EmptyAreaIsSkippedAndLaterAreasAreRead()
+        Run("Y = C + X1")
+        Sheet.Range("D1,B1").Select()
+        Assert.Single(Messages(Sub() Run("ForecastLastValue()")))
+        Assert.Equal(30, CType(SAFE.SAFEEconometricsGlobals.globalcColumnSeriesFromRange_Series(1), Double(,)).Length)
+    End Sub
+
     <Fact>
     Public Sub PreviewListsTheSeriesAndSampleSizes()
         Dim form = Opens(Of SAFE.FormEconometricsPreviewSeries)(Sub() Click("BtnEconometricsRunSeriesPreview"))

@@ -26,16 +26,18 @@ Public Class FinancePaneTests
     End Sub
 
     ' Forward rates 3%, 4%, 5% a year (discrete) give spot rates (1.03)^(1/1)-1, (1.03*1.04)^(1/2)-1, (1.03*1.04*1.05)^(1/3)-1.
-    ' A rates "range" that is not one writes nothing.
+    ' A rates "range" that is not one writes nothing and says why.
     <Theory>
     <InlineData("'FinRates'!B5:B7", 3)>
     <InlineData("no range", 0)>
     Public Sub RateConversion(rates As String, written As Integer)
+        Dim said As List(Of String) = Nothing
         Dim ws = OnNewSheet(If(written = 0, "FinNoRates", "FinRates"), Sub(a)
                                                                          F.Fill("B5", {New Object() {0.03, 1}, New Object() {0.04, 2}, New Object() {0.05, 3}})
-                                                                         Run(New SAFE.FormConversion(), "Run", "TextBoxParameters", rates, "TextBoxTenor", "C5:C7", "TextBoxDestination", a)
+                                                                         said = Messages(Sub() Run(New SAFE.FormConversion(), "Run", "TextBoxParameters", rates, "TextBoxTenor", "C5:C7", "TextBoxDestination", a))
                                                                      End Sub)
         Dim spot = {0.03, Math.Sqrt(1.03 * 1.04) - 1, (1.03 * 1.04 * 1.05) ^ (1 / 3) - 1}
+        Assert.Equal(If(written = 0, 1, 0), said.Count)
         Assert.Equal(written, Enumerable.Range(2, 3).Count(Function(r) ws.Range("B" & r).Value2 IsNot Nothing))
         For k = 0 To written - 1
             Assert.Equal(spot(k), CDbl(ws.Range("B" & (k + 2)).Value2), 12)
